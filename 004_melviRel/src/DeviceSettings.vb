@@ -44,7 +44,7 @@ Public Class DeviceSettings
 #End Region
 
 #Region "Get"
-    Default Public ReadOnly Property [GetAs](ByVal key As String) As String
+    Default Public ReadOnly Property Item(ByVal key As String) As String
         Get
             If (_items.Item(key) Is Nothing) Then
                 Return ""

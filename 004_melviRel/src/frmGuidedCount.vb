@@ -315,6 +315,67 @@ Public Class frmGuidedCount
         End If
     End Sub
 
+    ''' <summary>
+    ''' Loads guided count TaskName and shows its bins. Each row of the reply is one bin to count
+    ''' (PartID empty, the task record is the bin) or one part to count in a bin.
+    ''' </summary>
+    Private Function OpenGuidedCycleCount(ByVal TaskName As String) As Boolean
+        SetWaitCursor()
+        Dim dt As DataTable
+        Try
+            dt = oCycle.OpenGuidedCycleCount(TaskName)
+        Catch ex As Exception
+            SetDefaultCursor()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Return False
+        End Try
+        If dt Is Nothing OrElse dt.Rows.Count = 0 Then
+            SetDefaultCursor()
+            PlayBadSound()
+            MsgBox(String.Format("Cycle Count # {0} was not found!", TaskName))
+            Return False
+        End If
+
+        Me.TaskName = TaskName
+        Me.TaskGUID = New Guid(dt.Rows(0).Item("TaskGUID").ToString)
+        CountDictionary = New Dictionary(Of String, CylceCountBinItem)
+        PartDictionary = New Dictionary(Of String, PartCycleCount)
+        BinDictionary = New Dictionary(Of String, Integer)
+        For Each row As DataRow In dt.Rows
+            Dim bin As String = row.Item("WHName").ToString
+            If Not CountDictionary.ContainsKey(bin) Then
+                CountDictionary.Add(bin, New CylceCountBinItem With {.WHName = bin, .PartList = New List(Of CycleCountBinItemPart), _
+                    .IsBlind = Convert.ToBoolean(row.Item("IsBlind")), .IsComplete = Convert.ToBoolean(row.Item("IsComplete")), _
+                    .IsInProgress = Not IsDBNull(row.Item("CycleCountID")), _
+                    .CycleCountID = If(IsDBNull(row.Item("CycleCountID")), New Integer?, Convert.ToInt32(row.Item("CycleCountID"))), _
+                    .DateCompleted = If(IsDBNull(row.Item("DateCompleted")), New Date?, Convert.ToDateTime(row.Item("DateCompleted")))})
+            End If
+            If IsDBNull(row.Item("PartID")) Then
+                BinDictionary(bin) = Convert.ToInt32(row.Item("WarehouseLocationID"))
+            Else
+                Dim part As New CycleCountBinItemPart With {.PartID = Convert.ToInt32(row.Item("PartID")), .PartName = row.Item("PartName").ToString}
+                CountDictionary(bin).PartList.Add(part)
+                If Not PartDictionary.ContainsKey(part.PartName) Then
+                    PartDictionary.Add(part.PartName, New PartCycleCount With {.PartID = part.PartID, .PartName = part.PartName, .WHNames = New List(Of String)})
+                End If
+                PartDictionary(part.PartName).WHNames.Add(bin)
+            End If
+        Next
+
+        binList.Items.Clear()
+        For Each loc As CylceCountBinItem In CountDictionary.Values
+            Dim status As String = If(loc.IsComplete, "Complete", If(loc.IsInProgress, "In Progress", "Not Started"))
+            binList.Items.Add(New ListItem() With {.Text = loc.WHName, .SecondText = status, .Tag = loc.WHName})
+        Next
+        binList.SelectedIndex = -1
+        InTask = True
+        LoadPanel(Panels.OpenCount)
+        binTextBox.Text = ""
+        binTextBox.Focus()
+        SetDefaultCursor()
+        Return True
+    End Function
+
 #End Region
 
 #Region "Cycle a bin"

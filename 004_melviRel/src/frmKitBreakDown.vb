@@ -164,6 +164,80 @@ Partial Public Class frmKitBreakDown
         txtNumQty.Text = String.Empty
     End Sub
 
+    ''' <summary>
+    ''' Takes quantity kits out of the source bin and puts their components (KitInfo rows: PartID,
+    ''' PartName, QTY per kit) into the destination bin, or back into the source bin when no move
+    ''' is asked for. Lot components are entered through GetLotInfo, asset components by serial.
+    ''' </summary>
+    Private Sub SaveBreakDown(ByVal quantity As Double)
+        Dim oSupport As WELMETEC_Support.support = WS.Support()
+        Dim kitPartID As Integer = CInt(cboKitPart.SelectedValue)
+        Dim sourceBin As String = txtSourceBin.Text
+        Dim destBin As String = If(chkBinMove.Checked AndAlso txtDestBin.Text <> "", txtDestBin.Text, sourceBin)
+        Dim bPrint As Boolean = Settings("BREAK_KIT_PRINT_CHILDREN").ToLower = "true"
+        Dim oPrint As New cPrint(SystemConstants.PrinterIP)
+        Try
+            Dim bTaken As Boolean
+            If InventoryRequireLocation Then
+                bTaken = oSupport.KitBreak_Master_Item_AtLocation(kitPartID, sourceBin, ClientLocationID, quantity, Username)
+            Else
+                bTaken = oSupport.KitBreak_Master_Item(kitPartID, sourceBin, quantity, Username)
+            End If
+            If Not bTaken Then
+                SetMessage(String.Format("{0} x {1} could not be taken from {2}", quantity, cboKitPart.Text, sourceBin), MessageColor.Bad_RED, True)
+                Return
+            End If
+
+            For Each dr As DataRow In oPart.KitInfo(kitPartID).Tables(0).Rows
+                Dim childID As Integer = CInt(dr("PartID"))
+                Dim childName As String = dr("PartName").ToString
+                Dim childQty As Double = CDbl(dr("QTY")) * quantity
+                Dim labels As New List(Of String)
+                Select Case oPart.PartRequires(childID)
+                    Case WELMETEC_Parts.PartType.Lot
+                        Dim frmLot As New frmDynamicInput("Enter LotNumber", "Enter LotNumber of " & childName & ":", True, frmDynamicInput.InputMode.GenericText, "", Nothing)
+                        If frmLot.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+                        Dim info As WELMETEC_Receiving.LotReceiveInformation = GetLotInfo(childID, childName, destBin, frmLot.DynamicInputValue, childQty)
+                        If info Is Nothing OrElse Not SaveLotInventory(childID, destBin, frmLot.DynamicInputValue, info) Then Return
+                        If bPrint Then labels.Add(oPrint.LotLabel(childName, frmLot.DynamicInputValue, childQty, "", Username, destBin, cPrint.PrinterType.PORTABLE))
+                    Case WELMETEC_Parts.PartType.Asset
+                        For i As Integer = 1 To CInt(childQty)
+                            Dim frmSN As New frmDynamicInput("Enter SerialNumber", String.Format("Enter SerialNumber of {0} ({1} of {2}):", childName, i, CInt(childQty)), True, frmDynamicInput.InputMode.GenericText, "", Nothing)
+                            If frmSN.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+                            If InventoryRequireLocation Then
+                                oSupport.KitBreak_Child_Asset_AtLocation(ClientLocationID, childID, frmSN.DynamicInputValue, frmSN.DynamicInputValue, destBin, ClientLocationID, Username)
+                            Else
+                                oSupport.KitBreak_Child_Asset(ClientLocationID, childID, frmSN.DynamicInputValue, frmSN.DynamicInputValue, destBin, Username)
+                            End If
+                            If bPrint Then labels.Add(oPrint.AssetLabel(childName, frmSN.DynamicInputValue, "", Username, destBin, cPrint.PrinterType.PORTABLE))
+                        Next
+                    Case Else
+                        Dim bAdded As Boolean
+                        If InventoryRequireLocation Then
+                            bAdded = oSupport.KitBreak_Child_Item_AtLocation(childID, destBin, ClientLocationID, childQty, Username)
+                        Else
+                            bAdded = oSupport.KitBreak_Child_Item(childID, destBin, childQty, Username)
+                        End If
+                        If Not bAdded Then
+                            SetMessage(String.Format("{0} x {1} could not be put into {2}", childQty, childName, destBin), MessageColor.Bad_RED, True)
+                            Return
+                        End If
+                        If bPrint Then labels.Add(oPrint.PartQTYLabel(childName, childQty, "", Username, destBin, cPrint.PrinterType.PORTABLE))
+                End Select
+                For Each label As String In labels
+                    If txtLabelQty.Visible Then
+                        oPrint.PrintLabel(oPrint.PORT_PRINT_ADDRESS, label, cPrint.PrinterType.PORTABLE, True, CInt(txtLabelQty.Text), "Label QTY")
+                    Else
+                        oPrint.PrintLabel(oPrint.PORT_PRINT_ADDRESS, label, cPrint.PrinterType.PORTABLE, False, -1, "Label QTY")
+                    End If
+                Next
+            Next
+            SetMessage(String.Format("{0} x {1} broken down into {2}", quantity, cboKitPart.Text, destBin), MessageColor.Good_GREEN, True)
+        Catch ex As Exception
+            SetMessage(ex.Message, MessageColor.Bad_RED, True)
+        End Try
+    End Sub
+
     Private Function GetLotInfo(ByVal childPartID As Integer, ByVal childPartName As String, ByVal destinationBin As String, ByVal lotNum As String, ByVal totalQty As Double) As WELMETEC_Receiving.LotReceiveInformation
         Dim lotPrompts As WELMETEC_Receiving.LotReceivePrompt = oReceiving.ReceiveLotPrompt(0, childPartID, destinationBin, lotNum)
         ' The order is fixed: bin error, then lot error, then the confirmation prompts. A bin or

@@ -9,7 +9,16 @@ Partial Public Class frmKitRequestDynamicQtys
     Private _lstTxtBoxes As List(Of TextBox)
     Private btnDone As System.Windows.Forms.Button
 
-    Private Sub frmKitRequestDynamicQtys_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub New(ByVal KitRequestID As Integer)
+        InitializeComponent()
+        menTop = New TopMenu(New TopMenu.Buttons() {TopMenu.Buttons.Close})
+        oWS = WS.AssetTracking()
+        _kitRequestID = KitRequestID
+        _lstDynQtys = oWS.GetAllKitPartDynamicQtys(KitRequestID)
+        _lstTxtBoxes = New List(Of TextBox)
+    End Sub
+
+    Private Sub frmKitRequestDynamicQtys_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SystemUtil.PreFormatWindow(Me, menTop)
 
         'the button

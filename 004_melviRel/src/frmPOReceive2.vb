@@ -35,7 +35,7 @@ Public Class frmPOReceive2
     Private _expectedScan As ScanTypes
     Private nextPart_SkipNotifyComplete As Boolean = False
     Private lastLotScanned As String
-    Private newLotInfo As LotReceiveInformation
+    Private newLotInfo As WELMETEC_Receiving.LotReceiveInformation
     Private recWithPartScan As Boolean
     Private bUseXRrefs As Boolean
     Private showLotWithPart As Boolean = False
@@ -476,7 +476,7 @@ Public Class frmPOReceive2
                     End If
 
                     If newLotInfo Is Nothing Then
-                        newLotInfo = New LotReceiveInformation
+                        newLotInfo = New WELMETEC_Receiving.LotReceiveInformation
                         newLotInfo.Custom1 = prompt.Custom1Value
                         newLotInfo.Custom2 = prompt.Custom2Value
                         newLotInfo.Custom3 = prompt.Custom3Value
@@ -916,7 +916,7 @@ Public Class frmPOReceive2
             ' the prompt defaults, before this runs.
             newLotInfo.QTY = CDbl(Qty)
 
-            Dim response As LotReceiveResult
+            Dim response As WELMETEC_Receiving.LotReceiveResult
             Try
 
                 If modCommonVariables.Settings("INVENTORY_REQUIRE_LOCATION").ToLower = "true" Then

@@ -197,7 +197,7 @@ Public Class frmPickPrePickedAssets
     Private Sub LoadCartonList()
         If DocumentID > 0 Then
             Try
-                Dim ds As DataSet = oShipping.ReturnCartonList(DocumentID)
+                Dim ds As DataSet = oShipping.ReturnCartonList(CInt(DocumentID))
                 ' When the order has no cartons, the combo box is unbound and emptied instead of
                 ' keeping the previous list.
                 If Not ds.Tables(0) Is Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then

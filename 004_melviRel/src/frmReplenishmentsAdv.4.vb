@@ -8,40 +8,7 @@ Imports melviRel.XMPP.Extensions
 Partial Public Class frmReplenishmentsAdv
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents qtyInBinLabel1 As System.Windows.Forms.Label
-    Friend WithEvents itemQTYFromTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents fromBinTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents partNameFromTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents qtyInBinLabel2 As System.Windows.Forms.Label
-    Friend WithEvents assetFromTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents qtyInBinLabel3 As System.Windows.Forms.Label
-    Friend WithEvents lotNumberFromTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents lotQTYFromTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents qtyNeededLabel As System.Windows.Forms.Label
-    Friend WithEvents cartFromTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents putAwayBinTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents putAwayCartFromTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents putAwayPartMessage As System.Windows.Forms.Label
-    Friend WithEvents putAwayPartNameTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents putAwayPlaceholder As System.Windows.Forms.Panel
-    Friend WithEvents PutAwayItemPanel As System.Windows.Forms.Panel
-    Friend WithEvents putAwayItemQTYTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents putAwayItemQTYNeededLabel As System.Windows.Forms.Label
-    Friend WithEvents putAwayItemQTYAvailableLabel As System.Windows.Forms.Label
-    Friend WithEvents PutAwayAssetPanel As System.Windows.Forms.Panel
-    Friend WithEvents putAwaySerialNumberTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents PutAwayLotPanel As System.Windows.Forms.Panel
-    Friend WithEvents putAwayAssetQTYNeededLabel As System.Windows.Forms.Label
-    Friend WithEvents putAwayAssetQTYAvailableLabel As System.Windows.Forms.Label
-    Friend WithEvents putAwayLotQTYNeededLabel As System.Windows.Forms.Label
-    Friend WithEvents putAwayLotQTYAvailableLabel As System.Windows.Forms.Label
-    Friend WithEvents putAwayLotNumberTextBox As System.Windows.Forms.TextBox
-
 #Region " Global Variables "
-    Private Setting_IsGuided As Boolean
-    Private Session As ReplenishmentSession
-    Private PartFromString As String
-    Private CartsScanned As List(Of String)
 #End Region
 #Region " Event Functions "
 #Region " Pick "

@@ -49,7 +49,7 @@ Partial Public Class frmReplenishmentsAdv
             ' A missing or malformed TagsJSON is swallowed here, so the cart is still added, just
             ' with no tags.
             Try
-                Dim carttags As Tag() = CodeBetter.Json.Converter.Deserialize(Of Tag())((dtR.Rows(0)("TagsJSON")).ToString())
+                Dim carttags As Tag() = Newtonsoft.Json.JsonConvert.DeserializeObject(Of Tag())((dtR.Rows(0)("TagsJSON")).ToString())
                 For Each t In carttags
                     ' The colour is read as hex after dropping "#". For example, "#FF0000" becomes
                     ' 16711680 (&HFF0000) before it is passed to FromArgb.
@@ -270,7 +270,7 @@ Partial Public Class frmReplenishmentsAdv
                 ' destination bin.
                 Rep.ToBins.Add(toWH.ToUpper, New ReplenishmentToBin() With {.AcceptsParts = New List(Of String), _
                                                                             .WarehouseLocationID = toWHID, _
-                                                                            .Tags = CodeBetter.Json.Converter.Deserialize(Of Tag())((dr("ToTagsJSON")).ToString()), _
+                                                                            .Tags = Newtonsoft.Json.JsonConvert.DeserializeObject(Of Tag())((dr("ToTagsJSON")).ToString()), _
                                                                             .WarehouseName = toWH})
             End If
             ' AcceptsParts stays distinct. Its count becomes the Number column of the put-away
@@ -286,7 +286,7 @@ Partial Public Class frmReplenishmentsAdv
                 'Check to see if we already have this from bin
                 If Not Rep.FromBins.ContainsKey(fromWH.ToUpper) Then
                     Rep.FromBins.Add(fromWH.ToUpper, New ReplenishmentFromBin With {.Inventory = New Dictionary(Of String, BinInventory), _
-                                                                                    .Tags = CodeBetter.Json.Converter.Deserialize(Of Tag())((dr("FromTagsJSON")).ToString()), _
+                                                                                    .Tags = Newtonsoft.Json.JsonConvert.DeserializeObject(Of Tag())((dr("FromTagsJSON")).ToString()), _
                                                                                     .WarehouseName = fromWH})
                 End If
 

@@ -78,6 +78,26 @@ Public Class frmUserTaskList
 
     End Sub
 
+    ''' <summary>
+    ''' Shows the current task in frmUserTaskItems: name from column 0, GUID from column 6, the rest
+    ''' from the row's DueDate, Priority and Notes.
+    ''' </summary>
+    Private Sub btnTaskDetail_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+            Dim row As DataRow = CType(dgTaskList.DataSource, DataTable).Rows(dgTaskList.CurrentRowIndex)
+            Dim frm As New frmUserTaskItems
+            frm.TaskName = dgTaskList.Item(dgTaskList.CurrentRowIndex, 0).ToString
+            frm.TaskGUID = New Guid(dgTaskList.Item(dgTaskList.CurrentRowIndex, 6).ToString)
+            frm.TaskDueDate = row("DueDate").ToString
+            frm.TaskPriority = row("Priority").ToString
+            frm.TaskNotes = row("Notes").ToString
+            frm.ShowDialog()
+            LoadUserTaskGrid()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
+    End Sub
+
     Private Sub btnChangeStatus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnChangeStatus.Click
         Dim dlg As New frmDynamicInput("Task Status List", _
                                         "Select New Status", _

@@ -6,15 +6,10 @@ Partial Public Class frmWorkOrder
     Implements frmBaseInterface
 
     ''' <summary>
-    ''' Only the Close and Done buttons are offered on the top menu. This menu is handed to
-    ''' PreFormatWindow in the constructor.
-    ''' </summary>
-    Private menTop As New TopMenu(New TopMenu.Buttons() {TopMenu.Buttons.Close, TopMenu.Buttons.Done})
-    ''' <summary>
     ''' WS.WorkOrder() is called once per form instance. It runs when the field initializers do,
     ''' after MyBase.New() and before InitializeComponent.
     ''' </summary>
-    Private oWorkOrder As WorkOrder_WS = WS.WorkOrder()
+    Private oWorkOrder As WELMETEC_WorkOrder.work_orders = WS.WorkOrder()
     Private WorkOrderID As Integer = -1
     Private iCurrentWorkOrderStatusID As Integer = -1
     Private iPreviousScrollValue As Integer = 0

@@ -15,7 +15,7 @@ Partial Public Class frmWorkOrder
     Friend WithEvents tpCustom As System.Windows.Forms.TabPage
     Friend WithEvents tpMaterials As System.Windows.Forms.TabPage
     Friend WithEvents tpLabor As System.Windows.Forms.TabPage
-    Friend WithEvents menTop As TopMenu
+    Friend WithEvents menTop As New TopMenu(New TopMenu.Buttons() {TopMenu.Buttons.Close, TopMenu.Buttons.Done})
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents lblCustom8 As System.Windows.Forms.Label
     Friend WithEvents txtCustom8 As System.Windows.Forms.TextBox

@@ -31,6 +31,52 @@ Namespace WELMETEC_Warehouse
 
         NoInventoryLeft
     End Enum
+
+    <System.Diagnostics.DebuggerStepThroughAttribute(), _
+     System.ComponentModel.DesignerCategoryAttribute("code"), _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://tempuri.org/WELMETEC_eTrack_ws/warehouse")> _
+    Public Class LotMoveInformation
+
+        Public UserName As String
+
+        Public Notes As String
+    End Class
+
+    <System.Diagnostics.DebuggerStepThroughAttribute(), _
+     System.ComponentModel.DesignerCategoryAttribute("code"), _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://tempuri.org/WELMETEC_eTrack_ws/warehouse")> _
+    Public Class LotMoveResult
+
+        Public PartError As String
+
+        Public LotError As String
+
+        Public QTYError As String
+
+        Public BinFromError As String
+
+        Public BinToError As String
+
+        Public OtherError As String
+
+        Public Info As String
+    End Class
+
+    <System.Diagnostics.DebuggerStepThroughAttribute(), _
+     System.ComponentModel.DesignerCategoryAttribute("code"), _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://tempuri.org/WELMETEC_eTrack_ws/warehouse")> _
+    Public Class LotSerializedInformation
+
+        Public result As ResultType
+
+        Public resultMessage As String
+
+        Public PartName As String
+
+        Public Qty As Double
+
+        Public WHName As String
+    End Class
 End Namespace
 
 Namespace Ship_FedEx
