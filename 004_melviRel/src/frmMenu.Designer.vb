@@ -17,6 +17,7 @@ Partial Public Class frmMenu
     Friend WithEvents lb As System.Windows.Forms.ListBoxEx
     Friend WithEvents listItemCheck As System.Windows.Forms.ListItem
     Friend WithEvents listItemTasks As System.Windows.Forms.ListItem
+    Friend WithEvents listItemBark As System.Windows.Forms.ListItem
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.
     'Do not modify it using the code editor.
@@ -33,6 +34,7 @@ Partial Public Class frmMenu
         Me.ListItem4 = New System.Windows.Forms.ListItem
         Me.listItemCheck = New System.Windows.Forms.ListItem
         Me.listItemTasks = New System.Windows.Forms.ListItem
+        Me.listItemBark = New System.Windows.Forms.ListItem
         '
         'lblCurrentUser
         '
@@ -77,6 +79,7 @@ Partial Public Class frmMenu
         Me.lb.Items.Add(Me.ListItem4)
         Me.lb.Items.Add(Me.listItemCheck)
         Me.lb.Items.Add(Me.listItemTasks)
+        Me.lb.Items.Add(Me.listItemBark)
         Me.lb.LineColor = System.Drawing.Color.White
         Me.lb.Location = New System.Drawing.Point(8, 40)
         Me.lb.SelectedIndex = -1
@@ -138,6 +141,12 @@ Partial Public Class frmMenu
         Me.listItemTasks.ForeColor = System.Drawing.Color.White
         Me.listItemTasks.ImageIndex = 5
         Me.listItemTasks.Text = "My Tasks"
+        '
+        'listItemBark
+        '
+        Me.listItemBark.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+        Me.listItemBark.ForeColor = System.Drawing.Color.White
+        Me.listItemBark.Text = "Bark"
         '
         'frmMenu
         '

@@ -31,6 +31,7 @@ Partial Public Class frmMenu
     End Sub
 
     Public Sub DisableBarkItem()
+        lb.Items.Remove(listItemBark)
     End Sub
 
     'handle gui
@@ -127,6 +128,9 @@ Partial Public Class frmMenu
                             frm.Show()
                         Case "My Tasks"
                             frm = New frmUserTaskList
+                            frm.Show()
+                        Case "Bark"
+                            frm = New frmBarkContacts()
                             frm.Show()
                     End Select
                 End With

@@ -310,7 +310,7 @@ Public Class frmSplash
     End Sub
     Private Sub SetUpChatClient()
 
-        chatClient = New agsXMPP.XmppClientConnection("fabrikam.example", 5222)
+        chatClient = New agsXMPP.XmppClientConnection(Settings("APP_BARK_SERVER"), 5222)
 
         AddHandler chatClient.OnLogin, AddressOf Me.chatClient_OnLogin
         AddHandler chatClient.OnPresence, AddressOf Me.chatClient_OnPresence
@@ -341,8 +341,7 @@ Public Class frmSplash
 
     End Sub
     Private Sub chatClient_OnPresence(ByVal sender As Object, ByVal pres As agsXMPP.protocol.client.Presence)
-        Dim jid As String = pres.GetAttribute("from")
-        jid = jid.Substring(0, jid.LastIndexOf("/"c))
+        Dim jid As String = New agsXMPP.Jid(pres.GetAttribute("from")).Bare
         Dim isOnline As Boolean
         Dim type As String = pres.GetAttribute("type")
 
