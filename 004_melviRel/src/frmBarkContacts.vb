@@ -27,6 +27,7 @@ Public Class frmBarkContacts
                         theListItem.ImageIndex = 1
                     End If
                     theContact.Online = online
+                    theListItem.Online = online
                     Me.contactListView.Refresh()
                     Me.contactListView.Update()
                 End If
@@ -67,8 +68,7 @@ Public Class frmBarkContacts
         ' previous one closes.
         For Each i In contactListView.SelectedIndices
             contact = CType(contactListView.Items(i), BarkListItem)
-            ' Both the Online flag set at load and the icon, which SetContactStatus changes, must
-            ' show online.
+            ' The row's Online flag and icon are set at load and changed by SetContactStatus.
             If contact.Online = True AndAlso contact.ImageIndex = 0 Then
                 chatWindow = New melviRel.frmBarkMessage
                 frmSplash.chatWindow = chatWindow

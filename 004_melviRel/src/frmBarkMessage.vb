@@ -90,7 +90,7 @@ Public Class frmBarkMessage
 
             ' Each line adds its text plus a two-character CRLF.
             If Me.txtDisplay.MaxLength <= Len(Me.txtDisplay.Text) + Len(textString) + Len(Chr(13) & Chr(10)) Then
-                Me.txtDisplay.Text.Remove(0, Len(textString) + Len(Chr(13) & Chr(10)))
+                Me.txtDisplay.Text = Me.txtDisplay.Text.Remove(0, Len(textString) + Len(Chr(13) & Chr(10)))
             End If
 
             Me.txtDisplay.Text &= textString & Chr(13) & Chr(10)

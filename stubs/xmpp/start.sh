@@ -4,6 +4,7 @@
 # groups.txt gives each member the others as contacts (subscription both). Stop: kill $(cat $BARK_DIR/prosody.pid)
 set -e
 HERE=$(cd "$(dirname "$0")" && pwd)
+(exec 3<>/dev/tcp/127.0.0.1/5222) 2>/dev/null && { echo "port 5222 is taken (a system prosody? service prosody stop)" >&2; exit 1; }
 export BARK_DIR=${1:-$(mktemp -d /tmp/bark.XXXXXX)}
 mkdir -p "$BARK_DIR/data"
 cp "$HERE/prosody.cfg.lua" "$HERE/groups.txt" "$BARK_DIR/"

@@ -1,3 +1,4 @@
+Option Strict Off
 Imports System.Reflection
 Imports Xunit
 
@@ -49,10 +50,14 @@ Public Class BarkTests
 
             ' mjones comes online: the contact and its row turn online.
             Dim received As New List(Of String)
-            AddHandler peer.OnMessage, Sub(s, m) SyncLock received : received.Add(m.From.Bare & ":" & m.Body) : End SyncLock
+            AddHandler peer.OnMessage, Sub(s, m)
+                                           SyncLock received
+                                               received.Add(m.From.Bare & ":" & m.Body)
+                                           End SyncLock
+                                       End Sub
             peer.Username = "mjones" : peer.Password = "mjones"
             peer.Open()
-            Assert.True(WaitFor(Function() contact.Online AndAlso row.ImageIndex = 0))
+            Assert.True(WaitFor(Function() contact.Online AndAlso row.Online AndAlso row.ImageIndex = 0))
 
             ' Chat both ways in the message window.
             Dim chat As New frmBarkMessage
@@ -61,7 +66,11 @@ Public Class BarkTests
             chat.Show()
             CType(Member(chat, "txtMessage"), TextBox).Text = "Pallet 7 is ready"
             CallPrivate(chat, "btnSend_Click")
-            Assert.True(WaitFor(Function() received.Contains("jsmith@localhost:Pallet 7 is ready")))
+            Assert.True(WaitFor(Function()
+                                    SyncLock received
+                                        Return received.Contains("jsmith@localhost:Pallet 7 is ready")
+                                    End SyncLock
+                                End Function))
             peer.Send(New agsXMPP.protocol.client.Message("jsmith@localhost", agsXMPP.protocol.client.MessageType.chat, "On my way"))
             Dim display As TextBox = CType(Member(chat, "txtDisplay"), TextBox)
             Assert.True(WaitFor(Function() display.Text.Contains("On my way")))
