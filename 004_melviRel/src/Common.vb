@@ -32,6 +32,10 @@ Public Class Common
         oWarehouse = WS.Warehouse
         oUpdate = WS.Update
         oPart = WS.Parts
+        delComplexFilteredPartNumberList = AddressOf oPart.ComplexFilteredPartNumberList
+        delSimpleFilteredPartNumberList = AddressOf oPart.SimpleFilteredPartNumberList
+        System.Windows.Forms.PartLookupBox.delComplexFilteredPartNumberList = delComplexFilteredPartNumberList
+        System.Windows.Forms.PartLookupBox.delSimpleFilteredPartNumberList = delSimpleFilteredPartNumberList
     End Sub
 
     Public Shared Function ValidateWHLocation(ByVal txtWHSLocation As TextBox, _

@@ -20,8 +20,7 @@ namespace PartLookUpBox
             // the default URL.
             if (GetHost() != "")
             {
-                // ToLower lowercases the whole URL, path included, before the host is swapped.
-                ws.Url = ws.Url.ToLower().Replace("//etrack", "//" + strHost);
+                ws.Url = ws.Url.Replace("//etrack", "//" + strHost);
             }
             if (PerformAuth())
             {

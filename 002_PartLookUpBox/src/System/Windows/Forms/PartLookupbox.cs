@@ -16,8 +16,8 @@ namespace System.Windows.Forms
         private PartLookUpBox.WELMETEC_Parts.parts oWS = null;
 
         /// <summary>
-        /// These delegates are static, so every new PartLookupBox rebinds them to its own service
-        /// object, and the last box constructed wins for all callers.
+        /// Static: the program hands its part lists on here (Common.UpdateWS); a box binds them to
+        /// its own service object only while none are set.
         /// </summary>
         public static ComplexFilteredPartNumberList delComplexFilteredPartNumberList = null;
         public static SimpleFilteredPartNumberList delSimpleFilteredPartNumberList = null;        
@@ -36,8 +36,8 @@ namespace System.Windows.Forms
 		public PartLookupBox()
 		{
 			oWS = WS.Parts();
-			delComplexFilteredPartNumberList = new ComplexFilteredPartNumberList(oWS.ComplexFilteredPartNumberList);
-			delSimpleFilteredPartNumberList = new SimpleFilteredPartNumberList(oWS.SimpleFilteredPartNumberList);
+			if (delComplexFilteredPartNumberList == null) delComplexFilteredPartNumberList = new ComplexFilteredPartNumberList(oWS.ComplexFilteredPartNumberList);
+			if (delSimpleFilteredPartNumberList == null) delSimpleFilteredPartNumberList = new SimpleFilteredPartNumberList(oWS.SimpleFilteredPartNumberList);
 
 			numResults = 10;
 
@@ -62,8 +62,8 @@ namespace System.Windows.Forms
 			this.bUseXrefs = bUseXrefs;
 
 			oWS = WS.Parts();
-			delComplexFilteredPartNumberList = new ComplexFilteredPartNumberList(oWS.ComplexFilteredPartNumberList);
-			delSimpleFilteredPartNumberList = new SimpleFilteredPartNumberList(oWS.SimpleFilteredPartNumberList);
+			if (delComplexFilteredPartNumberList == null) delComplexFilteredPartNumberList = new ComplexFilteredPartNumberList(oWS.ComplexFilteredPartNumberList);
+			if (delSimpleFilteredPartNumberList == null) delSimpleFilteredPartNumberList = new SimpleFilteredPartNumberList(oWS.SimpleFilteredPartNumberList);
 
 			numResults = 10;
 
@@ -269,13 +269,13 @@ namespace System.Windows.Forms
                 // With xrefs on, the complex lookup is always used and is sent the negated count,
                 // e.g. -10 for the default.
                 if ( bUseXrefs )
-                    dsResult = oWS.ComplexFilteredPartNumberList(this.txtPart.Text, strFilter2, -this.numResults);
+                    dsResult = delComplexFilteredPartNumberList(this.txtPart.Text, strFilter2, -this.numResults);
                 else
                 {
                     if (strFilter2 != "")						
-                        dsResult = oWS.ComplexFilteredPartNumberList(this.txtPart.Text, strFilter2, this.numResults);
+                        dsResult = delComplexFilteredPartNumberList(this.txtPart.Text, strFilter2, this.numResults);
                     else
-                        dsResult = oWS.SimpleFilteredPartNumberList(this.txtPart.Text, this.numResults);
+                        dsResult = delSimpleFilteredPartNumberList(this.txtPart.Text, this.numResults);
                 }
                 // Assumes the service always returns a DataSet with at least one table. A null
                 // result throws here.
