@@ -468,7 +468,7 @@ Partial Class frmRemoveQty
     Friend WithEvents picBinLookup As System.Windows.Forms.PictureBox
     Friend WithEvents cmbClient As SmartComboBox
     Friend WithEvents cmbLocation As SmartComboBox
-    Friend WithEvents cmbPartNumber As PartLookupBox
+    Friend WithEvents cmbPartNumber As System.Windows.Forms.PartLookupBox
     Friend WithEvents tmrVerifyContinueToRemove As System.Windows.Forms.Timer
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
@@ -484,7 +484,7 @@ Partial Class frmRemoveQty
     Friend WithEvents lblClientValueLots As System.Windows.Forms.Label
     Friend WithEvents lblLocationLots As System.Windows.Forms.Label
     Friend WithEvents lblLocationValueLots As System.Windows.Forms.Label
-    Friend WithEvents cmbPartNumberLots As PartLookupBox
+    Friend WithEvents cmbPartNumberLots As System.Windows.Forms.PartLookupBox
     Friend WithEvents lblPartLots As System.Windows.Forms.Label
     Friend WithEvents txtBinLots As System.Windows.Forms.TextBox
     Friend WithEvents lblBinLots As System.Windows.Forms.Label
