@@ -330,4 +330,14 @@ namespace CustomControls
         }
         #endregion
     }
+
+    /// <summary>
+    /// Pixel depth of a capture; the value is the bits per pixel written into the bitmap header.
+    /// </summary>
+    public enum BitSizes
+    {
+        Bit16 = 16,
+        Bit24 = 24,
+        Bit32 = 32
+    }
 }

@@ -214,4 +214,11 @@ namespace CustomControls
 
     #endregion
 
+    /// <summary>
+    /// The forms' name for the skinned button.
+    /// </summary>
+    public class XButon : SButton
+    {
+    }
+
 }
