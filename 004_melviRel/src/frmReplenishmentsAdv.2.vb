@@ -235,7 +235,7 @@ Partial Public Class frmReplenishmentsAdv
 
         For Each prog In ProgressList
 
-            With inProgressListBox.Items.Add
+            With inProgressListBox.Items.Add(New ListItemMobile())
                 .Text = String.Format("Started: {0}", prog.DateCreated.ToShortDateString)
                 .SecondText = String.Format("Needed: {0} Picked: {1} Transfered: {2}", prog.QTYNeeded, prog.QTYPicked, prog.QTYTransfered)
                 .SecondTitle = String.Format("Created By: {0}", prog.CreatedBy)
@@ -270,7 +270,7 @@ Partial Public Class frmReplenishmentsAdv
                     qtyNeeded = String.Format("{0} {1}(s) ({2} Each)", Math.Ceiling(itm.QTYNeeded / CDbl(itm.UnitOfMeasureMultiplier)), itm.UnitOfMeasure, itm.UnitOfMeasureMultiplier)
                 End If
 
-                With partListBox.Items.Add
+                With partListBox.Items.Add(New ListItemMobile())
                     .Text = String.Format("Part: {0}", itm.PartName)
                     .SecondText = String.Format("Desc: {0}", itm.PartDescription)
                     .SecondTitle = String.Format("QTY Needed: {0}", qtyNeeded)
@@ -304,7 +304,7 @@ Partial Public Class frmReplenishmentsAdv
                     qtyNeeded = String.Format("{0} {1}(s) ({2} Each)", Math.Ceiling(itm.QTYNeeded / CDbl(itm.UnitOfMeasureMultiplier)), itm.UnitOfMeasure, itm.UnitOfMeasureMultiplier)
                 End If
 
-                With partListBox.Items.Add
+                With partListBox.Items.Add(New ListItemMobile())
                     .Text = String.Format("Part: {0}", itm.PartName)
                     .SecondText = String.Format("Desc: {0}", itm.PartDescription)
                     .SecondTitle = String.Format("QTY Needed: {0}", qtyNeeded)

@@ -120,7 +120,7 @@ Public Class frmSubMenu1
                                 ElseIf Settings.Item("USE_LEGACY_ORDER_PICK_FORM").ToLower = "true" Then
                                     Me.frm = New frmPickOrder
                                 Else
-                                    Me.frm = New frmPickOrder2
+                                    Me.frm = New frmPickOrder
                                 End If
                             End If
                             Me.frm.Show()
