@@ -8,7 +8,7 @@ Partial Class frmClientFilter
     End Sub
 
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents menTop As CustomControls.TopMenu = New CustomControls.TopMenu(New CustomControls.TopMenu.Buttons() {CustomControls.TopMenu.Buttons.Close})
+    Friend WithEvents menTop As TopMenu = New TopMenu(New TopMenu.Buttons() {TopMenu.Buttons.Close})
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents txtFilter As System.Windows.Forms.TextBox

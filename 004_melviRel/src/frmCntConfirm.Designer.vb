@@ -9,12 +9,12 @@ Partial Class frmCntConfirm
 
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents menTop As CustomControls.TopMenu = New CustomControls.TopMenu(New CustomControls.TopMenu.Buttons() {CustomControls.TopMenu.Buttons.Close})
+    Friend WithEvents menTop As TopMenu = New TopMenu(New TopMenu.Buttons() {TopMenu.Buttons.Close})
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents cmdOK As System.Windows.Forms.Button
     Friend WithEvents cmdCancel As System.Windows.Forms.Button
-    Friend WithEvents pictureBox1 As CustomControls.PictureBoxEx
+    Friend WithEvents pictureBox1 As PictureBoxEx
     Friend WithEvents cmdClear As System.Windows.Forms.Button
 
     'Required by the Windows Form Designer

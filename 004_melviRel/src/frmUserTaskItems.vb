@@ -6,7 +6,7 @@ Public Class frmUserTaskItems
     Implements frmBaseInterface
 
 #Region "  Class Member Declarations  "
-    Friend WithEvents menTop As CustomControls.TopMenu = New CustomControls.TopMenu(New CustomControls.TopMenu.Buttons() {CustomControls.TopMenu.Buttons.Close})
+    Friend WithEvents menTop As TopMenu = New TopMenu(New TopMenu.Buttons() {TopMenu.Buttons.Close})
 
     Public TaskName As String
     Public TaskDueDate As String

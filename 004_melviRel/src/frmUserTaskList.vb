@@ -5,7 +5,7 @@
 Public Class frmUserTaskList
     Implements frmBaseInterface
 
-    Friend WithEvents menTop As CustomControls.TopMenu = New CustomControls.TopMenu(New CustomControls.TopMenu.Buttons() {CustomControls.TopMenu.Buttons.Close})
+    Friend WithEvents menTop As TopMenu = New TopMenu(New TopMenu.Buttons() {TopMenu.Buttons.Close})
 
     ''' <summary>
     ''' Either target may be Nothing; openButton_Click then skips it.

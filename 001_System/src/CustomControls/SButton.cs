@@ -73,8 +73,8 @@ namespace CustomControls
         public SButton() : base()
         {
             InitializeComponent();
-            // Setting Height raises OnResize, which skips rendering while the caches are still
-            // null. The first set of bitmaps is therefore built explicitly here.
+            // Setting Height raises OnResize; the bitmaps are first built once the control has a
+            // width as well.
             Height = 22;
             CacheRender();
         }
@@ -99,14 +99,11 @@ namespace CustomControls
         protected override void OnResize(System.EventArgs e)
         {
 
-            if (gBlue != null && gIdle != null && gDisabled != null && gPressed != null)
+            // All four caches are built at the same size, so checking one of them tells whether
+            // they match the control.
+            if (gBlue == null || gIdle == null || gDisabled == null || gPressed == null || Size != gIdle.Size)
             {
-                // All four caches are built at the same size, so checking one of them tells
-                // whether they match the control.
-                if (Size != gIdle.Size)
-                {
-                    CacheRender();
-                }
+                CacheRender();
             }
             base.OnResize(e);
 
@@ -147,7 +144,7 @@ namespace CustomControls
         /// </summary>
         private void CacheRender()
         { 
-         
+            if (Width == 0 || Height == 0) return;
             Bitmap off = new Bitmap(Width, Height);
             Bitmap off1 = new Bitmap(Width, Height);
             Bitmap off2 = new Bitmap(Width, Height);

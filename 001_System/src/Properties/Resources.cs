@@ -4,6 +4,8 @@ namespace CustomControls.Properties
 {
     /// <summary>
     /// The skin images, embedded from Resources/*.png (blank placeholders); each read returns a new Bitmap.
+    /// The centre slices are 240 px wide: libgdiplus copies a rectangle unscaled when only its width
+    /// changes, so a slice as wide as the screen still fills the stretched area.
     /// </summary>
     internal static class Resources
     {
