@@ -448,10 +448,10 @@ namespace System.Windows.Forms
             base.OnMouseDown(e);
             if (this.BaseItems.Count == 0) return;
             prevSelection = selectedIndex;
-            // The clicked row is the first visible index plus the row offset. With Value 4 and
+            // The clicked row is the first painted index plus the row offset. With topIndex 4 and
             // ItemHeight 12, a click at Y=30 selects item 6. SelectedIndexChanged is raised later,
             // in OnMouseUp.
-            selectedIndex = vScroll.Value + (e.Y / this.ItemHeight);
+            selectedIndex = topIndex + (e.Y / this.ItemHeight);
 
             using (Graphics g = this.CreateGraphics())
             {
