@@ -16,7 +16,13 @@ namespace Controls.Tests
             OnMouseDown(e);
             OnMouseUp(e);
         }
-        public void Key(Keys key) { OnKeyDown(new KeyEventArgs(key)); }
+        // A key press as the message loop hands it over: first offered as a dialog key (which
+        // would move the focus), then delivered to the control.
+        public void Key(Keys key)
+        {
+            var m = Message.Create(Handle, 0x100 /* WM_KEYDOWN */, (IntPtr)key, IntPtr.Zero);
+            if (!PreProcessMessage(ref m)) WndProc(ref m);
+        }
         public void PaintTo(Graphics g) { OnPaint(new PaintEventArgs(g, ClientRectangle)); }
     }
 
@@ -124,17 +130,25 @@ namespace Controls.Tests
         [Fact]
         public void ArrowKeysMoveTheListSelection()
         {
-            var lb = NewMenu();
-            lb.SelectedIndex = 0;
-            int raised = 0;
-            lb.SelectedIndexChanged += (s, e) => raised++;
+            using (var form = new Form())
+            {
+                var lb = NewMenu();
+                form.Controls.Add(lb);
+                form.Controls.Add(new TextBox());
+                form.Show();
+                lb.Focus();
+                lb.SelectedIndex = 0;
+                int raised = 0;
+                lb.SelectedIndexChanged += (s, e) => raised++;
 
-            lb.Key(Keys.Down);
-            lb.Key(Keys.Down);
-            Assert.Equal(2, lb.SelectedIndex);
-            lb.Key(Keys.Up);
-            Assert.Equal(1, lb.SelectedIndex);
-            Assert.Equal(3, raised);
+                lb.Key(Keys.Down);
+                lb.Key(Keys.Down);
+                Assert.Equal(2, lb.SelectedIndex);
+                lb.Key(Keys.Up);
+                Assert.Equal(1, lb.SelectedIndex);
+                Assert.Equal(3, raised);
+                Assert.True(lb.Focused);
+            }
         }
 
         [Fact]

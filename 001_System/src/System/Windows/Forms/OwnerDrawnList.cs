@@ -483,6 +483,14 @@ namespace System.Windows.Forms
 
         }
 
+        /// <summary>
+        /// Up and Down reach OnKeyDown (and a form's key preview) instead of moving the focus.
+        /// </summary>
+        protected override bool IsInputKey(Keys keyData)
+        {
+            return keyData == Keys.Up || keyData == Keys.Down || base.IsInputKey(keyData);
+        }
+
         protected override void OnKeyDown(KeyEventArgs e)
         {
             switch (e.KeyCode)
