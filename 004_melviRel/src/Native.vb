@@ -22,7 +22,7 @@ Public Class DllNames
 End Class
 
 Public Class Sound
-    <DllImport("coredll.dll", EntryPoint:="PlaySoundW")> _
+    <DllImport("coredll.dll", EntryPoint:="PlaySoundW", CharSet:=CharSet.Unicode)> _
     Private Shared Function PlaySoundW(ByVal lpszName As String, _
     ByVal hModule As Integer, ByVal dwFlags As Integer) As Integer
     End Function
@@ -144,7 +144,7 @@ Public Class NativeMethods
     End Function
 
 
-    <DllImport(Native.DllNames.KERNEL32, EntryPoint:="CreateMutex", SetLastError:=True)> _
+    <DllImport(Native.DllNames.KERNEL32, EntryPoint:="CreateMutex", SetLastError:=True, CharSet:=CharSet.Unicode)> _
     Public Shared Function CreateMutex(ByVal lpMutexAttributes As IntPtr, ByVal InitialOwner As Boolean, ByVal MutexName As String) As IntPtr
     End Function
 
@@ -227,37 +227,37 @@ Public NotInheritable Class RegistryKey
 
     ' PInvoke Methods
     <DllImport(Native.DllNames.ADVAPI32, EntryPoint:="RegOpenKeyEx", _
-      SetLastError:=True)> _
+      SetLastError:=True, CharSet:=CharSet.Unicode)> _
     Private Shared Function RegOpenKeyEx(ByVal hKey As Integer, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As Integer) As Integer
     End Function
 
     <DllImport(Native.DllNames.ADVAPI32, EntryPoint:="RegCreateKeyEx", _
-              SetLastError:=True)> _
+              SetLastError:=True, CharSet:=CharSet.Unicode)> _
    Private Shared Function RegCreateKeyEx(ByVal hKey As Integer, ByVal lpSubKey As String, ByVal lpReserved As Integer, ByVal lpClass As String, ByVal dwOptions As RegOptions, ByVal samDesired As Integer, ByVal lpSecurityAttributes As IntPtr, ByRef phkResult As Integer, ByRef lpdwDisposition As KeyDisposition) As Integer
     End Function
 
     <DllImport(Native.DllNames.ADVAPI32, EntryPoint:="RegEnumKeyEx", _
-        SetLastError:=True)> _
+        SetLastError:=True, CharSet:=CharSet.Unicode)> _
     Private Shared Function RegEnumKeyEx(ByVal hKey As Integer, ByVal iIndex As Integer, ByVal sKeyName() As Char, ByRef iKeyNameLen As Integer, ByVal iReservedZero As Integer, ByVal sClassName() As Byte, ByVal iClassNameLenZero As Integer, ByVal iFiletimeZero As Integer) As Integer
     End Function
 
     <DllImport(Native.DllNames.ADVAPI32, EntryPoint:="RegEnumValue", _
-        SetLastError:=True)> _
+        SetLastError:=True, CharSet:=CharSet.Unicode)> _
     Private Shared Function RegEnumValue(ByVal hKey As Integer, ByVal iIndex As Integer, ByVal sValueName() As Char, ByRef iValueNameLen As Integer, ByVal iReservedZero As Integer, ByVal iTypeZero As Integer, ByVal byData() As Byte, ByVal iDataLenZero As Integer) As Integer
     End Function
 
     <DllImport(Native.DllNames.ADVAPI32, EntryPoint:="RegQueryInfoKey", _
-      SetLastError:=True)> _
+      SetLastError:=True, CharSet:=CharSet.Unicode)> _
     Private Shared Function RegQueryInfoKey(ByVal hKey As Integer, ByVal lpClass() As Char, ByRef lpcbClass As Integer, ByVal reservedZero As Integer, ByRef cSubkey As Integer, ByRef iMaxSubkeyLen As Integer, ByRef lpcbMaxSubkeyClassLen As Integer, ByRef cValueNames As Integer, ByRef iMaxValueNameLen As Integer, ByRef iMaxValueLen As Integer, ByVal securityDescriptorZero As Integer, ByVal lastWriteTimeZero As Integer) As Integer
     End Function
 
     <DllImport(Native.DllNames.ADVAPI32, EntryPoint:="RegQueryValueEx", _
-      SetLastError:=True)> _
+      SetLastError:=True, CharSet:=CharSet.Unicode)> _
     Private Shared Function RegQueryValueEx(ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As RegistryValueKind, ByVal lpData() As Byte, ByRef lpcbData As Integer) As Integer
     End Function
 
     <DllImport(Native.DllNames.ADVAPI32, EntryPoint:="RegSetValueExW", _
-      SetLastError:=True)> _
+      SetLastError:=True, CharSet:=CharSet.Unicode)> _
     Private Shared Function RegSetValueEx(ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByVal lpType As RegistryValueKind, ByVal lpData() As Byte, ByVal lpcbData As Integer) As Integer
     End Function
 
@@ -267,12 +267,12 @@ Public NotInheritable Class RegistryKey
     End Function
 
     <DllImport(Native.DllNames.ADVAPI32, EntryPoint:="RegDeleteKey", _
-        SetLastError:=True)> _
+        SetLastError:=True, CharSet:=CharSet.Unicode)> _
     Private Shared Function RegDeleteKey(ByVal hKey As Integer, ByVal keyName As String) As Integer
     End Function
 
     <DllImport(Native.DllNames.ADVAPI32, EntryPoint:="RegDeleteValue", _
-        SetLastError:=True)> _
+        SetLastError:=True, CharSet:=CharSet.Unicode)> _
     Private Shared Function RegDeleteValue(ByVal hKey As Integer, ByVal valueName As String) As Integer
     End Function
 

@@ -7,7 +7,7 @@ Public Class Registry
 
     Public Class WinApi
         Public Declare Function RegOpenKeyEx Lib "coredll.dll" _
-            (ByVal hKey As Int32, ByVal lpSubKey As String, _
+            (ByVal hKey As Int32, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPWStr)> ByVal lpSubKey As String, _
             ByVal ulOptions As Int32, ByVal samDesired As Int32, _
             ByRef phkResult As Int32) As Int32
 
@@ -15,7 +15,7 @@ Public Class Registry
             (ByVal hKey As Int32) As Int32
 
         Public Declare Function RegQueryValueEx Lib "coredll.dll" _
-            (ByVal hKey As Int32, ByVal lpValueName As String, _
+            (ByVal hKey As Int32, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPWStr)> ByVal lpValueName As String, _
             ByVal lpReserved As Int32, ByRef lpType As Int32, _
             ByVal lpData() As Byte, ByRef lpcbData As Int32) As Int32
     End Class

@@ -83,7 +83,7 @@ Public Class SystemUtil
         ByRef lpBytesReturned As Integer) As Boolean
 
 
-    <DllImport("coredll.dll")> _
+    <DllImport("coredll.dll", CharSet:=CharSet.Unicode)> _
     Private Shared Function GetDiskFreeSpaceEx(ByVal directoryName As String, ByRef freeBytesAvailable As Long, ByRef totalBytes As Long, ByRef totalFreeBytes As Long) As Boolean
     End Function
 
