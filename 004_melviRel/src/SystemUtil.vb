@@ -926,13 +926,13 @@ Public Class SystemUtil
 
     End Sub
 
-    Public Shared Sub AutoDataGridColumns(ByRef dg As Windows.Forms.DataGrid, ByVal dt As DataTable)
+    Public Shared Sub AutoDataGridColumns(ByRef dg As System.Windows.Forms.DataGrid, ByVal dt As DataTable)
 
         Dim fntHead As New Drawing.Font(Drawing.FontFamily.GenericSansSerif, 8, Drawing.FontStyle.Bold)
         Dim dgt As System.Windows.Forms.DataGridTableStyle
         Dim gr As Drawing.Graphics
         Dim boolTypeName As String
-        Dim dc As Windows.Forms.DataGridTextBoxColumn
+        Dim dc As System.Windows.Forms.DataGridTextBoxColumn
         Dim c As System.Data.DataColumn
 
         dgt = New System.Windows.Forms.DataGridTableStyle
@@ -942,7 +942,7 @@ Public Class SystemUtil
             ' The ID check is case-sensitive and covers columns whose names end in "ID". Boolean
             ' columns are also left out.
             If c.ColumnName.EndsWith("ID") = False AndAlso c.DataType.FullName <> boolTypeName Then
-                dc = New Windows.Forms.DataGridTextBoxColumn
+                dc = New System.Windows.Forms.DataGridTextBoxColumn
                 dc.HeaderText = c.ColumnName
                 dc.MappingName = c.ColumnName
                 dc.NullText = ""

@@ -19,7 +19,7 @@ Partial Class frmWorkOrderConfirm
     Friend WithEvents cmdOK As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents menTop As melviRel.TopMenu = New melviRel.TopMenu(New melviRel.TopMenu.Buttons() {melviRel.TopMenu.Buttons.Close})
-    Friend WithEvents pictureBox1 As OpenNETCF.Windows.Forms.PictureBoxEx
+    Friend WithEvents pictureBox1 As PictureBoxEx
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.Label3 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label

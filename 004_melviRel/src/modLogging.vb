@@ -292,6 +292,8 @@ Public Module modLogging
             End Set
         End Property
 
+        Public Property ConfigurationMessages() As ICollection Implements log4net.Repository.ILoggerRepository.ConfigurationMessages
+
         Public Function Exists(ByVal name As String) As log4net.Core.ILogger Implements log4net.Repository.ILoggerRepository.Exists
             Dim value As log4net.Core.ILogger = Nothing
             Return value
