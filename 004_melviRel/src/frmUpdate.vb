@@ -154,9 +154,9 @@ Public Class frmUpdate
             usedSpace = (m_resp.ContentLength * 2)
         End Try
         If usedSpace > m_resp.ContentLength Then
-            m_fs = New System.IO.FileStream(strFilePath & "_TEMP", IO.FileMode.Create)
+            m_fs = New System.IO.FileStream(strFilePath & "_TEMP", System.IO.FileMode.Create)
         Else
-            m_fs = New System.IO.FileStream(strFilePath, IO.FileMode.Create)
+            m_fs = New System.IO.FileStream(strFilePath, System.IO.FileMode.Create)
         End If
 
         m_resp.GetResponseStream().BeginRead(dataBuffer, 0, DataBlockSize, AddressOf OnDataRead, Me)

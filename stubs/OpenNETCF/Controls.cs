@@ -1,6 +1,7 @@
 // Stands in for OpenNETCF.Windows.Forms and OpenNETCF.Diagnostics (Smart Device Framework):
 // the types the program names (ListBox2 and its ListItem, GroupBox, Stopwatch).
 using System.Collections.Generic;
+using System.Drawing;
 using System.Windows.Forms;
 
 namespace OpenNETCF.Windows.Forms
@@ -8,6 +9,7 @@ namespace OpenNETCF.Windows.Forms
     public class ListItem
     {
         public string Text { get; set; }
+        public Color ForeColor { get; set; }
     }
 
     public class ListBox2 : Control
