@@ -207,7 +207,7 @@ static Values load(const char *dir) {
         else if (type && !strcmp(type, "qword")) { int64_t i = strtoll(body, NULL, 10); v.type = 11; v.data = malloc(8); memcpy(v.data, &i, 8); v.len = 8; }
         else if (type && !strcmp(type, "bytearray")) { v.type = 3; v.data = malloc(strlen(body) + 1); v.len = unb64(body, v.data); }
         else if (type && !strcmp(type, "string-array")) {
-            int cap = 2, len = 0; WCHAR *w = malloc(cap * 2);
+            int len = 0; WCHAR *w = malloc(4);
             for (char *s = strstr(body, "<string"); s; s = strstr(s + 1, "<string")) {
                 char *sg = strchr(s, '>'), *item;
                 if (!sg) break;
@@ -217,7 +217,7 @@ static Values load(const char *dir) {
                 w = realloc(w, (len + n + 2) * 2); u2w(item, w + len); len += n; w[len++] = 0;
                 free(item);
             }
-            w[len++] = 0; (void)cap;
+            w[len++] = 0;
             v.type = 7; v.data = (unsigned char *)w; v.len = len * 2;
         } else { xml_unescape(body); v.type = (type && !strcmp(type, "expand")) ? 2 : 1; set_text(&v, body); }
         free(type); free(body);
