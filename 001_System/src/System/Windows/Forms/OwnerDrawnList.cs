@@ -448,10 +448,10 @@ namespace System.Windows.Forms
             base.OnMouseDown(e);
             if (this.BaseItems.Count == 0) return;
             prevSelection = selectedIndex;
-            // The clicked row is the first visible index plus the row offset. With Value 4 and
+            // The clicked row is the first painted index plus the row offset. With topIndex 4 and
             // ItemHeight 12, a click at Y=30 selects item 6. SelectedIndexChanged is raised later,
             // in OnMouseUp.
-            selectedIndex = vScroll.Value + (e.Y / this.ItemHeight);
+            selectedIndex = topIndex + (e.Y / this.ItemHeight);
 
             using (Graphics g = this.CreateGraphics())
             {
@@ -481,6 +481,14 @@ namespace System.Windows.Forms
                 this.OnSelectedIndexChanged(EventArgs.Empty);
             }
 
+        }
+
+        /// <summary>
+        /// Up and Down reach OnKeyDown (and a form's key preview) instead of moving the focus.
+        /// </summary>
+        protected override bool IsInputKey(Keys keyData)
+        {
+            return keyData == Keys.Up || keyData == Keys.Down || base.IsInputKey(keyData);
         }
 
         protected override void OnKeyDown(KeyEventArgs e)
