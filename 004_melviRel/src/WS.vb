@@ -313,9 +313,7 @@ Public Class WS
     Private Shared Function InternalSetup(ByVal oWS As SoapCookieHttpClientProtocol) As System.Web.Services.Protocols.SoapHttpClientProtocol
         oWS.UserAgent = SetupAgent(oWS.UserAgent)
 
-        If GetHost() <> "" Then
-            oWS.Url = oWS.Url.ToLower.Replace("//etrack", "//" & GetHost)
-        End If
+        oWS.Url = URLReplace(oWS.Url)
 
         ' Without a user name, credentials and PreAuthenticate are left at their defaults.
         If PerformAuth() Then
@@ -328,19 +326,15 @@ Public Class WS
 
     Public Shared Function URLReplace(ByVal strUrl As String) As String
         If GetHost() <> "" Then
-            ' Substitutes strHost, not the value GetHost returns.
-            URLReplace = strUrl.ToLower.Replace("//etrack", "//" & strHost)
+            ' Every service URL names the host (and port) that GetHost returns, whatever host it was written with.
+            URLReplace = System.Text.RegularExpressions.Regex.Replace(strUrl, "^\w+://[^/]+", "http://" & GetHost())
         Else
             URLReplace = strUrl
         End If
     End Function
 
     Public Shared Function URLReplaceUri(ByVal strUrl As String) As System.Uri
-        If GetHost() <> "" Then
-            Return New System.Uri(strUrl.ToLower.Replace("//etrack", "//" & strHost))
-        Else
-            Return New System.Uri(strUrl)
-        End If
+        Return New System.Uri(URLReplace(strUrl))
     End Function
 
     ''' <summary>

@@ -19,9 +19,9 @@ Namespace LOCAL_Printing
         
         Public Sub New()
             MyBase.New()
-            ' This default points at the local machine, so callers must set Url before calling to
-            ' reach a real print server.
-            Me.Url = "http://localhost/Printing/Printing.asmx"
+            ' This default points at the host of the host setting (WS.GetHost); callers set Url before
+            ' calling to reach another print server.
+            Me.Url = WS.URLReplace("http://localhost/Printing/Printing.asmx")
         End Sub
         
         ''' <summary>

@@ -26,7 +26,7 @@ Namespace Ship_FedEx
             MyBase.New
             ' To use a different endpoint, a caller must overwrite Url after New and before
             ' calling. Invoke and BeginInvoke read Url at call time, not at construction.
-            Me.Url = "https://ws.fedex.com:443/web-services"
+            Me.Url = WS.URLReplace("https://ws.fedex.com:443/web-services")
         End Sub
         
         ''' <summary>

@@ -23,9 +23,9 @@ Namespace WELMETEC_Diagnostics
         
         Public Sub New()
             MyBase.New
-            ' Default endpoint only; callers can assign Url after construction to reach another
-            ' server.
-            Me.Url = "http://203.0.113.10/WelmetecDiagnostics/Error.asmx"
+            ' Default endpoint, on the host of the host setting (WS.GetHost); callers can assign Url
+            ' after construction to reach another server.
+            Me.Url = WS.URLReplace("http://203.0.113.10/WelmetecDiagnostics/Error.asmx")
         End Sub
         
         ''' <summary>

@@ -9,7 +9,7 @@ Namespace WELMETEC_Support
      System.Diagnostics.DebuggerStepThroughAttribute(), _
      System.ComponentModel.DesignerCategoryAttribute("code")>  _
     Partial Public Class support
-        Inherits SoapCookieHttpClientProtocol
+        Inherits WS.SoapCookieHttpClientProtocol
         
         ''' <summary>
         ''' Every service operation has a synchronous method plus a Begin/End pair. All three use

@@ -1,0 +1,7 @@
+' Stand-in for the AssetTracking web service (proxy: 004_melviRel/src/WELMETEC_AssetTracking). How to add a web method: see support.vb.
+<ServicePath("/WELMETEC_eTrack_ws/AssetTracking.asmx")>
+<WebService(Namespace:="http://tempuri.org/WELMETEC_eTrack_ws/AssetTracking")>
+Public Class AssetTracking
+    Inherits WebService
+
+End Class
