@@ -79,7 +79,7 @@ Public Class WelmetecDiagnostics
                             If TypeOf app Is log4net.Appender.FileAppender Then
                                 Dim fa As log4net.Appender.FileAppender = DirectCast(app, log4net.Appender.FileAppender)
 
-                                Dim LogStr As New FileStream(sFile, System.IO.FileMode.Open, FileAccess.Read)
+                                Dim LogStr As New FileStream(fa.File, System.IO.FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                                 Dim br As BinaryReader = New BinaryReader(LogStr)
                                 imgBuffer = br.ReadBytes(CInt(LogStr.Length))
                                 br.Close()

@@ -28,6 +28,7 @@ Public Class frmSetupHost
 		ReadSettings(sHost, sUser)
 		Me.txtPassword.Text = WS.GetPassword
 		Me.txtUsername.Text = WS.GetUsername
+		Me.txtHost.Text = WS.GetHost
 		Me.BringToFront()
 		Me.txtUsername.Focus()
 		SetUntested()
@@ -55,7 +56,7 @@ Public Class frmSetupHost
 				File.Delete(filename)
 			End If
 			Dim writer As StreamWriter = File.CreateText(filename)
-			writer.WriteLine("host=ws.fabrikam.example")
+			writer.WriteLine("hostoverride=" & Me.txtHost.Text)
 			writer.WriteLine("password=" & Me.txtPassword.Text)
 			writer.WriteLine("username=" & Me.txtUsername.Text)
 			writer.Close()
@@ -65,8 +66,8 @@ Public Class frmSetupHost
 
 			For Each sval As String In key.GetValueNames
 				Select Case sval.ToLower.Trim
-				Case "host"
-					key.DeleteValue("host")
+				Case "host", "hostoverride"
+					key.DeleteValue(sval)
 				Case "username"
 					key.DeleteValue("username")
 				Case "password"
@@ -88,6 +89,9 @@ Public Class frmSetupHost
 						Select Case values(0).ToLower.Trim
 						Case "host"
 							rkey.SetValue("host", values(1).ToLower.Trim)
+						Case "hostoverride"
+							WS.strHostOverride = values(1).ToLower.Trim
+							rkey.SetValue("hostoverride", values(1).Trim)
 						Case "username"
 							rkey.SetValue("username", values(1).Trim)
 						Case "password"
@@ -106,7 +110,7 @@ Public Class frmSetupHost
 			Close()
 		End If
 	End Sub
-	Private Sub txtHost_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub txtHost_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHost.KeyPress
 		If e.KeyChar = ChrW(Keys.Enter) Then
 			Me.txtUsername.Focus()
 			txtUsername.SelectAll()
@@ -128,7 +132,7 @@ Public Class frmSetupHost
 	Private Sub txtPassword_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPassword.TextChanged
 		SetUntested()
 	End Sub
-	Private Sub txtHost_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub txtHost_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHost.TextChanged
 		SetUntested()
 	End Sub
 	Private Sub txtUsername_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUsername.TextChanged
@@ -160,7 +164,7 @@ Public Class frmSetupHost
 		End If
 		Dim supportservice As New WELMETEC_Support.support
 		supportservice.UserAgent = WS.SetupAgent(supportservice.UserAgent)
-		supportservice.Url = supportservice.Url.ToLower.Replace("//etrack", "//ws.fabrikam.example")
+		supportservice.Url = "http://" & Me.txtHost.Text.Trim & New Uri(supportservice.Url).PathAndQuery
 		supportservice.PreAuthenticate = True
 		supportservice.Credentials = New System.Net.NetworkCredential(Me.txtUsername.Text, Me.txtPassword.Text)
 		Try
