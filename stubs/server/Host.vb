@@ -84,7 +84,7 @@ Public Class Host
             End If
             Dim wr As New Worker(file, rq)
             HttpRuntime.ProcessRequest(wr)
-            wr.Done.WaitOne()
+            If Not wr.Done.WaitOne(TimeSpan.FromMinutes(2)) Then Return Text(504, "No answer from " & file)
             Return wr.Reply
         End SyncLock
     End Function
