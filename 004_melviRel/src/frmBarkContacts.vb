@@ -20,7 +20,7 @@ Public Class frmBarkContacts
             If BarkContactList.Items.ContainsKey(contactJid) Then
                 Dim theContact As BarkContact = BarkContactList.Items(contactJid)
                 If theContact.Index.HasValue Then
-                    Dim theListItem As BarkListItem = CType(Me.contactListView.Items(theContact.Index), BarkListItem)
+                    Dim theListItem As BarkListItem = CType(Me.contactListView.Items(theContact.Index.Value), BarkListItem)
                     If online = True Then
                         theListItem.ImageIndex = 0
                     Else
