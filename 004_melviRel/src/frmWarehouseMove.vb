@@ -372,6 +372,15 @@ Public Class frmWarehouseMove
     End Sub
 #End Region
 
+    Private Sub btnNewBin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewBin.Click
+        Dim NewCreateChild As New frmCreateChildBin
+        NewCreateChild.ShowDialog()
+        If sNewChildBinName.Length > 0 Then
+            txtWHSLocation.Text = sNewChildBinName
+            sNewChildBinName = ""
+        End If
+    End Sub
+
     Private Sub txtWHSLocation_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtWHSLocation.TextChanged
         ' Every edit is copied to Persistent_BinMove_ToBinName. Load reads it back when
         ' BIN_MOVE_KEEP_TO_BIN is on, so the target bin carries over to the next time this screen

@@ -67,6 +67,52 @@ Public Class support
         Return d
     End Function
 
+    ' --- Asset Move, Item Move, Lot Move, Child Bin Move, Mass Bin Move ---
+    ''' <summary>The bins holding assets of the same part as the serial (WHName, QTY); an unknown serial is refused.</summary>
+    <WebMethod()>
+    Public Function GetPartLocationsBySerialNumber(ByVal serialNumber As String) As DataSet
+        Return AssetPartLocations(serialNumber, -1)
+    End Function
+
+    <WebMethod()>
+    Public Function GetPartLocationsBySerialNumberAndLocation(ByVal serialNumber As String, ByVal LocationID As Integer) As DataSet
+        Return AssetPartLocations(serialNumber, LocationID)
+    End Function
+
+    ''' <summary>The bins holding stock of a part (WHName, QTY over all its lots), most first.</summary>
+    <WebMethod()>
+    Public Function GetPartLocationsByPartNumber(ByVal partNumber As String) As DataSet
+        Return PartLocations(partNumber, -1)
+    End Function
+
+    <WebMethod()>
+    Public Function GetPartLocationsByPartNumberAndLocationID(ByVal partNumber As String, ByVal LocationID As Integer) As DataSet
+        Return PartLocations(partNumber, LocationID)
+    End Function
+
+    Private Function AssetPartLocations(ByVal serial As String, ByVal locationID As Integer) As DataSet
+        Dim a As DataRow = FindOne("Assets", "SerialNumber", serial)
+        If a Is Nothing Then Throw Refuse("Serial number " & serial & " not found.")
+        Return BinQuantities(Find("Assets", "PartID", a("PartID")).Where(Function(x) Not IsDBNull(x("WarehouseLocationID"))).Select(Function(x) New KeyValuePair(Of Integer, Decimal)(CInt(x("WarehouseLocationID")), 1D)), locationID)
+    End Function
+
+    Private Function PartLocations(ByVal partName As String, ByVal locationID As Integer) As DataSet
+        Dim p As DataRow = FindOne("Parts", "PartName", partName)
+        If p Is Nothing Then Return BinQuantities(New KeyValuePair(Of Integer, Decimal)() {}, locationID)
+        Return BinQuantities(Find("Stock", "PartID", p("PartID")).Select(Function(s) New KeyValuePair(Of Integer, Decimal)(CInt(s("WarehouseLocationID")), CDec(s("QTY")))), locationID)
+    End Function
+
+    ''' <summary>One row (WHName, QTY) per bin of the quantities given, within the location when one is given.</summary>
+    Private Function BinQuantities(ByVal held As IEnumerable(Of KeyValuePair(Of Integer, Decimal)), ByVal locationID As Integer) As DataSet
+        Dim t As New DataTable("PartLocations")
+        t.Columns.Add("WHName")
+        t.Columns.Add("QTY", GetType(Decimal))
+        For Each g In held.GroupBy(Function(x) x.Key).Select(Function(x) New With {.Bin = FindOne("Bins", "WarehouseLocationID", x.Key), .Qty = x.Sum(Function(y) y.Value)}).OrderByDescending(Function(x) x.Qty)
+            If g.Qty > 0 AndAlso (locationID < 0 OrElse g.Bin("LocationID").Equals(locationID)) Then t.Rows.Add(g.Bin("WHName"), g.Qty)
+        Next
+        Return DataSetOf(t)
+    End Function
+
 End Class
 
 Public Class ExtraClientInfo

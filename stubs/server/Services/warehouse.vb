@@ -4,4 +4,268 @@
 Public Class warehouse
     Inherits WebService
 
+    ' --- Asset Move, Item Move, Lot Move, Child Bin Move, Mass Bin Move ---
+    <WebMethod()>
+    Public Function WarehouseLocationExists(ByVal strWarehouseLocation As String) As Boolean
+        Return FindOne("Bins", "WHName", strWarehouseLocation) IsNot Nothing
+    End Function
+
+    <WebMethod()>
+    Public Function WarehouseLocationInLocationExists(ByVal strWarehouseLocation As String, ByVal LocationID As Integer) As Boolean
+        Return FindOne("Bins", "WHName", strWarehouseLocation, "LocationID", LocationID) IsNot Nothing
+    End Function
+
+    ''' <summary>The bin names of a location, sorted as the device searches them.</summary>
+    <WebMethod()>
+    Public Function WarehouseByLocationArray(ByVal locationID As String) As String()
+        Dim names As String() = Find("Bins", "LocationID", CInt(locationID)).Select(Function(b) CStr(b("WHName"))).ToArray()
+        Array.Sort(names)
+        Return names
+    End Function
+
+    ''' <summary>Changes whenever a bin of the location is added, renamed or removed.</summary>
+    <WebMethod()>
+    Public Function WarehouseByLocationArrayHashcode(ByVal locationID As String) As Long
+        Dim h As Long = 17
+        For Each c As Char In String.Join(vbLf, WarehouseByLocationArray(locationID))
+            h = (h * 31 + AscW(c)) Mod 1000000007L
+        Next
+        Return h
+    End Function
+
+    ''' <summary>The bin of an asset: no row for an unknown serial, a null WHName for one out of the warehouse.</summary>
+    <WebMethod()>
+    Public Function CurrentWHLocation(ByVal strSerialNumber As String) As DataSet
+        Dim t As New DataTable("CurrentWHLocation")
+        t.Columns.Add("WHName")
+        Dim a As DataRow = FindOne("Assets", "SerialNumber", strSerialNumber)
+        If a IsNot Nothing Then
+            Dim b As DataRow = If(IsDBNull(a("WarehouseLocationID")), Nothing, FindOne("Bins", "WarehouseLocationID", a("WarehouseLocationID")))
+            t.Rows.Add(If(b Is Nothing, DBNull.Value, b("WHName")))
+        End If
+        Return DataSetOf(t)
+    End Function
+
+    ''' <summary>Puts an asset into a bin; an empty bin takes it out of the warehouse. "" on success, else the reason.</summary>
+    <WebMethod()>
+    Public Function WarehouseMove_AssetSN(ByVal sAssetSN As String, ByVal strWarehouseLocation As String) As String
+        Return MoveAsset(sAssetSN, strWarehouseLocation, -1)
+    End Function
+
+    <WebMethod()>
+    Public Function WarehouseMove_AssetSN2ToLocation(ByVal sAssetSN As String, ByVal strWarehouseLocation As String, ByVal ClientLocationID As Double, ByVal notes As String) As String
+        Return MoveAsset(sAssetSN, strWarehouseLocation, CInt(ClientLocationID))
+    End Function
+
+    ''' <summary>Moves a quantity of a part (not lot or serial controlled) between bins; a refusal is a fault.</summary>
+    <WebMethod()>
+    Public Function MovePartQTY(ByVal strPartName As String, ByVal strFROM As String, ByVal strTO As String, ByVal dblQTY As String) As Boolean
+        Return MovePart(strPartName, strFROM, strTO, dblQTY, -1)
+    End Function
+
+    <WebMethod()>
+    Public Function MovePartQTY2AtLocation(ByVal strPartName As String, ByVal strFROM As String, ByVal strTO As String, ByVal ClientLocationID As Double, ByVal dblQTY As String, ByVal notes As String) As Boolean
+        Return MovePart(strPartName, strFROM, strTO, dblQTY, CInt(ClientLocationID))
+    End Function
+
+    <WebMethod()>
+    Public Function MoveLot2(ByVal PartName As String, ByVal BinFrom As String, ByVal BinTo As String, ByVal LotNumber As String, ByVal QTY As Double, ByVal info As LotMoveInformation) As LotMoveResult
+        Return MoveLotQty(PartName, BinFrom, BinTo, LotNumber, QTY, -1)
+    End Function
+
+    <WebMethod()>
+    Public Function MoveLot2AtLocation(ByVal PartName As String, ByVal BinFrom As String, ByVal BinTo As String, ByVal ClientLocationID As Double, ByVal LotNumber As String, ByVal QTY As Double, ByVal info As LotMoveInformation) As LotMoveResult
+        Return MoveLotQty(PartName, BinFrom, BinTo, LotNumber, QTY, CInt(ClientLocationID))
+    End Function
+
+    ''' <summary>What a scanned lot holds, when it lies in exactly one bin.</summary>
+    <WebMethod()>
+    Public Function LotSerializedModeGetInformation(ByVal LotNumber As String) As LotSerializedInformation
+        Dim r As New LotSerializedInformation()
+        Dim lots As List(Of DataRow) = Find("Lots", "LotNumber", LotNumber)
+        Dim held As List(Of DataRow) = Data.Tables("Stock").Rows.Cast(Of DataRow)().Where(Function(s) lots.Any(Function(l) l("LotID").Equals(s("LotID"))) AndAlso CDec(s("QTY")) > 0).ToList()
+        If lots.Count = 0 Then
+            r.result = ResultType.NotFound : r.resultMessage = "Lot " & LotNumber & " not found."
+        ElseIf held.Count = 0 Then
+            r.result = ResultType.NoInventoryLeft : r.resultMessage = "Lot " & LotNumber & " has no inventory left."
+        ElseIf held.Count > 1 Then
+            r.result = ResultType.MultipleResults : r.resultMessage = "Lot " & LotNumber & " is in " & held.Count & " places."
+        Else
+            r.result = ResultType.Success
+            r.PartName = CStr(FindOne("Parts", "PartID", held(0)("PartID"))("PartName"))
+            r.Qty = CDbl(held(0)("QTY"))
+            r.WHName = CStr(FindOne("Bins", "WarehouseLocationID", held(0)("WarehouseLocationID"))("WHName"))
+        End If
+        Return r
+    End Function
+
+    ''' <summary>The name of a child bin's parent; "-1" for a bin without parent or an unknown bin.</summary>
+    <WebMethod()>
+    Public Function GetChildWarehouseLocationParentBin(ByVal ChildBinName As String) As String
+        Return ParentBinName(FindOne("Bins", "WHName", ChildBinName))
+    End Function
+
+    <WebMethod()>
+    Public Function GetChildWarehouseLocationParentBinAtLocation(ByVal ChildBinName As String, ByVal LocationID As Integer) As String
+        Return ParentBinName(FindOne("Bins", "WHName", ChildBinName, "LocationID", LocationID))
+    End Function
+
+    ''' <summary>Hangs a child bin, with what it holds, under another parent bin.</summary>
+    <WebMethod()>
+    Public Function MoveChildWarehouseLocation(ByVal ChildWarehouseLocationName As String, ByVal NewParentWarehouseLocationName As String) As DataSet
+        Return MoveChildBin(ChildWarehouseLocationName, NewParentWarehouseLocationName, -1)
+    End Function
+
+    <WebMethod()>
+    Public Function MoveChildWarehouseLocationAtLocation(ByVal ChildWarehouseLocationName As String, ByVal NewParentWarehouseLocationName As String, ByVal LocationID As Integer) As DataSet
+        Return MoveChildBin(ChildWarehouseLocationName, NewParentWarehouseLocationName, LocationID)
+    End Function
+
+    ''' <summary>A new child bin named prefix + name under a parent bin.</summary>
+    <WebMethod()>
+    Public Function CreateChildWarehouseLocation(ByVal ChildWarehouseLocationName As String, ByVal ChildWarehouseLocationNamePrefix As String, ByVal ParentWarehouseLocationName As String) As DataSet
+        Dim name As String = (ChildWarehouseLocationNamePrefix & ChildWarehouseLocationName).Trim()
+        If name = "" Then Throw Refuse("The child bin needs a name.")
+        If FindOne("Bins", "WHName", name) IsNot Nothing Then Throw Refuse("Bin " & name & " already exists.")
+        Return NewChildBin(name, ParentWarehouseLocationName)
+    End Function
+
+    ''' <summary>A new child bin named after its parent: parent-PLT1, -PLT2, ...</summary>
+    <WebMethod()>
+    Public Function CreateWarehousePallet(ByVal ParentWarehouseLocationName As String) As DataSet
+        Dim n As Integer = 1
+        Do While FindOne("Bins", "WHName", ParentWarehouseLocationName & "-PLT" & n) IsNot Nothing
+            n += 1
+        Loop
+        Return NewChildBin(ParentWarehouseLocationName & "-PLT" & n, ParentWarehouseLocationName)
+    End Function
+
+    Private Function MoveAsset(ByVal serial As String, ByVal binName As String, ByVal locationID As Integer) As String
+        Dim a As DataRow = FindOne("Assets", "SerialNumber", serial)
+        If a Is Nothing Then Return "Serial number " & serial & " not found."
+        If String.IsNullOrEmpty(binName) Then
+            a("WarehouseLocationID") = DBNull.Value
+            Return ""
+        End If
+        Dim b As DataRow = StockBin(binName, locationID)
+        If b Is Nothing Then Return "Bin " & binName & " not found" & InLocation(locationID) & "."
+        a("WarehouseLocationID") = b("WarehouseLocationID")
+        Return ""
+    End Function
+
+    Private Function MovePart(ByVal partName As String, ByVal fromBin As String, ByVal toBin As String, ByVal qtyText As String, ByVal locationID As Integer) As Boolean
+        Dim p As DataRow = FindOne("Parts", "PartName", partName)
+        If p Is Nothing Then Throw Refuse("Part " & partName & " not found.")
+        If p("IsLot").Equals(True) Then Throw Refuse("Part " & partName & " is lot controlled: use Lot Move.")
+        If p("IsSerialized").Equals(True) Then Throw Refuse("Part " & partName & " is serialized: use Asset Move.")
+        Dim f As DataRow = StockBin(fromBin, locationID)
+        If f Is Nothing Then Throw Refuse("From bin " & fromBin & " not found" & InLocation(locationID) & ".")
+        Dim t As DataRow = StockBin(toBin, locationID)
+        If t Is Nothing Then Throw Refuse("To bin " & toBin & " not found" & InLocation(locationID) & ".")
+        Dim qty As Decimal
+        If Not Decimal.TryParse(qtyText, Globalization.NumberStyles.Number, Globalization.CultureInfo.InvariantCulture, qty) OrElse qty <= 0 Then Throw Refuse("Quantity " & qtyText & " is not a positive number.")
+        Dim err As String = TakeStock(f, t, p("PartID"), Nothing, qty)
+        If err IsNot Nothing Then Throw Refuse(err)
+        Return True
+    End Function
+
+    Private Function MoveLotQty(ByVal partName As String, ByVal fromBin As String, ByVal toBin As String, ByVal lotNumber As String, ByVal qty As Double, ByVal locationID As Integer) As LotMoveResult
+        Dim r As New LotMoveResult()
+        Dim p As DataRow = FindOne("Parts", "PartName", partName)
+        Dim lot As DataRow = Nothing
+        If p Is Nothing Then
+            r.PartError = "Part " & partName & " not found."
+        ElseIf Not p("IsLot").Equals(True) Then
+            r.PartError = "Part " & partName & " is not lot controlled: use Item Move."
+        Else
+            lot = FindOne("Lots", "PartID", p("PartID"), "LotNumber", lotNumber)
+            If lot Is Nothing Then r.LotError = "Lot " & lotNumber & " of " & partName & " not found."
+        End If
+        Dim f As DataRow = StockBin(fromBin, locationID)
+        If f Is Nothing Then r.BinFromError = "From bin " & fromBin & " not found" & InLocation(locationID) & "."
+        Dim t As DataRow = StockBin(toBin, locationID)
+        If t Is Nothing Then r.BinToError = "To bin " & toBin & " not found" & InLocation(locationID) & "."
+        If qty <= 0 Then r.QTYError = "Quantity must be above 0."
+        If r.PartError Is Nothing AndAlso r.LotError Is Nothing AndAlso r.BinFromError Is Nothing AndAlso r.BinToError Is Nothing AndAlso r.QTYError Is Nothing Then
+            r.QTYError = TakeStock(f, t, p("PartID"), lot("LotID"), CDec(qty))
+            If r.QTYError Is Nothing Then r.Info = "Moved " & qty & " of " & partName & " lot " & lotNumber & " from " & fromBin & " to " & toBin & "."
+        End If
+        Return r
+    End Function
+
+    ''' <summary>A bin by name, within the location when one is given (locationID >= 0).</summary>
+    Private Function StockBin(ByVal name As String, ByVal locationID As Integer) As DataRow
+        If locationID >= 0 Then Return FindOne("Bins", "WHName", name, "LocationID", locationID)
+        Return FindOne("Bins", "WHName", name)
+    End Function
+
+    Private Function InLocation(ByVal locationID As Integer) As String
+        Return If(locationID >= 0, " in location " & locationID, "")
+    End Function
+
+    ''' <summary>Moves qty of a part (and lot) from one bin's stock to another's; the reason when the from bin holds less.</summary>
+    Private Function TakeStock(ByVal fromBin As DataRow, ByVal toBin As DataRow, ByVal partID As Object, ByVal lotID As Object, ByVal qty As Decimal) As String
+        Dim src As DataRow = FindOne("Stock", "WarehouseLocationID", fromBin("WarehouseLocationID"), "PartID", partID, "LotID", lotID)
+        Dim have As Decimal = If(src Is Nothing, 0D, CDec(src("QTY")))
+        If qty > have Then Return "Bin " & CStr(fromBin("WHName")) & " holds " & have & "; cannot move " & qty & "."
+        If fromBin Is toBin Then Return Nothing
+        src("QTY") = have - qty
+        If have = qty Then Data.Tables("Stock").Rows.Remove(src)
+        Dim dst As DataRow = FindOne("Stock", "WarehouseLocationID", toBin("WarehouseLocationID"), "PartID", partID, "LotID", lotID)
+        If dst Is Nothing Then dst = Data.Tables("Stock").Rows.Add(toBin("WarehouseLocationID"), partID, If(lotID, DBNull.Value), 0D)
+        dst("QTY") = CDec(dst("QTY")) + qty
+        Return Nothing
+    End Function
+
+    Private Function ParentBinName(ByVal bin As DataRow) As String
+        If bin Is Nothing OrElse IsDBNull(bin("ParentID")) Then Return "-1"
+        Return CStr(FindOne("Bins", "WarehouseLocationID", bin("ParentID"))("WHName"))
+    End Function
+
+    Private Function MoveChildBin(ByVal childName As String, ByVal parentName As String, ByVal locationID As Integer) As DataSet
+        Dim c As DataRow = StockBin(childName, locationID)
+        If c Is Nothing OrElse IsDBNull(c("ParentID")) Then Throw Refuse("Child bin " & childName & " not found" & InLocation(locationID) & ".")
+        Dim p As DataRow = StockBin(parentName, locationID)
+        If p Is Nothing Then Throw Refuse("Parent bin " & parentName & " not found" & InLocation(locationID) & ".")
+        If Not IsDBNull(p("ParentID")) OrElse p Is c Then Throw Refuse("Bin " & parentName & " cannot hold the child bin " & childName & ".")
+        c("ParentID") = p("WarehouseLocationID")
+        c("LocationID") = p("LocationID")
+        Return BinReply(c)
+    End Function
+
+    Private Function NewChildBin(ByVal name As String, ByVal parentName As String) As DataSet
+        Dim p As DataRow = FindOne("Bins", "WHName", parentName)
+        If p Is Nothing Then Throw Refuse("Parent bin " & parentName & " not found.")
+        If Not IsDBNull(p("ParentID")) Then Throw Refuse("Bin " & parentName & " is a child bin and cannot hold one.")
+        Return BinReply(Data.Tables("Bins").Rows.Add(NextID("Bins", "WarehouseLocationID"), name, p("LocationID"), p("WarehouseLocationID")))
+    End Function
+
+    Private Function BinReply(ByVal bin As DataRow) As DataSet
+        Return DataSetOf(Reply("WarehouseLocation", {bin}, "WarehouseLocationID", "WHName", "LocationID", "ParentID"))
+    End Function
+
+End Class
+
+Public Enum ResultType
+    Success
+    MultipleResults
+    NotFound
+    NoInventoryLeft
+End Enum
+
+Public Class LotMoveInformation
+    Public UserName As String
+    Public Notes As String
+End Class
+
+Public Class LotMoveResult
+    Public PartError, LotError, QTYError, BinFromError, BinToError, OtherError, Info As String
+End Class
+
+Public Class LotSerializedInformation
+    Public result As ResultType
+    Public resultMessage As String
+    Public PartName As String
+    Public Qty As Double
+    Public WHName As String
 End Class
