@@ -5,7 +5,7 @@ Public Class parts
     Inherits WebService
 
     ' --- Asset Move, Item Move, Lot Move, Child Bin Move, Mass Bin Move ---
-    ''' <summary>The id of a part by name, -1 for an unknown part.</summary>
+    ''' <summary>The part's ID, -1 for an unknown name.</summary>
     <WebMethod()>
     Public Function PartID(ByVal partName As String) As Double
         Dim p As DataRow = FindOne("Parts", "PartName", partName)
@@ -15,29 +15,29 @@ Public Class parts
     <WebMethod()>
     Public Function PartName(ByVal partId As Integer) As String
         Dim p As DataRow = FindOne("Parts", "PartID", partId)
-        Return If(p Is Nothing, Nothing, CStr(p("PartName")))
+        If p Is Nothing Then Throw Refuse("Part " & partId & " does not exist.")
+        Return CStr(p("PartName"))
     End Function
 
-    ''' <summary>Up to numb parts (PartID, PartName) whose name begins with the filter, by name.</summary>
+    ''' <summary>The part lookup box's list: up to numb parts whose name begins with the filter.</summary>
     <WebMethod()>
     Public Function SimpleFilteredPartNumberList(ByVal filter As String, ByVal numb As Integer) As DataSet
-        Dim rows = Find("Parts").Where(Function(p) CStr(p("PartName")).StartsWith(If(filter, ""), StringComparison.OrdinalIgnoreCase)).OrderBy(Function(p) CStr(p("PartName"))).Take(Math.Abs(numb))
-        Return DataSetOf(Reply("Parts", rows, "PartID", "PartName"))
+        Dim rows = Find("Parts").Where(Function(p) CStr(p("PartName")).StartsWith(If(filter, "").Trim(), StringComparison.OrdinalIgnoreCase)).OrderBy(Function(p) CStr(p("PartName"))).Take(Math.Abs(numb))
+        Return DataSetOf(Reply("Parts", rows, "PartID", "PartName", "Description"))
     End Function
 
-    ''' <summary>The units of a part (RowNum, UnitOfMeasure, UnitMultiplier) and, in a second table, the unit
-    ''' its DefaultFor names for the action.</summary>
     <WebMethod()>
-    Public Function GetPartUnitOfMeasuresWithDefault(ByVal PartId As Integer, ByVal Action As String, <Xml.Serialization.XmlElement(IsNullable:=True)> ByVal DocumentDetailID As Nullable(Of Integer)) As DataSet
-        Dim units As List(Of DataRow) = Find("PartUoMs", "PartID", PartId)
-        Dim t As New DataTable("Table")
-        t.Columns.Add("RowNum", GetType(Integer))
-        t.Columns.Add("UnitOfMeasure")
-        t.Columns.Add("UnitMultiplier", GetType(Decimal))
-        For Each u As DataRow In units
-            t.Rows.Add(t.Rows.Count + 1, u("UnitOfMeasure"), u("UnitMultiplier"))
+    Public Function GetPartUnitOfMeasuresWithDefault(ByVal PartId As Integer, ByVal Action As String, ByVal DocumentDetailID As Integer?) As DataSet
+        Return Units(PartId, Action)
+    End Function
+
+    Private Function Units(ByVal partID As Integer, ByVal action As String) As DataSet
+        Dim t As DataTable = NewTable("Table", "PartUnitOfMeasureID:int,PartID:int,UnitOfMeasure,UnitMultiplier:decimal,RowNum:int")
+        For Each u As DataRow In Find("UnitsOfMeasure", "PartID", partID)
+            t.Rows.Add(u("PartUnitOfMeasureID"), partID, u("UnitOfMeasure"), u("UnitMultiplier"), t.Rows.Count + 1)
         Next
-        Return DataSetOf(t, Reply("DefaultUoM", units.Where(Function(u) ("," & u("DefaultFor").ToString() & ",").Contains("," & Action & ",")), "UnitOfMeasure"))
+        If action Is Nothing Then Return DataSetOf(t)
+        Return DataSetOf(t, Reply("Table1", Find("UnitsOfMeasure", "PartID", partID, "DefaultAction", action), "UnitOfMeasure"))
     End Function
 
 End Class

@@ -15,15 +15,15 @@ Public Class warehouse
         Return FindOne("Bins", "WHName", strWarehouseLocation, "LocationID", LocationID) IsNot Nothing
     End Function
 
-    ''' <summary>The bin names of a location, sorted as the device searches them.</summary>
+    ''' <summary>The names of a depot's bins, sorted (the device searches them by halves).</summary>
     <WebMethod()>
     Public Function WarehouseByLocationArray(ByVal locationID As String) As String()
-        Dim names As String() = Find("Bins", "LocationID", CInt(locationID)).Select(Function(b) CStr(b("WHName"))).ToArray()
+        Dim names As String() = Find("Bins", "LocationID", If(IsNumeric(locationID), CInt(locationID), -1)).Select(Function(b) CStr(b("WHName"))).ToArray()
         Array.Sort(names)
         Return names
     End Function
 
-    ''' <summary>Changes whenever a bin of the location is added, renamed or removed.</summary>
+    ''' <summary>A number that changes when the depot's bin list does, for the device's cached copy.</summary>
     <WebMethod()>
     Public Function WarehouseByLocationArrayHashcode(ByVal locationID As String) As Long
         Dim h As Long = 17
@@ -121,23 +121,20 @@ Public Class warehouse
         Return MoveChildBin(ChildWarehouseLocationName, NewParentWarehouseLocationName, LocationID)
     End Function
 
-    ''' <summary>A new child bin named prefix + name under a parent bin.</summary>
+    ''' <summary>A new bin inside the parent (same location); no row when the parent is unknown or the name is taken.</summary>
     <WebMethod()>
     Public Function CreateChildWarehouseLocation(ByVal ChildWarehouseLocationName As String, ByVal ChildWarehouseLocationNamePrefix As String, ByVal ParentWarehouseLocationName As String) As DataSet
-        Dim name As String = (ChildWarehouseLocationNamePrefix & ChildWarehouseLocationName).Trim()
-        If name = "" Then Throw Refuse("The child bin needs a name.")
-        If FindOne("Bins", "WHName", name) IsNot Nothing Then Throw Refuse("Bin " & name & " already exists.")
-        Return NewChildBin(name, ParentWarehouseLocationName)
+        Return ChildBin(ChildWarehouseLocationNamePrefix & ChildWarehouseLocationName, ParentWarehouseLocationName)
     End Function
 
-    ''' <summary>A new child bin named after its parent: parent-PLT1, -PLT2, ...</summary>
+    ''' <summary>A new pallet bin in the parent, named after it: parent-P1, parent-P2, ...</summary>
     <WebMethod()>
     Public Function CreateWarehousePallet(ByVal ParentWarehouseLocationName As String) As DataSet
         Dim n As Integer = 1
-        Do While FindOne("Bins", "WHName", ParentWarehouseLocationName & "-PLT" & n) IsNot Nothing
+        Do While FindOne("Bins", "WHName", ParentWarehouseLocationName & "-P" & n) IsNot Nothing
             n += 1
         Loop
-        Return NewChildBin(ParentWarehouseLocationName & "-PLT" & n, ParentWarehouseLocationName)
+        Return ChildBin(ParentWarehouseLocationName & "-P" & n, ParentWarehouseLocationName)
     End Function
 
     Private Function MoveAsset(ByVal serial As String, ByVal binName As String, ByVal locationID As Integer) As String
@@ -233,15 +230,17 @@ Public Class warehouse
         Return BinReply(c)
     End Function
 
-    Private Function NewChildBin(ByVal name As String, ByVal parentName As String) As DataSet
-        Dim p As DataRow = FindOne("Bins", "WHName", parentName)
-        If p Is Nothing Then Throw Refuse("Parent bin " & parentName & " not found.")
-        If Not IsDBNull(p("ParentID")) Then Throw Refuse("Bin " & parentName & " is a child bin and cannot hold one.")
-        Return BinReply(Data.Tables("Bins").Rows.Add(NextID("Bins", "WarehouseLocationID"), name, p("LocationID"), p("WarehouseLocationID")))
+    Private Function ChildBin(ByVal name As String, ByVal parentName As String) As DataSet
+        Dim parent As DataRow = FindOne("Bins", "WHName", parentName)
+        Dim made As New List(Of DataRow)
+        If parent IsNot Nothing AndAlso name.Trim() <> "" AndAlso FindOne("Bins", "WHName", name) Is Nothing Then
+            made.Add(Data.Tables("Bins").Rows.Add(NextID("Bins", "WarehouseLocationID"), name, parent("LocationID"), parent("WarehouseLocationID")))
+        End If
+        Return DataSetOf(Reply("Table", made, "WarehouseLocationID", "WHName", "ParentID"))
     End Function
 
-    Private Function BinReply(ByVal bin As DataRow) As DataSet
-        Return DataSetOf(Reply("WarehouseLocation", {bin}, "WarehouseLocationID", "WHName", "LocationID", "ParentID"))
+    Private Function BinReply(ByVal ParamArray bins() As DataRow) As DataSet
+        Return DataSetOf(Reply("WarehouseLocation", bins, "WarehouseLocationID", "WHName", "LocationID", "ParentID"))
     End Function
 
 End Class
