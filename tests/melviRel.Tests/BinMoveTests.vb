@@ -496,4 +496,38 @@ Public Class BinMoveTests
             Close(f, subMenu)
         End Try
     End Sub
+    <Fact>
+    Public Sub MassBinMove_UserWithoutLocationPicksClientAndLocationAndMovesOnlyThere()
+        dsACTIVE_USER = WS.Support().UserLogin("clerk1", "clerk1")
+        SystemUtil.AfterLogin()
+        Dim saved As DeviceSettings = Settings
+        Settings = New DeviceSettings(CStr(dsACTIVE_USER.Tables("Settings").Rows(0)(0)) & ";INVENTORY_REQUIRE_LOCATION=True", Nothing)
+        Dim f As New frmMassBinMove()
+        Try
+            ' Client, then location: Borealis Labs (2), North Depot (2).
+            Dim asked As New List(Of String)
+            Assert.Empty(Modal(Sub() f.Show(), Function(d)
+                                                   If Not TypeOf d Is frmDynamicInput Then Return False
+                                                   asked.Add(d.Text)
+                                                   CType(Member(d, "cmbEntry"), ComboBox).SelectedValue = 2
+                                                   Handle(d, "btnOk_Click")
+                                                   Return True
+                                               End Function))
+            Assert.Equal(New String() {"Client Select", "Location Select"}, asked.ToArray())
+            Dim from As TextBox = CType(Member(f, "txtFromBinName"), TextBox), [to] As TextBox = CType(Member(f, "txtToBinName"), TextBox)
+            from.Text = "A-01-01" : [to].Text = "C-01-02"
+            Handle(f, "btnSave_Click")
+            Assert.Equal("From Bin Not found.", CType(Member(f, "lblStatus"), Label).Text)
+
+            Dim q As Decimal = Qty("C-01-01", "TAPE-20")
+            from.Text = "C-01-01"
+            Assert.Empty(Modal(Sub() Handle(f, "btnSave_Click")))
+            Assert.Equal(0D, Qty("C-01-01", "TAPE-20"))
+            Assert.Equal(q, Qty("C-01-02", "TAPE-20"))
+        Finally
+            f.Close()
+            f.Dispose()
+            Settings = saved
+        End Try
+    End Sub
 End Class

@@ -4,4 +4,18 @@
 Public Class client_location
     Inherits WebService
 
+    ' --- Asset Move, Item Move, Lot Move, Child Bin Move, Mass Bin Move ---
+    ''' <summary>The clients owning a location that has bins (ClientID, ClientName).</summary>
+    <WebMethod()>
+    Public Function ClientsWithWH() As DataSet
+        Dim ids As List(Of Object) = Find("Locations").Where(Function(l) Find("Bins", "LocationID", l("LocationID")).Count > 0).Select(Function(l) l("ClientID")).ToList()
+        Return DataSetOf(Reply("Clients", Find("Clients").Where(Function(c) ids.Contains(c("ClientID"))), "ClientID", "ClientName"))
+    End Function
+
+    ''' <summary>A client's locations (LocationID, LocationName).</summary>
+    <WebMethod()>
+    Public Function LocationList(ByVal intClientID As Double) As DataSet
+        Return DataSetOf(Reply("Locations", Find("Locations", "ClientID", CInt(intClientID)), "LocationID", "LocationName"))
+    End Function
+
 End Class
