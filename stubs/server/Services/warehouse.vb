@@ -239,8 +239,8 @@ Public Class warehouse
         Return DataSetOf(Reply("Table", made, "WarehouseLocationID", "WHName", "ParentID"))
     End Function
 
-    Private Function BinReply(ByVal ParamArray bins() As DataRow) As DataSet
-        Return DataSetOf(Reply("WarehouseLocation", bins, "WarehouseLocationID", "WHName", "LocationID", "ParentID"))
+    Private Function BinReply(ByVal bin As DataRow) As DataSet
+        Return DataSetOf(Reply("WarehouseLocation", {bin}, "WarehouseLocationID", "WHName", "LocationID", "ParentID"))
     End Function
 
 End Class
@@ -258,7 +258,13 @@ Public Class LotMoveInformation
 End Class
 
 Public Class LotMoveResult
-    Public PartError, LotError, QTYError, BinFromError, BinToError, OtherError, Info As String
+    Public PartError As String
+    Public LotError As String
+    Public QTYError As String
+    Public BinFromError As String
+    Public BinToError As String
+    Public OtherError As String
+    Public Info As String
 End Class
 
 Public Class LotSerializedInformation
