@@ -4,4 +4,40 @@
 Public Class parts
     Inherits WebService
 
+    ' --- Asset Move, Item Move, Lot Move, Child Bin Move, Mass Bin Move ---
+    ''' <summary>The part's ID, -1 for an unknown name.</summary>
+    <WebMethod()>
+    Public Function PartID(ByVal partName As String) As Double
+        Dim p As DataRow = FindOne("Parts", "PartName", partName)
+        Return If(p Is Nothing, -1, CDbl(p("PartID")))
+    End Function
+
+    <WebMethod()>
+    Public Function PartName(ByVal partId As Integer) As String
+        Dim p As DataRow = FindOne("Parts", "PartID", partId)
+        If p Is Nothing Then Throw Refuse("Part " & partId & " does not exist.")
+        Return CStr(p("PartName"))
+    End Function
+
+    ''' <summary>The part lookup box's list: up to numb parts whose name begins with the filter.</summary>
+    <WebMethod()>
+    Public Function SimpleFilteredPartNumberList(ByVal filter As String, ByVal numb As Integer) As DataSet
+        Dim rows = Find("Parts").Where(Function(p) CStr(p("PartName")).StartsWith(If(filter, "").Trim(), StringComparison.OrdinalIgnoreCase)).OrderBy(Function(p) CStr(p("PartName"))).Take(Math.Abs(numb))
+        Return DataSetOf(Reply("Parts", rows, "PartID", "PartName", "Description"))
+    End Function
+
+    <WebMethod()>
+    Public Function GetPartUnitOfMeasuresWithDefault(ByVal PartId As Integer, ByVal Action As String, ByVal DocumentDetailID As Integer?) As DataSet
+        Return Units(PartId, Action)
+    End Function
+
+    Private Function Units(ByVal partID As Integer, ByVal action As String) As DataSet
+        Dim t As DataTable = NewTable("Table", "PartUnitOfMeasureID:int,PartID:int,UnitOfMeasure,UnitMultiplier:decimal,RowNum:int")
+        For Each u As DataRow In Find("UnitsOfMeasure", "PartID", partID)
+            t.Rows.Add(u("PartUnitOfMeasureID"), partID, u("UnitOfMeasure"), u("UnitMultiplier"), t.Rows.Count + 1)
+        Next
+        If action Is Nothing Then Return DataSetOf(t)
+        Return DataSetOf(t, Reply("Table1", Find("UnitsOfMeasure", "PartID", partID, "DefaultAction", action), "UnitOfMeasure"))
+    End Function
+
 End Class
