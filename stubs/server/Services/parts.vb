@@ -4,4 +4,36 @@
 Public Class parts
     Inherits WebService
 
+    ' --- Order Pick ---
+    ''' <summary>The part's ID, -1 for an unknown name.</summary>
+    <WebMethod()>
+    Public Function PartID(ByVal partName As String) As Double
+        Dim p As DataRow = FindOne("Parts", "PartName", partName)
+        Return If(p Is Nothing, -1, CDbl(p("PartID")))
+    End Function
+
+    <WebMethod()>
+    Public Function PartName(ByVal partId As Integer) As String
+        Dim p As DataRow = FindOne("Parts", "PartID", partId)
+        If p Is Nothing Then Throw Refuse("Part " & partId & " does not exist.")
+        Return CStr(p("PartName"))
+    End Function
+
+    <WebMethod()>
+    Public Function PartIDFromAssetID(ByVal AssetID As Integer) As Integer
+        Dim a As DataRow = FindOne("Assets", "AssetID", AssetID)
+        If a Is Nothing Then Throw Refuse("Asset " & AssetID & " does not exist.")
+        Return CInt(a("PartID"))
+    End Function
+
+    ''' <summary>The bin an asset is in (no row when it is in none).</summary>
+    <WebMethod()>
+    Public Function AssetWarehouseLocation(ByVal SerialNumber As String) As DataSet
+        Dim a As DataRow = FindOne("Assets", "SerialNumber", SerialNumber)
+        Dim bins As List(Of DataRow) = If(a Is Nothing, New List(Of DataRow), Find("Bins", "WarehouseLocationID", a("WarehouseLocationID")))
+        Dim t As DataTable = Reply("Location", bins, "WHName", "WarehouseLocationID")
+        t.Columns("WHName").ColumnName = "Bin"
+        Return DataSetOf(t)
+    End Function
+
 End Class

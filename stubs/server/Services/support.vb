@@ -67,6 +67,14 @@ Public Class support
         Return d
     End Function
 
+    ' --- Order Pick ---
+    ''' <summary>The asset's ID, -1 for an unknown serial number.</summary>
+    <WebMethod()>
+    Public Function GetAssetIDBySerialNumber(ByVal strSerialNumber As String) As Double
+        Dim a As DataRow = FindOne("Assets", "SerialNumber", strSerialNumber)
+        Return If(a Is Nothing, -1, CDbl(a("AssetID")))
+    End Function
+
 End Class
 
 Public Class ExtraClientInfo

@@ -4,4 +4,221 @@
 Public Class transactions
     Inherits WebService
 
+    ' --- Order Pick ---
+    ''' <summary>The order of that number when other orders name it as their master, else -1.</summary>
+    <WebMethod()>
+    Public Function MasterDocumentID(ByVal strDocNumber As String) As Integer
+        Dim o As DataRow = FindOne("Orders", "DocNumber", strDocNumber)
+        Return If(o IsNot Nothing AndAlso Find("Orders", "MasterDocumentID", o("DocumentID")).Count > 0, CInt(o("DocumentID")), -1)
+    End Function
+
+    ''' <summary>The sub-orders of a master not yet complete (sales orders: none when receiving).</summary>
+    <WebMethod()>
+    Public Function OpenSubDocumentsOfMasterDocument2(<Xml.Serialization.XmlElement("MasterDocumentID")> ByVal masterID As Integer, ByVal IsReceiving As Boolean) As DataSet
+        Dim t As New DataTable("SubDocuments")
+        For Each c As String In {"DocNumber", "ToClientName", "ToLocationName", "StatusName"}
+            t.Columns.Add(c)
+        Next
+        For Each o As DataRow In Find("Orders", "MasterDocumentID", masterID).Where(Function(x) Not IsReceiving AndAlso Not x("Status").Equals("Complete"))
+            t.Rows.Add(o("DocNumber"), FindOne("Clients", "ClientID", o("ClientID"))("ClientName"), o("LocationName"), o("Status"))
+        Next
+        Return DataSetOf(t)
+    End Function
+
+    ''' <summary>An order's lines with their parts, client and ship-to (table 0), the serial numbers picked on it
+    ''' (table 1) and the parts' cross references, here the UPC (table 2); no lines for an unknown number.</summary>
+    <WebMethod()>
+    Public Function SalesOrderDocument(ByVal strDocumentName As String) As DataSet
+        Dim o As DataRow = FindOne("Orders", "DocNumber", strDocumentName)
+        Dim lines As List(Of DataRow) = If(o Is Nothing, New List(Of DataRow), Find("OrderLines", "DocumentID", o("DocumentID")))
+        Dim t As DataTable = Reply("Result", lines, "DocumentID", "DocumentDetailID", "PartID", "QTY", "QTYShipped", "Code", "PONumber")
+        For Each c As String In {"DocNumber", "PartName", "PartDescription", "ClientName", "LocationName"}
+            t.Columns.Add(c)
+        Next
+        t.Columns.Add("LocationID", GetType(Integer))
+        t.Columns.Add("FROMLocationID", GetType(Integer))
+        t.Columns.Add("RequiresSerialNumber", GetType(Boolean))
+        t.Columns.Add("RequiresLot", GetType(Boolean))
+        Dim xrefs As DataTable = Reply("Xrefs", New DataRow() {}, "PartName", "UPC")
+        For Each r As DataRow In t.Rows
+            Dim p As DataRow = FindOne("Parts", "PartID", r("PartID"))
+            r.ItemArray = r.ItemArray.Take(7).Concat({o("DocNumber"), p("PartName"), p("Description"), FindOne("Clients", "ClientID", o("ClientID"))("ClientName"), o("LocationName"), o("LocationID"), o("FROMLocationID"), p("IsSerialized"), p("IsLot")}).ToArray()
+            If Not IsDBNull(p("UPC")) AndAlso xrefs.Select("PartName = '" & CStr(p("PartName")).Replace("'", "''") & "'").Length = 0 Then xrefs.Rows.Add(p("PartName"), p("UPC"))
+        Next
+        Return DataSetOf(t, Reply("Serials", Data.Tables("OrderPicks").Select("SerialNumber IS NOT NULL").Where(Function(k) lines.Any(Function(l) l("DocumentDetailID").Equals(k("DocumentDetailID")))), "SerialNumber"), xrefs)
+    End Function
+
+    ''' <summary>True when the order has pre-picked items and some line's are fewer than its quantity.</summary>
+    <WebMethod()>
+    Public Function OrderIsPrePickedOrPreReceivedIncomplete(ByVal DocNumber As String) As Boolean
+        Dim o As DataRow = FindOne("Orders", "DocNumber", DocNumber)
+        If o Is Nothing OrElse Not HasPreDocumentLinesByDocument(CInt(o("DocumentID"))) Then Return False
+        Return Find("OrderLines", "DocumentID", o("DocumentID")).Any(Function(l) Find("PrePicks", "DocumentDetailID", l("DocumentDetailID")).Sum(Function(p) CDec(p("QTY"))) < CDec(l("QTY")))
+    End Function
+
+    <WebMethod()>
+    Public Function HasPreDocumentLinesByDocument(ByVal DocumentID As Integer) As Boolean
+        Return Find("OrderLines", "DocumentID", DocumentID).Any(Function(l) HasPreDocumentLines(CInt(l("DocumentDetailID"))))
+    End Function
+
+    <WebMethod()>
+    Public Function HasPreDocumentLines(ByVal DocumentDetailID As Integer) As Boolean
+        Return Find("PrePicks", "DocumentDetailID", DocumentDetailID).Count > 0
+    End Function
+
+    ''' <summary>Each line (RowNum) with the bins that hold its part and how much (TotalBinQTY); ByLocation: bins of
+    ''' that depot only; WithDetail: per lot or serial number (Detail, DetailBinQTY), for pre-picked lines only what
+    ''' is pre-picked and not yet picked.</summary>
+    <WebMethod()>
+    Public Function OrderPickLineAndBinList(<Xml.Serialization.XmlElement("DocumentID")> ByVal id As Integer) As DataSet
+        Return PickList(id, -1, False)
+    End Function
+
+    <WebMethod()>
+    Public Function OrderPickLineAndBinListWithDetail(<Xml.Serialization.XmlElement("DocumentID")> ByVal id As Integer) As DataSet
+        Return PickList(id, -1, True)
+    End Function
+
+    <WebMethod()>
+    Public Function OrderPickLineAndBinListByLocation(<Xml.Serialization.XmlElement("DocumentID")> ByVal id As Integer, ByVal LocationID As Integer) As DataSet
+        Return PickList(id, LocationID, False)
+    End Function
+
+    <WebMethod()>
+    Public Function OrderPickLineAndBinListWithDetailByLocation(<Xml.Serialization.XmlElement("DocumentID")> ByVal id As Integer, ByVal LocationID As Integer) As DataSet
+        Return PickList(id, LocationID, True)
+    End Function
+
+    ''' <summary>The unfulfilled pre-picked item of a line that the pick matches (bin, depot, serial, lot, quantity
+    ''' as far as given), else -1.</summary>
+    <WebMethod()>
+    Public Function MatchPreDocumentLineItem(ByVal DocumentDetailID As Integer, ByVal LocationID As Integer, ByVal WarehouseLocationID As Integer, ByVal SerialNumber As String, ByVal LotNumber As String, <Xml.Serialization.XmlElement(IsNullable:=True)> ByVal QTY As Double?) As Integer
+        For Each p As DataRow In Find("PrePicks", "DocumentDetailID", DocumentDetailID)
+            Dim left As Decimal = CDec(p("QTY")) - CDec(p("QTYPicked"))
+            Dim lot As DataRow = If(IsDBNull(p("LotID")), Nothing, FindOne("Lots", "LotID", p("LotID")))
+            If left > 0 AndAlso (WarehouseLocationID <= 0 OrElse p("WarehouseLocationID").Equals(WarehouseLocationID)) AndAlso InDepot(p("WarehouseLocationID"), LocationID) _
+                AndAlso (String.IsNullOrEmpty(SerialNumber) OrElse String.Compare(p("SerialNumber").ToString(), SerialNumber, True) = 0) _
+                AndAlso (String.IsNullOrEmpty(LotNumber) OrElse (lot IsNot Nothing AndAlso String.Compare(CStr(lot("LotNumber")), LotNumber, True) = 0)) _
+                AndAlso (Not QTY.HasValue OrElse QTY.Value <= left) Then Return CInt(p("PreDocumentLineItemID"))
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>The unfulfilled pre-picked asset of that serial number on a line of the order, else -1.</summary>
+    <WebMethod()>
+    Public Function MatchPreChosenAsset(ByVal DocumentID As Integer, ByVal LocationID As Integer, ByVal SerialNumber As String) As Integer
+        For Each l As DataRow In Find("OrderLines", "DocumentID", DocumentID)
+            Dim id As Integer = If(String.IsNullOrEmpty(SerialNumber), -1, MatchPreDocumentLineItem(CInt(l("DocumentDetailID")), LocationID, -1, SerialNumber, Nothing, Nothing))
+            If id > 0 Then Return id
+        Next
+        Return -1
+    End Function
+
+    <WebMethod()>
+    Public Function GetDocumentDetailByPreDocumentLineItemID(ByVal PreDocumentLineItemID As Integer) As Integer
+        Dim p As DataRow = FindOne("PrePicks", "PreDocumentLineItemID", PreDocumentLineItemID)
+        If p Is Nothing Then Throw Refuse("Pre-picked item " & PreDocumentLineItemID & " does not exist.")
+        Return CInt(p("DocumentDetailID"))
+    End Function
+
+    ''' <summary>True when part of the order is picked and part is still open.</summary>
+    <WebMethod()>
+    Public Function IsBackOrderReady(<Xml.Serialization.XmlElement("DocumentID")> ByVal id As Integer) As Boolean
+        Dim lines As List(Of DataRow) = Find("OrderLines", "DocumentID", id)
+        Return Not FindOne("Orders", "DocumentID", id)("Status").Equals("Complete") AndAlso lines.Any(Function(l) CDec(l("QTYShipped")) > 0) AndAlso lines.Any(Function(l) CDec(l("QTYShipped")) < CDec(l("QTY")))
+    End Function
+
+    ''' <summary>Completes the order with its lines cut to what is picked and makes a new order (number with -B) of
+    ''' what is left; answers the new order's DocumentID.</summary>
+    <WebMethod()>
+    Public Function BackOrder(<Xml.Serialization.XmlElement("DocumentID")> ByVal id As Integer) As Integer
+        If Not IsBackOrderReady(id) Then Throw Refuse("The order is not ready for a back order.")
+        Dim o As DataRow = FindOne("Orders", "DocumentID", id)
+        Dim b As DataRow = Data.Tables("Orders").Rows.Add(o.ItemArray)
+        b("DocumentID") = NextID("Orders", "DocumentID")
+        b("DocNumber") = o("DocNumber") & "-B"
+        b("Status") = "Open"
+        o("Status") = "Complete"
+        For Each l As DataRow In Find("OrderLines", "DocumentID", id).Where(Function(x) CDec(x("QTYShipped")) < CDec(x("QTY")))
+            Data.Tables("OrderLines").Rows.Add(NextID("OrderLines", "DocumentDetailID"), b("DocumentID"), l("PartID"), CDec(l("QTY")) - CDec(l("QTYShipped")), 0, l("Code"), l("PONumber"))
+            l("QTY") = l("QTYShipped")
+        Next
+        Return CInt(b("DocumentID"))
+    End Function
+
+    <WebMethod()>
+    Public Function DocumentID(ByVal strDocumentNumber As String) As Double
+        Dim o As DataRow = FindOne("Orders", "DocNumber", strDocumentNumber)
+        Return If(o Is Nothing, -1, CDbl(o("DocumentID")))
+    End Function
+
+    <WebMethod()>
+    Public Function DocumentNumber(ByVal dblDocumentID As Double) As String
+        Dim o As DataRow = FindOne("Orders", "DocumentID", CInt(dblDocumentID))
+        If o Is Nothing Then Throw Refuse("Document " & dblDocumentID & " does not exist.")
+        Return CStr(o("DocNumber"))
+    End Function
+
+    ''' <summary>Of the order's lines of that part, the first with something left to pick (else the first); -1 if none.</summary>
+    <WebMethod()>
+    Public Function GetOptimalDocumentDetail(ByVal DocNumber As String, ByVal PartName As String) As Integer
+        Dim o As DataRow = FindOne("Orders", "DocNumber", DocNumber)
+        Dim p As DataRow = FindOne("Parts", "PartName", PartName)
+        If o Is Nothing OrElse p Is Nothing Then Return -1
+        Dim lines As List(Of DataRow) = Find("OrderLines", "DocumentID", o("DocumentID"), "PartID", p("PartID"))
+        Dim l As DataRow = If(lines.FirstOrDefault(Function(x) CDec(x("QTYShipped")) < CDec(x("QTY"))), lines.FirstOrDefault())
+        Return If(l Is Nothing, -1, CInt(l("DocumentDetailID")))
+    End Function
+
+    ''' <summary>A new line of an order; answers its DocumentDetailID.</summary>
+    <WebMethod()>
+    Public Function AddTransactionDetail2(ByVal TransactionID As Double, ByVal PartID As Double, ByVal QTY As Double, <Xml.Serialization.XmlElement(IsNullable:=True)> ByVal UnitPrice As Double?) As Double
+        If FindOne("Orders", "DocumentID", CInt(TransactionID)) Is Nothing Then Throw Refuse("Order " & TransactionID & " does not exist.")
+        If FindOne("Parts", "PartID", CInt(PartID)) Is Nothing Then Throw Refuse("Part " & PartID & " does not exist.")
+        If QTY <= 0 Then Throw Refuse("Quantity must be greater than zero.")
+        Dim id As Integer = NextID("OrderLines", "DocumentDetailID")
+        Data.Tables("OrderLines").Rows.Add(id, CInt(TransactionID), CInt(PartID), QTY, 0)
+        Return id
+    End Function
+
+    Private Function InDepot(ByVal binID As Object, ByVal depotID As Integer) As Boolean
+        Return depotID <= 0 OrElse FindOne("Bins", "WarehouseLocationID", binID)("LocationID").Equals(depotID)
+    End Function
+
+    Private Function PickList(ByVal id As Integer, ByVal depotID As Integer, ByVal detail As Boolean) As DataSet
+        Dim t As New DataTable("Table")
+        For Each c As String In {"RowNum:int", "DocumentDetailID:int", "PartName", "QTY:dec", "WHName", "Detail", "DetailBinQTY:dec", "TotalBinQTY:dec"}
+            t.Columns.Add(c.Split(":"c)(0), If(c.EndsWith(":int"), GetType(Integer), If(c.EndsWith(":dec"), GetType(Decimal), GetType(String))))
+        Next
+        Dim n As Integer = 0
+        For Each l As DataRow In Find("OrderLines", "DocumentID", id)
+            n += 1
+            Dim p As DataRow = FindOne("Parts", "PartID", l("PartID"))
+            ' (bin, detail, quantity) of what the line can be picked from
+            Dim held As New List(Of Object())
+            If HasPreDocumentLines(CInt(l("DocumentDetailID"))) Then
+                For Each pp As DataRow In Find("PrePicks", "DocumentDetailID", l("DocumentDetailID")).Where(Function(x) CDec(x("QTY")) > CDec(x("QTYPicked")))
+                    held.Add({pp("WarehouseLocationID"), If(IsDBNull(pp("LotID")), pp("SerialNumber"), FindOne("Lots", "LotID", pp("LotID"))("LotNumber")), CDec(pp("QTY")) - CDec(pp("QTYPicked"))})
+                Next
+            ElseIf p("IsSerialized").Equals(True) Then
+                For Each a As DataRow In Find("Assets", "PartID", p("PartID")).Where(Function(x) Not IsDBNull(x("WarehouseLocationID")))
+                    held.Add({a("WarehouseLocationID"), a("SerialNumber"), 1D})
+                Next
+            Else
+                For Each s As DataRow In Find("Stock", "PartID", p("PartID")).Where(Function(x) CDec(x("QTY")) > 0)
+                    held.Add({s("WarehouseLocationID"), If(IsDBNull(s("LotID")), Nothing, FindOne("Lots", "LotID", s("LotID"))("LotNumber")), CDec(s("QTY"))})
+                Next
+            End If
+            held = held.Where(Function(h) InDepot(h(0), depotID)).ToList()
+            For Each g In held.GroupBy(Function(h) h(0)).OrderBy(Function(x) FindOne("Bins", "WarehouseLocationID", x.Key)("WHName"))
+                Dim total As Decimal = g.Sum(Function(h) CDec(h(2)))
+                For Each h In If(detail, g.ToList(), g.Take(1).ToList())
+                    t.Rows.Add(n, l("DocumentDetailID"), p("PartName"), l("QTY"), FindOne("Bins", "WarehouseLocationID", g.Key)("WHName"), If(detail, h(1), Nothing), If(detail, h(2), Nothing), total)
+                Next
+            Next
+            If held.Count = 0 Then t.Rows.Add(n, l("DocumentDetailID"), p("PartName"), l("QTY"), Nothing, Nothing, Nothing, 0)
+        Next
+        Return DataSetOf(t)
+    End Function
+
 End Class

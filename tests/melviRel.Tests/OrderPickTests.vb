@@ -1,0 +1,299 @@
+Option Strict Off
+Imports System.Reflection
+Imports System.Xml.Linq
+Imports melviRel
+Imports Xunit
+
+''' <summary>
+''' Order Pick (frmPickOrder, frmPickOrderLotInfo) and Pick Pre Assets (frmPickPrePickedAssets) against the
+''' server stand-in's orders SO-1001 (glove, syringe by lot, pump by serial), SO-1002 (pre-picked pump and gloves)
+''' and SO-1003 (only partly pre-picked).
+''' </summary>
+<Collection("WarehouseServer")>
+Public Class OrderPickTests
+    Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
+    Private ReadOnly Server As WarehouseServerFixture
+
+    Public Sub New(ByVal server As WarehouseServerFixture)
+        Me.Server = server
+    End Sub
+
+    Private Shared Function Field(ByVal obj As Object, ByVal name As String) As Object
+        Dim f As FieldInfo = obj.GetType().GetField(name, Flags)
+        Return If(f Is Nothing, obj.GetType().GetProperty(name, Flags).GetValue(obj, Nothing), f.GetValue(obj))
+    End Function
+
+    ''' <summary>Types into a box and presses Enter, as a scanner does (the combo takes each key).</summary>
+    Private Shared Sub Scan(ByVal box As Control, ByVal text As String)
+        box.Focus()
+        Dim press As MethodInfo = GetType(Control).GetMethod("OnKeyPress", Flags)
+        If TypeOf box Is ComboBox Then
+            For Each ch As Char In text
+                press.Invoke(box, New Object() {New KeyPressEventArgs(ch)})
+            Next
+        Else
+            box.Text = text
+        End If
+        press.Invoke(box, New Object() {New KeyPressEventArgs(ChrW(13))})
+    End Sub
+
+    ''' <summary>Runs an action; each dialog it opens is handed to answer (True: it was handled) or else closed.</summary>
+    Private Shared Function WithDialogs(ByVal action As Action, ByVal answer As Func(Of Form, Boolean)) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f.Modal AndAlso f.Visible Then
+                                       Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                       seen.Add(If(msg Is Nothing, f.GetType().Name, CStr(msg.GetValue(f))))
+                                       If Not answer(f) Then f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action.Invoke()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    Private Function Row(ByVal table As String, ByVal key As String, ByVal value As String) As XElement
+        Return Server.Table(table).Elements(table).First(Function(e) e.Element(key) IsNot Nothing AndAlso e.Element(key).Value = value)
+    End Function
+
+    Private Function StockOf(ByVal bin As String, ByVal part As String, Optional ByVal lot As String = Nothing) As Decimal
+        Return Server.Table("Stock").Elements("Stock").Where(Function(e) e.Element("WarehouseLocationID").Value = bin AndAlso e.Element("PartID").Value = part AndAlso
+                                                                 If(e.Element("LotID") Is Nothing, lot Is Nothing, e.Element("LotID").Value = lot)).Sum(Function(e) CDec(e.Element("QTY").Value))
+    End Function
+
+    Private Shared Function Login() As frmMenu
+        Dim splash As New frmSplash
+        CType(Field(splash, "txtUserName"), TextBox).Text = "picker1"
+        CType(Field(splash, "txtPassword"), TextBox).Text = "pick1"
+        Click(splash, "picLogin_Click")
+        Return CType(Field(splash, "frm"), frmMenu)
+    End Function
+
+    ''' <summary>Signs picker1 in through the login handler (settings, bin filter of the user's depot), no menu left open.</summary>
+    Private Shared Sub SignIn()
+        Login().Close()
+    End Sub
+
+    Private Shared Function Choose(ByVal menu As Form, ByVal item As String) As Form
+        Dim lb As Object = Field(menu, "lb")
+        For i As Integer = 0 To lb.Items.Count - 1
+            If lb.Items(i).Text = item Then lb.SelectedIndex = i
+        Next
+        Return CType(Field(menu, "frm"), Form)
+    End Function
+
+    <Fact>
+    Public Sub OrderPick_PicksAPlainALotAndASerializedLineFromTheirBins()
+        Dim menu As frmMenu = Login()
+        Dim gloves As Decimal = StockOf("1", "1"), lot1 As Decimal = StockOf("2", "2", "1")
+        Dim shipping As Form = Choose(menu, "Shipping / Receiving")
+        Try
+            Dim pick As frmPickOrder = CType(Choose(shipping, "Order Pick"), frmPickOrder)
+            Scan(Field(pick, "txtORD"), "SO-1001")
+            Assert.Equal("Acme Medical", Field(pick, "lblClientName").Text)
+            Assert.Equal("Boston Clinic", Field(pick, "lblClientLoc").Text)
+
+            Dim part As Control = Field(pick, "cmbPartNumber"), bin As Control = Field(pick, "txtWHSLocation"), entry As Control = Field(pick, "txtSerialNumber")
+            Scan(part, "GLV-100")
+            Scan(bin, "A-01-01")
+            Scan(entry, "4")
+            Assert.Equal("Saved...", Field(pick, "lblMessage").Text)
+
+            Scan(part, "SYR-250")
+            Scan(bin, "A-01-02")
+            Dim shown As List(Of String) = WithDialogs(Sub() Scan(entry, "L2401"),
+                                                       Function(f)
+                                                           If TypeOf f IsNot frmPickOrderLotInfo Then Return False
+                                                           Assert.Equal("8", Field(f, "txtQty").Text)
+                                                           Field(f, "txtQty").Text = "3"
+                                                           Click(f, "btnOk_Click")
+                                                           Return True
+                                                       End Function)
+            Assert.Equal(New String() {"frmPickOrderLotInfo"}, shown.ToArray())
+            Assert.Equal("SAVED...", Field(pick, "lblMessage").Text)
+
+            Scan(part, "PMP-900")
+            Scan(entry, "PMP0001")
+            Assert.Equal("Saved...", Field(pick, "lblMessage").Text)
+            Dialogs.Run(Sub() pick.Close())
+        Finally
+            shipping.Close()
+            menu.Close()
+        End Try
+
+        Assert.Equal(gloves - 4, StockOf("1", "1"))
+        Assert.Equal(lot1 - 3, StockOf("2", "2", "1"))
+        Assert.Null(Row("Assets", "SerialNumber", "PMP0001").Element("WarehouseLocationID"))
+        Dim lines = Server.Table("OrderLines").Elements("OrderLines").Where(Function(e) e.Element("DocumentID").Value = "1").Select(Function(e) CDec(e.Element("QTYShipped").Value)).ToArray()
+        Assert.Equal(New Decimal() {4, 3, 1}, lines)
+        Assert.Equal("Picking", Row("Orders", "DocNumber", "SO-1001").Element("Status").Value)
+        Assert.Contains(Server.Table("Events").Elements("Events"), Function(e) e.Element("Field").Value.Contains("<ordnumber>SO-1001</ordnumber>") AndAlso e.Element("Field").Value.Contains("<Serial>PMP0001</Serial>"))
+    End Sub
+
+    <Fact>
+    Public Sub PickPreAssets_ShipsThePrePickedPumpOfTheOrder()
+        Dim menu As frmMenu = Login()
+        Dim saved As DeviceSettings = Settings
+        modCommonVariables.Settings = New DeviceSettings(String.Join(";", saved.Keys().Cast(Of String)().Select(Function(k) k & "=" & saved(k))) & ";ALLOW_PICK_PREPICKED_ASSETS=True", Nothing)
+        Dim shipping As Form = Choose(menu, "Shipping / Receiving"), orderPick As Form = Nothing
+        Try
+            orderPick = Choose(shipping, "Order Pick")
+            Dim pick As frmPickPrePickedAssets = CType(Choose(orderPick, "Pick Pre Assets"), frmPickPrePickedAssets)
+            Scan(Field(pick, "txtORD"), "SO-1002")
+            Assert.False(Field(pick, "txtORD").Enabled)
+            Scan(Field(pick, "txtSN"), "PMP0003")
+            Assert.Equal("Saved...", Field(pick, "lblMessage").Text)
+            pick.Close()
+        Finally
+            modCommonVariables.Settings = saved
+            orderPick.Close()
+            shipping.Close()
+            menu.Close()
+        End Try
+        Assert.Null(Row("Assets", "SerialNumber", "PMP0003").Element("WarehouseLocationID"))
+        Assert.Equal("1", Row("PrePicks", "PreDocumentLineItemID", "1").Element("QTYPicked").Value)
+        Assert.Equal("1", Row("OrderLines", "DocumentDetailID", "4").Element("QTYShipped").Value)
+        Assert.Contains(Server.Table("Events").Elements("Events"), Function(e) e.Element("Field").Value.Contains("<Serial>PMP0003</Serial>"))
+    End Sub
+
+    <Fact>
+    Public Sub PickPreAssets_RefusesOrdersWithoutCompletePrePicksAndSerialsNotPrePicked()
+        SignIn()
+        Using pick As New frmPickPrePickedAssets
+            pick.Show()
+            Dim order As Control = Field(pick, "txtORD"), msg As Control = Field(pick, "lblMessage")
+            Scan(order, "SO-1001")
+            Assert.Equal("The order does not contain any PrePicked Assets", msg.Text)
+            Scan(order, "SO-1003")
+            Assert.Equal("The transaction needs to be fully Pre-Picked before it can be picked.", msg.Text)
+            Scan(order, "SO-1002")
+            Scan(Field(pick, "txtSN"), "PMP0002")
+            Assert.Equal("The information given does not match any unfulfilled PrePicked assets!", msg.Text)
+            Scan(Field(pick, "txtSN"), "NO-SUCH-SN")
+            Assert.Equal("This serial number does not exist.", msg.Text)
+        End Using
+        Assert.Equal("3", Row("Assets", "SerialNumber", "PMP0002").Element("WarehouseLocationID").Value)
+    End Sub
+
+    <Fact>
+    Public Sub OrderPick_RefusesAnUnknownOrderAndOneNotFullyPrePicked()
+        SignIn()
+        Using pick As New frmPickOrder
+            pick.Show()
+            Scan(Field(pick, "txtORD"), "SO-9999")
+            Assert.Equal("Bad Sales Order", Field(pick, "lblMessage").Text)
+            Scan(Field(pick, "txtORD"), "SO-1003")
+            Assert.Equal("The transaction needs to be fully Pre-Picked before it can be picked.", Field(pick, "lblMessage").Text)
+            Assert.True(Field(pick, "txtORD").Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OrderPick_QuantityMustBeANumberFromAKnownBinThatHoldsIt()
+        Dim before As Decimal = StockOf("2", "1")
+        SignIn()
+        Using pick As New frmPickOrder
+            pick.Show()
+            Scan(Field(pick, "txtORD"), "SO-1001")
+            Dim bin As Control = Field(pick, "txtWHSLocation"), entry As Control = Field(pick, "txtSerialNumber"), msg As Control = Field(pick, "lblMessage")
+            Scan(Field(pick, "cmbPartNumber"), "GLV-100")
+            Scan(bin, "Z-99-99")
+            Scan(entry, "1")
+            Assert.Equal("Error - Check Bin", msg.Text)
+            Scan(bin, "A-01-02")
+            Scan(entry, "abc")
+            Assert.Equal("QTY Must be a number.", msg.Text)
+            Dim shown As List(Of String) = Dialogs.Run(Sub() Scan(entry, CStr(before + 1)))
+            Assert.Equal("Only " & before & " of GLV-100 in bin A-01-02.", msg.Text)
+            Assert.Single(shown)
+            Dialogs.Run(Sub() pick.Close())
+        End Using
+        Assert.Equal(before, StockOf("2", "1"))
+    End Sub
+
+    <Fact>
+    Public Sub OrderPick_APrePickedLineIsPickedOnlyAsPrePickedAndAMasterOrderOpensItsSubOrder()
+        SignIn()
+        Using pick As New frmPickOrder
+            pick.Show()
+            Scan(Field(pick, "txtORD"), "MO-2001")
+            Assert.Equal("SO-1002", Field(pick, "txtORD").Text)
+            Dim bin As Control = Field(pick, "txtWHSLocation"), entry As Control = Field(pick, "txtSerialNumber")
+            Scan(Field(pick, "cmbPartNumber"), "GLV-100")
+            Scan(bin, "A-01-02")
+            Assert.Equal(New String() {"The information given does not match any unfulfilled PrePicked items!"}, Dialogs.Run(Sub() Scan(entry, "5")).ToArray())
+            Scan(bin, "A-01-01")
+            Scan(entry, "5")
+            Assert.Equal("Saved...", Field(pick, "lblMessage").Text)
+            Dialogs.Run(Sub() pick.Close())
+        End Using
+        Assert.Equal("5", Row("PrePicks", "PreDocumentLineItemID", "2").Element("QTYPicked").Value)
+        Assert.Equal("2", Row("OrderPicks", "DocumentDetailID", "5").Element("PreDocumentLineItemID").Value)
+    End Sub
+
+    <Fact>
+    Public Sub OrderPick_ALotThatIsNotTheFirstToExpireCanBeRefusedAndTheQuantityIsCheckedInTheBin()
+        Dim before As Decimal = StockOf("2", "2", "2")
+        SignIn()
+        Using pick As New frmPickOrder
+            pick.Show()
+            Scan(Field(pick, "txtORD"), "SO-1001")
+            Scan(Field(pick, "cmbPartNumber"), "SYR-250")
+            Scan(Field(pick, "txtWHSLocation"), "A-01-02")
+            Dim entry As Control = Field(pick, "txtSerialNumber"), status As String = Nothing, yes As Boolean = False
+            Dim answer As Func(Of Form, Boolean) = Function(f)
+                                                       If TypeOf f IsNot frmPickOrderLotInfo Then
+                                                           If yes Then f.DialogResult = DialogResult.Yes
+                                                           Return yes
+                                                       End If
+                                                       If status IsNot Nothing OrElse Application.OpenForms.Cast(Of Form)().Any(Function(x) x.GetType().Name = "MessageBoxForm") Then Return True
+                                                       Field(f, "txtQty").Text = CStr(before + 1)
+                                                       Click(f, "btnOk_Click")
+                                                       status = Field(f, "lblStatus").Text
+                                                       Return True
+                                                   End Function
+            Dim shown As List(Of String) = WithDialogs(Sub() Scan(entry, "L2402"), answer)
+            Assert.Equal("Lot L2401 expires sooner (" & New Date(2027, 6, 30).ToShortDateString() & ")." & vbNewLine & vbNewLine & "Are you sure you want to pick this lot?", shown.Last())
+            Assert.Equal("Select another lot?", Field(pick, "lblMessage").Text)
+            yes = True
+            WithDialogs(Sub() Scan(entry, "L2402"), answer)
+            Assert.Equal("Only " & before & " of lot L2402 in bin A-01-02." & vbNewLine, status)
+            Assert.Equal("Canceled - not saved", Field(pick, "lblMessage").Text)
+            Dialogs.Run(Sub() pick.Close())
+        End Using
+        Assert.Equal(before, StockOf("2", "2", "2"))
+    End Sub
+
+    <Fact>
+    Public Sub OrderPick_DoneOnAPartlyPickedOrderCanLeaveTheRestOnABackOrder()
+        SignIn()
+        Using pick As New frmPickOrder
+            pick.Show()
+            Scan(Field(pick, "txtORD"), "SO-1004")
+            Scan(Field(pick, "cmbPartNumber"), "TAPE-20")
+            Scan(Field(pick, "txtWHSLocation"), "A-01-01")
+            Scan(Field(pick, "txtSerialNumber"), "6")
+            Dim shown As List(Of String) = WithDialogs(Sub() Click(pick, "btnNew_Click"),
+                                                       Function(f)
+                                                           f.DialogResult = DialogResult.Yes
+                                                           Return True
+                                                       End Function)
+            Assert.StartsWith("Would you like to create a back order?", shown(0))
+            Assert.Equal("Back order created!", shown(1))
+            Assert.True(Field(pick, "txtORD").Enabled)
+        End Using
+        Assert.Equal("Complete", Row("Orders", "DocNumber", "SO-1004").Element("Status").Value)
+        Assert.Equal("6", Row("OrderLines", "DocumentDetailID", "7").Element("QTY").Value)
+        Dim back As String = Row("Orders", "DocNumber", "SO-1004-B").Element("DocumentID").Value
+        Assert.Equal("4", Row("OrderLines", "DocumentID", back).Element("QTY").Value)
+    End Sub
+
+End Class
