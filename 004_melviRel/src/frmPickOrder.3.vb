@@ -686,6 +686,7 @@ Partial Public Class frmPickOrder
 
                     If results = DialogResult.OK Then
                         SetMessage("SAVED...", MessageColor.Good_GREEN)
+                        AddLineItemsLot(lotInfo.txtQty.Text, cmbPartNumber.Text, txtWHSLocation.Text, txtSerialNumber.Text)
                     ElseIf (results = DialogResult.Retry) Then
                         SystemUtil.PlaySound(BAD_SOUND)
                         SetMessage("Select another lot?", MessageColor.Bad_RED)

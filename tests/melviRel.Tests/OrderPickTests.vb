@@ -135,7 +135,7 @@ Public Class OrderPickTests
         Dim lines = Server.Table("OrderLines").Elements("OrderLines").Where(Function(e) e.Element("DocumentID").Value = "1").Select(Function(e) CDec(e.Element("QTYShipped").Value)).ToArray()
         Assert.Equal(New Decimal() {4, 3, 1}, lines)
         Assert.Equal("Picking", Row("Orders", "DocNumber", "SO-1001").Element("Status").Value)
-        Assert.Contains(Server.Table("Events").Elements("Events"), Function(e) e.Element("Field").Value.Contains("<ordnumber>SO-1001</ordnumber>") AndAlso e.Element("Field").Value.Contains("<Serial>PMP0001</Serial>"))
+        Assert.Contains(Server.Table("Events").Elements("Events"), Function(e) e.Element("Field").Value.Contains("<ordnumber>SO-1001</ordnumber>") AndAlso e.Element("Field").Value.Contains("<Lot>L2401</Lot>") AndAlso e.Element("Field").Value.Contains("<Serial>PMP0001</Serial>"))
     End Sub
 
     <Fact>
