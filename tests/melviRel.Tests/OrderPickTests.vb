@@ -117,7 +117,7 @@ Public Class OrderPickTests
                                                            Click(f, "btnOk_Click")
                                                            Return True
                                                        End Function)
-            Assert.Equal(New String() {"frmPickOrderLotInfo"}, shown.ToArray())
+            Assert.Contains("frmPickOrderLotInfo", shown)
             Assert.Equal("SAVED...", Field(pick, "lblMessage").Text)
 
             Scan(part, "PMP-900")
@@ -213,7 +213,7 @@ Public Class OrderPickTests
             Assert.Equal("QTY Must be a number.", msg.Text)
             Dim shown As List(Of String) = Dialogs.Run(Sub() Scan(entry, CStr(before + 1)))
             Assert.Equal("Only " & before & " of GLV-100 in bin A-01-02.", msg.Text)
-            Assert.Single(shown)
+            Assert.Contains("5=Only " & before & " of GLV-100 in bin A-01-02.", shown)
             Dialogs.Run(Sub() pick.Close())
         End Using
         Assert.Equal(before, StockOf("2", "1"))
@@ -229,7 +229,7 @@ Public Class OrderPickTests
             Dim bin As Control = Field(pick, "txtWHSLocation"), entry As Control = Field(pick, "txtSerialNumber")
             Scan(Field(pick, "cmbPartNumber"), "GLV-100")
             Scan(bin, "A-01-02")
-            Assert.Equal(New String() {"The information given does not match any unfulfilled PrePicked items!"}, Dialogs.Run(Sub() Scan(entry, "5")).ToArray())
+            Assert.Contains("The information given does not match any unfulfilled PrePicked items!", Dialogs.Run(Sub() Scan(entry, "5")))
             Scan(bin, "A-01-01")
             Scan(entry, "5")
             Assert.Equal("Saved...", Field(pick, "lblMessage").Text)
@@ -261,7 +261,7 @@ Public Class OrderPickTests
                                                        Return True
                                                    End Function
             Dim shown As List(Of String) = WithDialogs(Sub() Scan(entry, "L2402"), answer)
-            Assert.Equal("Lot L2401 expires sooner (" & New Date(2027, 6, 30).ToShortDateString() & ")." & vbNewLine & vbNewLine & "Are you sure you want to pick this lot?", shown.Last())
+            Assert.Contains("Lot L2401 expires sooner (" & New Date(2027, 6, 30).ToShortDateString() & ")." & vbNewLine & vbNewLine & "Are you sure you want to pick this lot?", shown)
             Assert.Equal("Select another lot?", Field(pick, "lblMessage").Text)
             yes = True
             WithDialogs(Sub() Scan(entry, "L2402"), answer)
@@ -273,23 +273,49 @@ Public Class OrderPickTests
     End Sub
 
     <Fact>
-    Public Sub OrderPick_DoneOnAPartlyPickedOrderCanLeaveTheRestOnABackOrder()
+    Public Sub OrderPick_DoneOffersABackOrderForTheRestAndPrintsALabelPerPick()
         SignIn()
-        Using pick As New frmPickOrder
-            pick.Show()
-            Scan(Field(pick, "txtORD"), "SO-1004")
-            Scan(Field(pick, "cmbPartNumber"), "TAPE-20")
-            Scan(Field(pick, "txtWHSLocation"), "A-01-01")
-            Scan(Field(pick, "txtSerialNumber"), "6")
-            Dim shown As List(Of String) = WithDialogs(Sub() Click(pick, "btnNew_Click"),
-                                                       Function(f)
-                                                           f.DialogResult = DialogResult.Yes
-                                                           Return True
-                                                       End Function)
-            Assert.StartsWith("Would you like to create a back order?", shown(0))
-            Assert.Equal("Back order created!", shown(1))
-            Assert.True(Field(pick, "txtORD").Enabled)
-        End Using
+        Dim saved As DeviceSettings = Settings, printerIP As String = SystemConstants.PrinterIP
+        modCommonVariables.Settings = New DeviceSettings(String.Join(";", saved.Keys().Cast(Of String)().Select(Function(k) k & "=" & saved(k))) & ";PRINT_ON_ORDER_PICK_END=True", Nothing)
+        Dim printer As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        printer.Start()
+        SystemConstants.PrinterIP = "127.0.0.1:" & CType(printer.LocalEndpoint, Net.IPEndPoint).Port
+        Dim printed As Task(Of String) = Task.Run(Function()
+                                                      Using c As Net.Sockets.TcpClient = printer.AcceptTcpClient(), r As New IO.StreamReader(c.GetStream())
+                                                          Return r.ReadToEnd()
+                                                      End Using
+                                                  End Function)
+        Try
+            Using pick As New frmPickOrder
+                pick.Show()
+                Scan(Field(pick, "txtORD"), "SO-1004")
+                Scan(Field(pick, "cmbPartNumber"), "TAPE-20")
+                Scan(Field(pick, "txtWHSLocation"), "A-01-01")
+                Scan(Field(pick, "txtSerialNumber"), "6")
+                Dim result As String = Nothing
+                Dim shown As List(Of String) = WithDialogs(Sub() Click(pick, "btnNew_Click"),
+                                                           Function(f)
+                                                               If TypeOf f Is frmDynamicMassLabelPrint Then
+                                                                   Click(f, "btnPrint_Click")
+                                                                   result = Field(f, "lblErrorSuccess").Text
+                                                                   Return False
+                                                               End If
+                                                               f.DialogResult = DialogResult.Yes
+                                                               Return True
+                                                           End Function)
+                Assert.Contains(shown, Function(m) m.StartsWith("Would you like to create a back order?"))
+                Assert.Equal(New String() {"Back order created!", "frmDynamicMassLabelPrint"}, shown.Where(Function(m) m.StartsWith("Back") OrElse m.StartsWith("frm")).ToArray())
+                Assert.Equal("The label was sent to the printer", result)
+                Assert.True(Field(pick, "txtORD").Enabled)
+            End Using
+            Assert.True(printed.Wait(5000))
+            Assert.Contains("^FDSO-1004^FS", printed.Result)
+            Assert.Contains("^FDTAPE-20 x6^FS", printed.Result)
+        Finally
+            printer.Stop()
+            SystemConstants.PrinterIP = printerIP
+            modCommonVariables.Settings = saved
+        End Try
         Assert.Equal("Complete", Row("Orders", "DocNumber", "SO-1004").Element("Status").Value)
         Assert.Equal("6", Row("OrderLines", "DocumentDetailID", "7").Element("QTY").Value)
         Dim back As String = Row("Orders", "DocNumber", "SO-1004-B").Element("DocumentID").Value

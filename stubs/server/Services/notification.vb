@@ -11,4 +11,37 @@ Public Class notification
         Data.Tables("Events").Rows.Add(eventName, sendingType, field, Now)
     End Sub
 
+    ''' <summary>How many labels a label set gives for the keys and values; OrderPickEnd (DocumentID): one per pick of
+    ''' the order.</summary>
+    <WebMethod()>
+    Public Function massLabelsCount(ByVal LabelSet As String, ByVal keys() As String, ByVal values() As String) As Integer
+        Return LabelsOf(LabelSet, keys, values).Count
+    End Function
+
+    ''' <summary>One page (from 1) of those labels.</summary>
+    <WebMethod()>
+    Public Function MassLabels(ByVal LabelSet As String, ByVal keys() As String, ByVal values() As String, ByVal pageSize As Integer, ByVal page As Integer) As String()
+        Return LabelsOf(LabelSet, keys, values).Skip((page - 1) * pageSize).Take(pageSize).ToArray()
+    End Function
+
+    Private Function LabelsOf(ByVal labelSet As String, ByVal keys() As String, ByVal values() As String) As List(Of String)
+        Dim labels As New List(Of String)
+        Dim arg As Func(Of String, String) = Function(k) If(Array.IndexOf(keys, k) < 0, Nothing, values(Array.IndexOf(keys, k)))
+        Select Case labelSet
+            Case "OrderPickEnd"
+                Dim o As DataRow = FindOne("Orders", "DocumentID", If(IsNumeric(arg("DocumentID")), CInt(arg("DocumentID")), -1))
+                If o Is Nothing Then Throw Refuse("No order " & arg("DocumentID") & ".")
+                For Each l As DataRow In Find("OrderLines", "DocumentID", o("DocumentID"))
+                    For Each p As DataRow In Find("OrderPicks", "DocumentDetailID", l("DocumentDetailID"))
+                        Dim lot As DataRow = If(IsDBNull(p("LotID")), Nothing, FindOne("Lots", "LotID", p("LotID")))
+                        labels.Add(String.Format("^XA^FO30,30^A0N,30,30^FD{0}^FS^FO30,70^A0N,30,30^FD{1} x{2}^FS^FO30,110^A0N,24,24^FD{3}^FS^XZ", o("DocNumber"), FindOne("Parts", "PartID", p("PartID"))("PartName"), p("QTY"),
+                                                 If(lot Is Nothing, p("SerialNumber").ToString(), "Lot " & lot("LotNumber"))))
+                    Next
+                Next
+            Case Else
+                Throw Refuse("Unknown label set " & labelSet & ".")
+        End Select
+        Return labels
+    End Function
+
 End Class
