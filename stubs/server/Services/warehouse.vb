@@ -35,4 +35,44 @@ Public Class warehouse
         Return FindOne("Bins", "WHName", strWarehouseLocation, "LocationID", LocationID) IsNot Nothing
     End Function
 
+    ''' <summary>Where a lot is, for picking by lot alone: the one bin holding it (in the bin given, when given) with its
+    ''' quantity, or why not (several bins, no such lot, none left).</summary>
+    <WebMethod()>
+    Public Function LotSerializedModeGetInformation3(ByVal LotNumber As String, <Xml.Serialization.XmlElement(IsNullable:=True)> ByVal PartID As Integer?, <Xml.Serialization.XmlElement(IsNullable:=True)> ByVal WarehouseLocationID As Integer?) As LotSerializedInformation
+        Dim r As New LotSerializedInformation
+        Dim lots As List(Of DataRow) = Find("Lots", "LotNumber", LotNumber).Where(Function(l) Not PartID.HasValue OrElse l("PartID").Equals(PartID.Value)).ToList()
+        Dim held As List(Of DataRow) = Data.Tables("Stock").Rows.Cast(Of DataRow)().Where(Function(s) CDec(s("QTY")) > 0 AndAlso lots.Any(Function(l) l("LotID").Equals(s("LotID"))) AndAlso (Not WarehouseLocationID.HasValue OrElse s("WarehouseLocationID").Equals(WarehouseLocationID.Value))).ToList()
+        If lots.Count = 0 Then
+            r.result = ResultType.NotFound
+            r.resultMessage = "Lot " & LotNumber & " not found."
+        ElseIf held.Count = 0 Then
+            r.result = ResultType.NoInventoryLeft
+            r.resultMessage = "No inventory left of lot " & LotNumber & "."
+        ElseIf held.Select(Function(s) s("WarehouseLocationID")).Distinct().Count() > 1 Then
+            r.result = ResultType.MultipleResults
+            r.resultMessage = "Lot " & LotNumber & " is in more than one bin."
+        Else
+            r.result = ResultType.Success
+            r.Qty = held.Sum(Function(s) CDbl(s("QTY")))
+            r.WHName = CStr(FindOne("Bins", "WarehouseLocationID", held(0)("WarehouseLocationID"))("WHName"))
+            r.PartName = CStr(FindOne("Parts", "PartID", held(0)("PartID"))("PartName"))
+        End If
+        Return r
+    End Function
+
+    Public Enum ResultType
+        Success
+        MultipleResults
+        NotFound
+        NoInventoryLeft
+    End Enum
+
+    Public Class LotSerializedInformation
+        Public result As ResultType
+        Public resultMessage As String
+        Public PartName As String
+        Public Qty As Double
+        Public WHName As String
+    End Class
+
 End Class
