@@ -6,8 +6,8 @@ Imports Xunit
 
 ''' <summary>
 ''' Order Pick (frmPickOrder, frmPickOrderLotInfo) and Pick Pre Assets (frmPickPrePickedAssets) against the
-''' server stand-in's orders SO-1001 (glove, syringe by lot, pump by serial), SO-1002 (pre-picked pump and gloves)
-''' and SO-1003 (only partly pre-picked).
+''' server stand-in's orders SO-1001 (glove, syringe by lot, pump by serial), SO-1002 (pre-picked pump and gloves, sub
+''' order of master MO-2001), SO-1003 (only partly pre-picked) and SO-1004 (tape, for the back order).
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class OrderPickTests
