@@ -40,4 +40,21 @@ Public Class parts
         Return DataSetOf(t, Reply("Table1", Find("UnitsOfMeasure", "PartID", partID, "DefaultAction", action), "UnitOfMeasure"))
     End Function
 
+
+    <WebMethod()>
+    Public Function PartIDFromAssetID(ByVal AssetID As Integer) As Integer
+        Dim a As DataRow = FindOne("Assets", "AssetID", AssetID)
+        If a Is Nothing Then Throw Refuse("Asset " & AssetID & " does not exist.")
+        Return CInt(a("PartID"))
+    End Function
+
+    ''' <summary>The bin an asset is in (no row when it is in none).</summary>
+    <WebMethod()>
+    Public Function AssetWarehouseLocation(ByVal SerialNumber As String) As DataSet
+        Dim a As DataRow = FindOne("Assets", "SerialNumber", SerialNumber)
+        Dim bins As List(Of DataRow) = If(a Is Nothing, New List(Of DataRow), Find("Bins", "WarehouseLocationID", a("WarehouseLocationID")))
+        Dim t As DataTable = Reply("Location", bins, "WHName", "WarehouseLocationID")
+        t.Columns("WHName").ColumnName = "Bin"
+        Return DataSetOf(t)
+    End Function
 End Class
