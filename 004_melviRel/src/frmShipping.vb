@@ -58,7 +58,7 @@ Public Class frmShipping
         End Try
 
         If bUseLocField Then
-            btnChangeShipMethod.Visible = True
+            btnShowChangeShipMethod.Visible = True
 
             ' These must be set before btnShowChangeShipMethod_Click binds the ship types table as
             ' DataSource.
@@ -422,7 +422,8 @@ Public Class frmShipping
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         cmbShipType.DataSource = Nothing
-        pnlCTLDetail.Visible = False
+        pnlChangeShipMethod.Visible = False
+        pnlCTLDetail.Enabled = True
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click

@@ -4,4 +4,12 @@
 Public Class notification
     Inherits WebService
 
+    ' --- Ship ---
+
+    ''' <summary>Logs a program event (e.g. "Complete Shipping" of a ShippingDocument and its ID) in table Events.</summary>
+    <WebMethod()>
+    Public Sub ETrackEvent(ByVal eventName As String, ByVal sendingType As String, ByVal field As String)
+        Data.Tables("Events").Rows.Add(eventName, sendingType, field, Now)
+    End Sub
+
 End Class

@@ -4,4 +4,281 @@
 Public Class shipping
     Inherits WebService
 
+    ' --- Ship, Verify Order ---
+
+    ''' <summary>A sales order by its number; a scanned suffix ("SO-1001-A") still finds SO-1001.</summary>
+    Friend Shared Function OrderByNumber(ByVal docNumber As String) As DataRow
+        If String.IsNullOrEmpty(docNumber) Then Return Nothing
+        Dim o As DataRow = FindOne("Orders", "DocNumber", docNumber.Trim())
+        If o Is Nothing AndAlso docNumber.Contains("-") Then o = FindOne("Orders", "DocNumber", docNumber.Substring(0, docNumber.LastIndexOf("-"c)))
+        Return o
+    End Function
+
+    Friend Shared Function CartonsOf(ByVal documentID As Object) As List(Of DataRow)
+        Return Find("Cartons", "DocumentID", documentID).OrderBy(Function(c) CInt(c("CartonNumber"))).ToList()
+    End Function
+
+    ''' <summary>Picked quantity of a part on the order less what its cartons hold (leaving one carton line out).</summary>
+    Private Shared Function LeftToPack(ByVal documentID As Object, ByVal partID As Integer, Optional ByVal exceptLine As Integer = -1) As Decimal
+        Dim left As Decimal = Find("OrderLines", "DocumentID", documentID, "PartID", partID).Sum(Function(l) CDec(l("QTYShipped")))
+        For Each c As DataRow In CartonsOf(documentID)
+            left -= Find("CartonLines", "CartonID", c("CartonID"), "PartID", partID).Where(Function(l) CInt(l("CartonLineID")) <> exceptLine).Sum(Function(l) CDec(l("QTY")))
+        Next
+        Return left
+    End Function
+
+    Private Shared Function CartonTable(ByVal cartons As IEnumerable(Of DataRow)) As DataTable
+        Dim t As DataTable = Reply("Cartons", cartons, "CartonID", "DocumentID", "CartonNumber", "CartonTotal", "TrackingNumber", "Notes", "LblPrintOut",
+                                   "dWeight", "dLength", "dWidth", "dHeight", "Custom01", "Custom02", "Custom03", "Custom04")
+        For Each r As DataRow In t.Rows
+            r("CartonTotal") = Find("Cartons", "DocumentID", r("DocumentID")).Count
+        Next
+        Return t
+    End Function
+
+    Private Shared Function LinesOf(ByVal cartonID As Object) As DataSet
+        Dim t As New DataTable("CartonLines")
+        t.Columns.Add("CartonLineID", GetType(Integer))
+        t.Columns.Add("PartName")
+        t.Columns.Add("PartDescription")
+        t.Columns.Add("QTY", GetType(Decimal))
+        For Each l As DataRow In Find("CartonLines", "CartonID", cartonID)
+            Dim p As DataRow = FindOne("Parts", "PartID", l("PartID"))
+            t.Rows.Add(l("CartonLineID"), p("PartName"), p("Description"), l("QTY"))
+        Next
+        Return DataSetOf(t)
+    End Function
+
+    ''' <summary>A refused carton line: a table whose first column is named Error, as the program reads it.</summary>
+    Private Shared Function LineError(ByVal message As String) As DataSet
+        Dim t As New DataTable("Error")
+        t.Columns.Add("Error")
+        t.Rows.Add(message)
+        Return DataSetOf(t)
+    End Function
+
+    Private Shared Function Q5(ByVal d As Decimal) As String
+        Return d.ToString("0.00000", Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+    Private Shared Function NewCarton(ByVal TrackingNumber As String, ByVal DocumentID As Integer, ByVal Notes As String, ByVal LblPrintOut As String) As DataSet
+        If FindOne("Orders", "DocumentID", DocumentID) Is Nothing Then Throw Refuse("Order " & DocumentID & " not found.")
+        Dim c As DataRow = Data.Tables("Cartons").NewRow()
+        c("CartonID") = NextID("Cartons", "CartonID")
+        c("DocumentID") = DocumentID
+        c("CartonNumber") = CartonsOf(DocumentID).Select(Function(x) CInt(x("CartonNumber"))).DefaultIfEmpty(0).Max() + 1
+        c("TrackingNumber") = TrackingNumber.Trim()
+        c("Notes") = Notes
+        c("LblPrintOut") = LblPrintOut
+        Data.Tables("Cartons").Rows.Add(c)
+        Return DataSetOf(CartonTable({c}))
+    End Function
+
+    ''' <summary>The order (table Order: no row when the number is unknown), its ordered and picked totals, its cartons.</summary>
+    <WebMethod()>
+    Public Function OpenForShipping(ByVal strDocNumber As String) As DataSet
+        Dim o As DataRow = OrderByNumber(strDocNumber)
+        Dim doc As DataTable = Reply("Order", If(o Is Nothing, New DataRow() {}, {o}), "DocumentID", "DocNumber", "LastVerifiedBy", "LastDeliveredBy", "ShippingType")
+        Dim totals As New DataTable("Totals")
+        totals.Columns.Add("QTY", GetType(Decimal))
+        totals.Columns.Add("QTYShipped", GetType(Decimal))
+        If o IsNot Nothing Then
+            Dim st As DataRow = FindOne("ShippingTypes", "ShippingTypeID", o("ShippingTypeID"))
+            If st IsNot Nothing Then doc.Rows(0)("ShippingType") = st("Type")
+            Dim lines As List(Of DataRow) = Find("OrderLines", "DocumentID", o("DocumentID"))
+            totals.Rows.Add(lines.Sum(Function(l) CDec(l("QTY"))), lines.Sum(Function(l) CDec(l("QTYShipped"))))
+        End If
+        Return DataSetOf(doc, totals, CartonTable(If(o Is Nothing, New List(Of DataRow), CartonsOf(o("DocumentID")))))
+    End Function
+
+    <WebMethod()>
+    Public Function InsertCarton3(ByVal TrackingNumber As String, ByVal DocumentID As Integer, ByVal Notes As String) As DataSet
+        Return NewCarton(TrackingNumber, DocumentID, Notes, Nothing)
+    End Function
+
+    ''' <summary>The carton made by the carrier integration, with the label it printed.</summary>
+    <WebMethod()>
+    Public Function InsertCartonWithLbl(ByVal TrackingNumber As String, ByVal DocumentID As Integer, ByVal Notes As String, ByVal LblPrintOut As String) As DataSet
+        Return NewCarton(TrackingNumber, DocumentID, Notes, LblPrintOut)
+    End Function
+
+    ''' <summary>"" when deleted with its lines, else why not: an unknown or an already verified carton stays.</summary>
+    <WebMethod()>
+    Public Function DeleteCarton(ByVal CartonID As Integer) As String
+        Dim c As DataRow = FindOne("Cartons", "CartonID", CartonID)
+        If c Is Nothing Then Return "Carton " & CartonID & " not found."
+        If Not IsDBNull(c("VerifiedBy")) Then Return "Carton " & c("CartonNumber") & " has been verified and cannot be deleted."
+        For Each l As DataRow In Find("CartonLines", "CartonID", CartonID)
+            l.Delete()
+        Next
+        c.Delete()
+        Data.AcceptChanges()
+        Return ""
+    End Function
+
+    ''' <summary>The carton with the ship-to address of its order (no row for an unknown carton).</summary>
+    <WebMethod()>
+    Public Function CartonLabelContents(ByVal dblCartonID As Double) As DataSet
+        Dim c As DataRow = FindOne("Cartons", "CartonID", CInt(dblCartonID))
+        Dim t As DataTable = CartonTable(If(c Is Nothing, New DataRow() {}, {c}))
+        For Each col As String In {"LocationName", "Address1", "City", "State", "Zip"}
+            t.Columns.Add(col)
+            If c IsNot Nothing Then t.Rows(0)(col) = FindOne("Orders", "DocumentID", c("DocumentID"))(col)
+        Next
+        Return DataSetOf(t)
+    End Function
+
+    <WebMethod(MessageName:="ReturnCartonListWithDocNumber")>
+    Public Function ReturnCartonList(ByVal strDocumentNumber As String) As DataSet
+        Dim o As DataRow = OrderByNumber(strDocumentNumber)
+        Return DataSetOf(CartonTable(If(o Is Nothing, New List(Of DataRow), CartonsOf(o("DocumentID")))))
+    End Function
+
+    <WebMethod()>
+    Public Function ReturnCartonLines(ByVal CartonID As Integer) As DataSet
+        Return LinesOf(CartonID)
+    End Function
+
+    ''' <summary>Packs a part into a carton: it must be on the carton's order, and all its cartons together
+    ''' hold no more of it than was picked.</summary>
+    <WebMethod(MessageName:="InsertCartonLineWithoutLotID")>
+    Public Function InsertCartonLine(ByVal CartonID As Integer, ByVal PartID As Integer, ByVal QTY As Double, ByVal Notes As String, ByVal SerialNumber As String) As DataSet
+        Dim c As DataRow = FindOne("Cartons", "CartonID", CartonID)
+        If c Is Nothing Then Return LineError("Carton " & CartonID & " not found.")
+        Dim p As DataRow = FindOne("Parts", "PartID", PartID)
+        If p Is Nothing OrElse FindOne("OrderLines", "DocumentID", c("DocumentID"), "PartID", PartID) Is Nothing Then Return LineError("Part " & PartID & " is not on this order.")
+        Dim left As Decimal = LeftToPack(c("DocumentID"), PartID)
+        If CDec(QTY) > left Then Return LineError("Qty " & Q5(CDec(QTY)) & " of " & p("PartName") & " is more than the picked qty left to pack (" & Q5(left) & ").")
+        Dim l As DataRow = FindOne("CartonLines", "CartonID", CartonID, "PartID", PartID)
+        If l Is Nothing Then
+            Data.Tables("CartonLines").Rows.Add(NextID("CartonLines", "CartonLineID"), CartonID, PartID, CDec(QTY))
+        Else
+            l("QTY") = CDec(l("QTY")) + CDec(QTY)
+        End If
+        Return LinesOf(CartonID)
+    End Function
+
+    ''' <summary>Sets a carton line's quantity (0 removes the line), within the picked quantity.</summary>
+    <WebMethod(MessageName:="UpdateCartonLineWithoutLotID")>
+    Public Function UpdateCartonLine(ByVal CartonLineID As Integer, ByVal CartonID As Integer, ByVal PartID As Integer, ByVal QTY As Double, ByVal Notes As String, ByVal SerialNumber As String) As DataSet
+        Dim l As DataRow = FindOne("CartonLines", "CartonLineID", CartonLineID, "CartonID", CartonID)
+        If l Is Nothing Then Return LineError("Carton line " & CartonLineID & " not found.")
+        Dim left As Decimal = LeftToPack(FindOne("Cartons", "CartonID", CartonID)("DocumentID"), CInt(l("PartID")), CartonLineID)
+        If QTY < 0 OrElse CDec(QTY) > left Then Return LineError("Qty " & Q5(CDec(QTY)) & " is not between 0 and the picked qty left to pack (" & Q5(left) & ").")
+        If QTY = 0 Then
+            l.Delete()
+            Data.AcceptChanges()
+        Else
+            l("QTY") = CDec(QTY)
+        End If
+        Return LinesOf(CartonID)
+    End Function
+
+    ''' <summary>Packs into this carton whatever of the order is picked and in no carton yet.</summary>
+    <WebMethod()>
+    Public Function InsertCartonLinesForRemainingParts(ByVal CartonID As Integer) As DataSet
+        Dim c As DataRow = FindOne("Cartons", "CartonID", CartonID)
+        If c Is Nothing Then Return LineError("Carton " & CartonID & " not found.")
+        For Each partID As Integer In Find("OrderLines", "DocumentID", c("DocumentID")).Select(Function(l) CInt(l("PartID"))).Distinct().ToList()
+            Dim left As Decimal = LeftToPack(c("DocumentID"), partID)
+            If left > 0 Then InsertCartonLine(CartonID, partID, left, "", "")
+        Next
+        Return LinesOf(CartonID)
+    End Function
+
+    <WebMethod()>
+    Public Function UpdateCartonWithNotes(ByVal dblCartonID As Double, ByVal strTrackingNumber As String, ByVal strNotes As String) As Double
+        Dim c As DataRow = FindOne("Cartons", "CartonID", CInt(dblCartonID))
+        If c Is Nothing Then Throw Refuse("Carton " & dblCartonID & " not found.")
+        c("TrackingNumber") = strTrackingNumber.Trim()
+        c("Notes") = strNotes
+        Return dblCartonID
+    End Function
+
+    <WebMethod()>
+    Public Function UpdateCartonAttributes(ByVal dblCartonID As Double, ByVal dblWeight As Double, ByVal dblLength As Double, ByVal dblWidth As Double, ByVal dblHeight As Double, ByVal strCustom01 As String, ByVal strCustom02 As String, ByVal strCustom03 As String, ByVal strCustom04 As String) As Double
+        Dim c As DataRow = FindOne("Cartons", "CartonID", CInt(dblCartonID))
+        If c Is Nothing Then Throw Refuse("Carton " & dblCartonID & " not found.")
+        If Math.Min(Math.Min(dblWeight, dblLength), Math.Min(dblWidth, dblHeight)) < 0 Then Throw Refuse("Weight and dimensions cannot be negative.")
+        c("dWeight") = dblWeight : c("dLength") = dblLength : c("dWidth") = dblWidth : c("dHeight") = dblHeight
+        c("Custom01") = strCustom01 : c("Custom02") = strCustom02 : c("Custom03") = strCustom03 : c("Custom04") = strCustom04
+        Return dblCartonID
+    End Function
+
+    ''' <summary>The order's ship-to for the carrier (no row for an unknown order).</summary>
+    <WebMethod()>
+    Public Function GetDocShippingInfo(ByVal DocName As String) As DataSet
+        Dim o As DataRow = OrderByNumber(DocName)
+        Dim t As DataTable = Reply("ShipInfo", If(o Is Nothing, New DataRow() {}, {o}), "DocumentID", "DocNumber", "ShipType", "ClientName", "ContactName", "ContactPhone",
+                                   "Address1", "Address2", "City", "State", "Zip", "Country")
+        If o IsNot Nothing Then
+            Dim st As DataRow = FindOne("ShippingTypes", "ShippingTypeID", o("ShippingTypeID"))
+            If st IsNot Nothing Then t.Rows(0)("ShipType") = st("Type")
+            t.Rows(0)("ClientName") = FindOne("Clients", "ClientID", o("ClientID"))("ClientName")
+        End If
+        Return DataSetOf(t)
+    End Function
+
+    <WebMethod()>
+    Public Function GetShippers() As DataSet
+        Return DataSetOf(Reply("Shippers", Find("Shippers"), "ShipperId", "ShipperName"))
+    End Function
+
+    <WebMethod()>
+    Public Function GetAvailableShippersAndAccountInfo() As DataSet
+        Dim cols As String() = Data.Tables("ShipperAccounts").Columns.Cast(Of DataColumn)().Select(Function(c) c.ColumnName).ToArray()
+        Return DataSetOf(Reply("Accounts", Find("ShipperAccounts"), cols))
+    End Function
+
+    ''' <summary>Who verified and who delivered the order, and when (Nothing for an unknown order).</summary>
+    <WebMethod()>
+    Public Function GetDocumentIndicatorInfo(ByVal DocumentID As Integer) As IndicatorInfo
+        Dim o As DataRow = FindOne("Orders", "DocumentID", DocumentID)
+        If o Is Nothing Then Return Nothing
+        Return New IndicatorInfo With {
+            .verifiedBy = Text(o("LastVerifiedBy")), .verifiedByName = FullName(o("LastVerifiedBy")),
+            .verifiedOn = If(IsDBNull(o("LastVerifiedOn")), Nothing, CType(o("LastVerifiedOn"), Date?)),
+            .deliveredBy = Text(o("LastDeliveredBy")), .deliveredByName = FullName(o("LastDeliveredBy")),
+            .deliveredOn = If(IsDBNull(o("LastDeliveredOn")), Nothing, CType(o("LastDeliveredOn"), Date?))}
+    End Function
+
+    Private Shared Function Text(ByVal v As Object) As String
+        Return If(IsDBNull(v), Nothing, CStr(v))
+    End Function
+
+    ''' <summary>First and last name of the user with that main user name ("" when none).</summary>
+    Friend Shared Function FullName(ByVal mainUsername As Object) As String
+        Dim u As DataRow = If(IsDBNull(mainUsername), Nothing, FindOne("Users", "MainUsername", mainUsername))
+        Return If(u Is Nothing, "", u("FirstName") & " " & u("LastName"))
+    End Function
+
+    <WebMethod()>
+    Public Sub VerifyDocIsComplete(ByVal DocNumber As String, ByVal username As String)
+        Mark(DocNumber, "LastVerified", username)
+    End Sub
+
+    <WebMethod()>
+    Public Sub VerifyDocIsDelivered(ByVal DocNumber As String, ByVal username As String)
+        Mark(DocNumber, "LastDelivered", username)
+    End Sub
+
+    Private Shared Sub Mark(ByVal docNumber As String, ByVal what As String, ByVal username As String)
+        Dim o As DataRow = OrderByNumber(docNumber)
+        If o Is Nothing Then Throw Refuse("Order " & docNumber & " not found.")
+        o(what & "By") = username
+        o(what & "On") = Now
+    End Sub
+
+End Class
+
+''' <summary>Who verified and who delivered an order (GetDocumentIndicatorInfo).</summary>
+Public Class IndicatorInfo
+    Public verifiedBy As String
+    Public verifiedByName As String
+    <Xml.Serialization.XmlElement(IsNullable:=True)>
+    Public verifiedOn As Date?
+    Public deliveredBy As String
+    Public deliveredByName As String
+    <Xml.Serialization.XmlElement(IsNullable:=True)>
+    Public deliveredOn As Date?
 End Class

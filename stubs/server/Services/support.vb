@@ -67,6 +67,23 @@ Public Class support
         Return d
     End Function
 
+    ' --- Packing ---
+
+    ''' <summary>A customer's own action. Lorsavex / WavePickBindersEmail: the binders (the orders) of the wave
+    ''' pick named in input1 are sent to the printer in input2 and logged in table BinderEmails.</summary>
+    <WebMethod()>
+    Public Function dynByCustomer(ByVal actionInformation As clsDynByCustomer) As DataResult
+        Dim wave As String = If(actionInformation.input1, "").Trim(), printer As String = If(actionInformation.input2, "").Trim()
+        If wave = "" Then Return New DataResult With {.bIsError = True, .message = "Wave Pick Number is required."}
+        If printer = "" Then Return New DataResult With {.bIsError = True, .message = "Printer is required."}
+        Dim w As DataRow = FindOne("Waves", "WaveName", wave)
+        If w Is Nothing Then Return New DataResult With {.bIsError = True, .message = "Wave pick " & wave & " not found."}
+        Dim orders As List(Of String) = Find("Orders", "WaveID", w("WaveID")).Select(Function(o) CStr(o("DocNumber"))).ToList()
+        If orders.Count = 0 Then Return New DataResult With {.bIsError = True, .message = "Wave pick " & wave & " has no orders."}
+        Data.Tables("BinderEmails").Rows.Add(w("WaveName"), printer, String.Join(",", orders), Now)
+        Return New DataResult With {.message = orders.Count & " binder(s) of wave pick " & w("WaveName") & " (" & String.Join(", ", orders) & ") sent to " & printer & "."}
+    End Function
+
 End Class
 
 Public Class ExtraClientInfo
@@ -76,4 +93,26 @@ End Class
 
 Public Class ExtraServerInfo
     Public isBeta As Boolean
+End Class
+
+Public Enum InstanceType
+    Lorsavex
+End Enum
+
+Public Enum ActionType
+    WavePickBindersEmail
+End Enum
+
+Public Class clsDynByCustomer
+    Public instance As InstanceType
+    Public type As ActionType
+    Public input1 As String
+    Public input2 As String
+End Class
+
+''' <summary>Reply of dynByCustomer and the WavePick_* calls: a message, whether it is an error, and data.</summary>
+Public Class DataResult
+    Public message As String
+    Public bIsError As Boolean
+    Public ds As DataSet
 End Class
