@@ -6,9 +6,9 @@ Imports melviRel
 
 ''' <summary>
 ''' Shipping / Receiving > Ship, Verify Order and Packing against the server stand-in: orders picked for shipping
-''' (seed: SO-1001 partly picked with carton 1Z100200, SO-1002 picked, SO-1003 not picked, SO-1004 with cartons
-''' 1Z400001 and 1Z400002, master MO-500 of SO-1002 and SO-1003, wave W-7001), their cartons, the carrier and
-''' verification.
+''' (seed: SO-3001 partly picked with carton 1Z100200, SO-3002 picked, SO-3003 not picked, SO-3004 with cartons
+''' 3002 (1Z400001) and 3003 (1Z400002), master MO-3000 of SO-3002 and SO-3003, wave pick WAVE-30 of SO-3001 and
+''' SO-3002), their cartons, the carrier and verification.
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class ShipTests
@@ -98,9 +98,9 @@ Public Class ShipTests
         Using menu As New frmSubMenu1()
             menu.Show()
             Dim f As frmShipping = CType(Open(menu, "Ship"), frmShipping)
-            Find(f, "txtORD").Text = "so-1001"
+            Find(f, "txtORD").Text = "so-3001"
             Assert.Empty(Drive(Sub() Click(f, "btnNew_Click")))
-            Assert.Equal("SO-1001", Find(f, "txtORD").Text)
+            Assert.Equal("SO-3001", Find(f, "txtORD").Text)
             Assert.Equal("Incomplete", Find(f, "lblIncomplete").Text)
             Assert.Equal("FedEx Ground", Find(f, "lblShippingType").Text)
             Dim list As ListView = CType(Find(f, "lstTrNum"), ListView)
@@ -110,7 +110,7 @@ Public Class ShipTests
             Assert.Empty(Drive(Sub() Click(f, "btnAdd_Click")))
             Assert.Equal(tracking & " Added", Find(f, "lblMessage").Text)
             Assert.Contains(tracking, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text))
-            Assert.Single(Rows("Cartons", "DocumentID", "1", "TrackingNumber", tracking))
+            Assert.Single(Rows("Cartons", "DocumentID", "3001", "TrackingNumber", tracking))
 
             ' The same number again is refused on the screen.
             Find(f, "txtTrackingNumber").Text = tracking.ToLower()
@@ -119,7 +119,7 @@ Public Class ShipTests
 
             Click(f, "btnNew_Click")
             Assert.True(Find(f, "txtORD").Enabled)
-            Assert.NotEmpty(Rows("Events", "EventName", "Incomplete Shipping", "SendingType", "ShippingDocument", "Field", "1"))
+            Assert.NotEmpty(Rows("Events", "EventName", "Incomplete Shipping", "SendingType", "ShippingDocument", "Field", "3001"))
             f.Close()
         End Using
     End Sub
@@ -128,14 +128,14 @@ Public Class ShipTests
     Public Sub Ship_UnknownOrUnpickedOrdersAreNotOpened()
         Using f As New frmShipping()
             f.Show()
-            For Each doc In {"SO-9999", "SO-1003"}
+            For Each doc In {"SO-9999", "SO-3003"}
                 Find(f, "txtORD").Text = doc
                 Dim shown As List(Of String) = Drive(Sub() Click(f, "btnNew_Click"))
                 Assert.Equal(If(doc = "SO-9999", "Shipping Transaction Does Not Exist", "Shipping Transaction Has Not Been Picked"), shown.Single())
                 Assert.True(Find(f, "txtORD").Enabled)
             Next
             ' A master document asks which of its orders to open.
-            Find(f, "txtORD").Text = "MO-500"
+            Find(f, "txtORD").Text = "MO-3000"
             Dim lookup As dynGridLookup = Nothing
             Drive(Sub() Click(f, "btnNew_Click"), Answer(Of dynGridLookup)(Sub(d)
                                                                               lookup = d
@@ -149,7 +149,7 @@ Public Class ShipTests
     <Fact>
     Public Sub Ship_ChangeShipMethodListsTheCachedShipTypesAndCancelReturns()
         AlsoSet("SHIP_SHIPTYP_PICK=True")
-        Dim ship As frmShipping = OpenOrder("SO-1001")
+        Dim ship As frmShipping = OpenOrder("SO-3001")
         Assert.True(Find(ship, "btnShowChangeShipMethod").Visible)
         Click(ship, "btnShowChangeShipMethod_Click")
         Dim types As ComboBox = CType(Find(ship, "cmbShipType"), ComboBox)
@@ -166,7 +166,7 @@ Public Class ShipTests
     <Fact>
     Public Sub ShipCartons_PackNoMoreThanWasPickedAndAddAllPacksTheRest()
         AlsoSet("ALLOW_PICK_TO_CONTAINER=True")
-        Dim ship As frmShipping = OpenOrder("SO-1001")
+        Dim ship As frmShipping = OpenOrder("SO-3001")
         Dim tracking As String = "CT" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Find(ship, "txtTrackingNumber").Text = tracking
         Click(ship, "btnAdd_Click")
@@ -196,8 +196,8 @@ Public Class ShipTests
 
     <Fact>
     Public Sub ShipCartonAttributes_NegativeSizesAreRefusedAndNumbersSaved()
-        Dim cartonID As Integer = CInt(WS.Shipping().InsertCarton3("ATTR-1", 2, "").Tables(0).Rows(0)("CartonID"))
-        Using f As New frmShippingCartonAttributes("SO-1002", cartonID)
+        Dim cartonID As Integer = CInt(WS.Shipping().InsertCarton3("ATTR-1", 3002, "").Tables(0).Rows(0)("CartonID"))
+        Using f As New frmShippingCartonAttributes("SO-3002", cartonID)
             f.Show()
             Find(f, "txtWeight").Text = "-2"
             Assert.Equal({"Save Failed: Weight and dimensions cannot be negative."}, Drive(Sub() Click(f, "cmdSave_Click")).ToArray())
@@ -228,7 +228,7 @@ Public Class ShipTests
         reader.Start()
         Dim savedPrinter As String = SystemConstants.PrinterIP
         SystemConstants.PrinterIP = "127.0.0.1:" & CType(printer.LocalEndpoint, IPEndPoint).Port
-        Dim ship As frmShipping = OpenOrder("SO-1002")
+        Dim ship As frmShipping = OpenOrder("SO-3002")
         Try
             Dim shown As List(Of String) = Drive(Sub() Click(ship, "cmdCreateShippment_Click"),
                 Answer(Of frmCreateShipment)(Sub(c)
@@ -243,11 +243,11 @@ Public Class ShipTests
                                                          Click(d, "cmdAddPackage_Click")
                                                      End Sub))
             Assert.Empty(shown)
-            Dim sent As XElement = Rows("FedExShipments", "AccountNumber", "602214076", "TransactionId", "SO-1002 - Master 1").Last()
+            Dim sent As XElement = Rows("FedExShipments", "AccountNumber", "602214076", "TransactionId", "SO-3002 - Master 1").Last()
             Dim tracking As String = sent.Element("TrackingNumber").Value
             Assert.Matches("^79\d{10}$", tracking)
             Assert.Equal("STANDARD_OVERNIGHT", sent.Element("ServiceType").Value)
-            Dim carton As XElement = Rows("Cartons", "DocumentID", "2", "TrackingNumber", tracking).Single()
+            Dim carton As XElement = Rows("Cartons", "DocumentID", "3002", "TrackingNumber", tracking).Single()
             Assert.Contains("TO: Lee Park Borealis Labs", carton.Element("LblPrintOut").Value)
             Assert.Contains("12.5 LB", carton.Element("LblPrintOut").Value)
             Assert.Contains(tracking, CType(Find(ship, "lstTrNum"), ListView).Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text))
@@ -262,8 +262,8 @@ Public Class ShipTests
 
     <Fact>
     Public Sub ShipCreateShipment_TheCarrierRefusesAClosedAccountAndNoCartonIsMade()
-        Dim ship As frmShipping = OpenOrder("SO-1002")
-        Dim before As Integer = Rows("Cartons", "DocumentID", "2").Count
+        Dim ship As frmShipping = OpenOrder("SO-3002")
+        Dim before As Integer = Rows("Cartons", "DocumentID", "3002").Count
         Dim shown As List(Of String) = Drive(Sub() Click(ship, "cmdCreateShippment_Click"),
             Answer(Of frmCreateShipment)(Sub(c)
                                              CType(Find(c, "cmbAccount"), ComboBox).SelectedValue = 2
@@ -274,13 +274,13 @@ Public Class ShipTests
                                                      Click(d, "cmdAddPackage_Click")
                                                  End Sub))
         Assert.Equal({"Error In frmCreateShipment.CreateShipment()[reply notification]: Authentication Failed"}, shown.ToArray())
-        Assert.Equal(before, Rows("Cartons", "DocumentID", "2").Count)
+        Assert.Equal(before, Rows("Cartons", "DocumentID", "3002").Count)
         ship.Close()
     End Sub
 
     <Fact>
     Public Sub ShipSignature_TheReceiversSignatureAndNameAreKept()
-        Dim ship As frmShipping = OpenOrder("SO-1002")
+        Dim ship As frmShipping = OpenOrder("SO-3002")
         Dim shown As List(Of String) = Drive(Sub() Click(ship, "btnGetSignature_Click"),
             Answer(Of frmWorkOrderConfirm)(Sub(c)
                                                Click(c, "pictureBox1_Click")
@@ -291,7 +291,7 @@ Public Class ShipTests
                                            Click(d, "btnOk_Click")
                                        End Sub))
         Assert.Empty(shown)
-        Dim o As XElement = Rows("Orders", "DocumentID", "2").Single()
+        Dim o As XElement = Rows("Orders", "DocumentID", "3002").Single()
         Assert.Equal("Lee Park", o.Element("SignatureName").Value)
         Assert.StartsWith("Qk", o.Element("Signature").Value)         ' a bitmap ("BM") in base64
         ship.Close()
@@ -303,10 +303,10 @@ Public Class ShipTests
             menu.Show()
             Dim f As Form = Open(menu, "Verify Order")
             Assert.IsType(Of frmVerifyOrder)(f)
-            Find(f, "txtDocNum_WholeOrder").Text = "SO-1002-A"
+            Find(f, "txtDocNum_WholeOrder").Text = "so-3002"
             Assert.Empty(Drive(Sub() Click(f, "btnSubmit_WholeOrder_Click")))
             Assert.Equal("The order has been marked as verified.", Find(f, "lblMessage").Text)
-            Assert.Equal(Pat, Rows("Orders", "DocNumber", "SO-1002").Single().Element("LastVerifiedBy").Value)
+            Assert.Equal(Pat, Rows("Orders", "DocNumber", "SO-3002").Single().Element("LastVerifiedBy").Value)
 
             Find(f, "txtDocNum_WholeOrder").Text = "SO-42"
             Click(f, "btnSubmit_WholeOrder_Click")
@@ -318,7 +318,7 @@ Public Class ShipTests
     <Fact>
     Public Sub VerifyCartons_EachCartonOnceThenTheOrderIsVerified()
         AlsoSet("ALLOW_PICK_TO_CONTAINER=True")
-        Dim ship As frmShipping = OpenOrder("SO-1004")
+        Dim ship As frmShipping = OpenOrder("SO-3004")
         Dim shown As List(Of String) = Drive(Sub() Click(ship, "btnVerify_Click"), Answer(Of frmVerifyOrder)(
             Sub(v)
                 Dim scan = Function(carton As String) As String
@@ -326,16 +326,16 @@ Public Class ShipTests
                                Click(v, "btnSubmit_Cartons_Click")
                                Return Find(v, "lblMessage").Text
                            End Function
-                Assert.Equal("Carton 1 of SO-1004 verified. 1 carton left.", scan("1Z400001"))
-                Assert.Equal("User cancelled.", scan("2"))
+                Assert.Equal("Carton 1 of SO-3004 verified. 1 carton left.", scan("1Z400001"))
+                Assert.Equal("User cancelled.", scan("3002"))
                 Assert.Equal("Invalid carton 1Z100200 for the order!", scan("1Z100200"))
-                Assert.Equal("Carton 2 of SO-1004 verified. All cartons verified.", scan("1z400002"))
+                Assert.Equal("Carton 2 of SO-3004 verified. All cartons verified.", scan("1z400002"))
                 v.Close()
             End Sub))
-        Assert.StartsWith("Carton 1 of SO-1004 was verified by Pat Picker on ", shown.Single())
-        Assert.Equal(Pat, Rows("Orders", "DocNumber", "SO-1004").Single().Element("LastVerifiedBy").Value)
+        Assert.StartsWith("Carton 1 of SO-3004 was verified by Pat Picker on ", shown.Single())
+        Assert.Equal(Pat, Rows("Orders", "DocNumber", "SO-3004").Single().Element("LastVerifiedBy").Value)
         Assert.Equal(Drawing.Color.Green, Find(ship, "lblVerified").ForeColor)
-        Assert.True(Rows("Cartons", "DocumentID", "4").All(Function(c) CStr(c.Element("VerifiedBy")) = Pat))
+        Assert.True(Rows("Cartons", "DocumentID", "3004").All(Function(c) CStr(c.Element("VerifiedBy")) = Pat))
         ship.Close()
     End Sub
 
@@ -345,12 +345,12 @@ Public Class ShipTests
             menu.Show()
             Dim f As Form = Open(menu, "Packing")
             Assert.Equal("Print Binders", f.Text)
-            Find(f, "txtInput1").Text = "W-7001"
+            Find(f, "txtInput1").Text = "WAVE-30"
             Find(f, "txtInput2").Text = "PACK-PRN-2"
             Click(f, "btnSubmit_Click")
-            Assert.Equal("2 binder(s) of wave pick W-7001 (SO-1001, SO-1002) sent to PACK-PRN-2.", Find(f, "lblError").Text)
+            Assert.Equal("2 binder(s) of wave pick WAVE-30 (SO-3001, SO-3002) sent to PACK-PRN-2.", Find(f, "lblError").Text)
             Assert.Equal("", Find(f, "txtInput1").Text)
-            Assert.Single(Rows("BinderEmails", "WaveName", "W-7001", "Printer", "PACK-PRN-2", "Orders", "SO-1001,SO-1002"))
+            Assert.Single(Rows("BinderEmails", "WaveName", "WAVE-30", "Printer", "PACK-PRN-2", "Orders", "SO-3001,SO-3002"))
             f.Close()
         End Using
     End Sub
@@ -359,11 +359,11 @@ Public Class ShipTests
     Public Sub Packing_UnknownOrEmptyWavesAreRefusedAndPackingNeedsItsSetting()
         Using f As New frmDynByCustomer(WELMETEC_Support.InstanceType.Lorsavex, WELMETEC_Support.ActionType.WavePickBindersEmail)
             f.Show()
-            For Each w In {"W-9999", "W-7002"}
+            For Each w In {"WAVE-99", "WAVE-31"}
                 Find(f, "txtInput1").Text = w
                 Find(f, "txtInput2").Text = "PACK-PRN-2"
                 Click(f, "btnSubmit_Click")
-                Assert.Equal(If(w = "W-9999", "Wave pick W-9999 not found.", "Wave pick W-7002 has no orders."), Find(f, "lblError").Text)
+                Assert.Equal(If(w = "WAVE-99", "Wave pick WAVE-99 not found.", "Wave pick WAVE-31 has no orders."), Find(f, "lblError").Text)
                 Assert.Equal(Drawing.Color.Red, Find(f, "lblError").ForeColor)
             Next
         End Using

@@ -5,11 +5,27 @@ Public Class notification
     Inherits WebService
 
     ' --- Ship ---
-
-    ''' <summary>Logs a program event (e.g. "Complete Shipping" of a ShippingDocument and its ID) in table Events.</summary>
+    ''' <summary>Keeps the event (table Events) for whoever subscribes to it.</summary>
     <WebMethod()>
     Public Sub ETrackEvent(ByVal eventName As String, ByVal sendingType As String, ByVal field As String)
         Data.Tables("Events").Rows.Add(eventName, sendingType, field, Now)
     End Sub
+
+    ''' <summary>Label text of a template (table LabelTemplates) with each {Name} replaced by the value given under
+    ''' that name; empty for an unknown template.</summary>
+    <WebMethod()>
+    Public Function GenericParameterTemplate(ByVal TemplateName As String, ByVal FieldName As String, ByVal Value As String) As Char()
+        Return Fill(TemplateName, FieldName, Value)
+    End Function
+
+    Private Function Fill(ByVal template As String, ByVal ParamArray pairs() As String) As Char()
+        Dim t As DataRow = FindOne("LabelTemplates", "TemplateName", template)
+        If t Is Nothing Then Return New Char() {}
+        Dim body As String = CStr(t("Body"))
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            body = body.Replace("{" & pairs(i) & "}", pairs(i + 1))
+        Next
+        Return body.ToCharArray()
+    End Function
 
 End Class

@@ -6,12 +6,8 @@ Public Class shipping
 
     ' --- Ship, Verify Order ---
 
-    ''' <summary>A sales order by its number; a scanned suffix ("SO-1001-A") still finds SO-1001.</summary>
     Friend Shared Function OrderByNumber(ByVal docNumber As String) As DataRow
-        If String.IsNullOrEmpty(docNumber) Then Return Nothing
-        Dim o As DataRow = FindOne("Orders", "DocNumber", docNumber.Trim())
-        If o Is Nothing AndAlso docNumber.Contains("-") Then o = FindOne("Orders", "DocNumber", docNumber.Substring(0, docNumber.LastIndexOf("-"c)))
-        Return o
+        Return FindOne("Orders", "DocNumber", docNumber)
     End Function
 
     Friend Shared Function CartonsOf(ByVal documentID As Object) As List(Of DataRow)
@@ -22,7 +18,7 @@ Public Class shipping
     Private Shared Function LeftToPack(ByVal documentID As Object, ByVal partID As Integer, Optional ByVal exceptLine As Integer = -1) As Decimal
         Dim left As Decimal = Find("OrderLines", "DocumentID", documentID, "PartID", partID).Sum(Function(l) CDec(l("QTYShipped")))
         For Each c As DataRow In CartonsOf(documentID)
-            left -= Find("CartonLines", "CartonID", c("CartonID"), "PartID", partID).Where(Function(l) CInt(l("CartonLineID")) <> exceptLine).Sum(Function(l) CDec(l("QTY")))
+            left -= Find("CartonLines", "CartonID", c("CartonID"), "PartID", partID).Where(Function(l) Not l("CartonLineID").Equals(exceptLine)).Sum(Function(l) CDec(l("QTY")))
         Next
         Return left
     End Function
@@ -62,7 +58,7 @@ Public Class shipping
     End Function
 
     Private Shared Function NewCarton(ByVal TrackingNumber As String, ByVal DocumentID As Integer, ByVal Notes As String, ByVal LblPrintOut As String) As DataSet
-        If FindOne("Orders", "DocumentID", DocumentID) Is Nothing Then Throw Refuse("Order " & DocumentID & " not found.")
+        If FindOne("Orders", "DocumentID", DocumentID) Is Nothing Then Throw Refuse("Order " & DocumentID & " does not exist.")
         Dim c As DataRow = Data.Tables("Cartons").NewRow()
         c("CartonID") = NextID("Cartons", "CartonID")
         c("DocumentID") = DocumentID
@@ -91,6 +87,7 @@ Public Class shipping
         Return DataSetOf(doc, totals, CartonTable(If(o Is Nothing, New List(Of DataRow), CartonsOf(o("DocumentID")))))
     End Function
 
+    ''' <summary>A new carton of an order, numbered after its last one.</summary>
     <WebMethod()>
     Public Function InsertCarton3(ByVal TrackingNumber As String, ByVal DocumentID As Integer, ByVal Notes As String) As DataSet
         Return NewCarton(TrackingNumber, DocumentID, Notes, Nothing)
@@ -139,22 +136,22 @@ Public Class shipping
         Return LinesOf(CartonID)
     End Function
 
-    ''' <summary>Packs a part into a carton: it must be on the carton's order, and all its cartons together
-    ''' hold no more of it than was picked.</summary>
     <WebMethod(MessageName:="InsertCartonLineWithoutLotID")>
     Public Function InsertCartonLine(ByVal CartonID As Integer, ByVal PartID As Integer, ByVal QTY As Double, ByVal Notes As String, ByVal SerialNumber As String) As DataSet
+        Return InsertCartonLine(CartonID, PartID, QTY, Notes, SerialNumber, Nothing)
+    End Function
+
+    ''' <summary>Packs a part into a carton, a line of its own with its serial or lot number: the part must be on the
+    ''' carton's order, and all its cartons together hold no more of it than was picked.</summary>
+    <WebMethod(MessageName:="InsertCartonLineWithLotNumber")>
+    Public Function InsertCartonLine(ByVal CartonID As Integer, ByVal PartID As Integer, ByVal QTY As Double, ByVal Notes As String, ByVal SerialNumber As String, ByVal LotNumber As String) As DataSet
         Dim c As DataRow = FindOne("Cartons", "CartonID", CartonID)
-        If c Is Nothing Then Return LineError("Carton " & CartonID & " not found.")
+        If c Is Nothing Then Return LineError("Carton " & CartonID & " does not exist.")
         Dim p As DataRow = FindOne("Parts", "PartID", PartID)
         If p Is Nothing OrElse FindOne("OrderLines", "DocumentID", c("DocumentID"), "PartID", PartID) Is Nothing Then Return LineError("Part " & PartID & " is not on this order.")
         Dim left As Decimal = LeftToPack(c("DocumentID"), PartID)
         If CDec(QTY) > left Then Return LineError("Qty " & Q5(CDec(QTY)) & " of " & p("PartName") & " is more than the picked qty left to pack (" & Q5(left) & ").")
-        Dim l As DataRow = FindOne("CartonLines", "CartonID", CartonID, "PartID", PartID)
-        If l Is Nothing Then
-            Data.Tables("CartonLines").Rows.Add(NextID("CartonLines", "CartonLineID"), CartonID, PartID, CDec(QTY))
-        Else
-            l("QTY") = CDec(l("QTY")) + CDec(QTY)
-        End If
+        Data.Tables("CartonLines").Rows.Add(CartonID, PartID, QTY, If(SerialNumber = "", Nothing, SerialNumber), LotNumber, Notes, NextID("CartonLines", "CartonLineID"))
         Return LinesOf(CartonID)
     End Function
 

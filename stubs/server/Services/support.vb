@@ -70,18 +70,18 @@ Public Class support
     ' --- Packing ---
 
     ''' <summary>A customer's own action. Lorsavex / WavePickBindersEmail: the binders (the orders) of the wave
-    ''' pick named in input1 are sent to the printer in input2 and logged in table BinderEmails.</summary>
+    ''' pick task named in input1 are sent to the printer in input2 and logged in table BinderEmails.</summary>
     <WebMethod()>
     Public Function dynByCustomer(ByVal actionInformation As clsDynByCustomer) As DataResult
         Dim wave As String = If(actionInformation.input1, "").Trim(), printer As String = If(actionInformation.input2, "").Trim()
         If wave = "" Then Return New DataResult With {.bIsError = True, .message = "Wave Pick Number is required."}
         If printer = "" Then Return New DataResult With {.bIsError = True, .message = "Printer is required."}
-        Dim w As DataRow = FindOne("Waves", "WaveName", wave)
+        Dim w As DataRow = FindOne("Tasks", "TaskName", wave, "TaskType", "Wave Pick")
         If w Is Nothing Then Return New DataResult With {.bIsError = True, .message = "Wave pick " & wave & " not found."}
-        Dim orders As List(Of String) = Find("Orders", "WaveID", w("WaveID")).Select(Function(o) CStr(o("DocNumber"))).ToList()
+        Dim orders As List(Of String) = Find("Orders", "TaskGUID", w("GUID")).Select(Function(o) CStr(o("DocNumber"))).ToList()
         If orders.Count = 0 Then Return New DataResult With {.bIsError = True, .message = "Wave pick " & wave & " has no orders."}
-        Data.Tables("BinderEmails").Rows.Add(w("WaveName"), printer, String.Join(",", orders), Now)
-        Return New DataResult With {.message = orders.Count & " binder(s) of wave pick " & w("WaveName") & " (" & String.Join(", ", orders) & ") sent to " & printer & "."}
+        Data.Tables("BinderEmails").Rows.Add(w("TaskName"), printer, String.Join(",", orders), Now)
+        Return New DataResult With {.message = orders.Count & " binder(s) of wave pick " & w("TaskName") & " (" & String.Join(", ", orders) & ") sent to " & printer & "."}
     End Function
 
 End Class
@@ -110,7 +110,6 @@ Public Class clsDynByCustomer
     Public input2 As String
 End Class
 
-''' <summary>Reply of dynByCustomer and the WavePick_* calls: a message, whether it is an error, and data.</summary>
 Public Class DataResult
     Public message As String
     Public bIsError As Boolean

@@ -5,15 +5,15 @@ Public Class transactions
     Inherits WebService
 
     ' --- Ship, Verify Order ---
-
-    ''' <summary>The master document of that number, -1 when it is none.</summary>
+    ''' <summary>The order of that number when other orders name it as their master, else -1.</summary>
     <WebMethod()>
     Public Function MasterDocumentID(ByVal strDocNumber As String) As Integer
-        Dim m As DataRow = FindOne("MasterDocuments", "DocNumber", strDocNumber)
-        Return If(m Is Nothing, -1, CInt(m("MasterDocumentID")))
+        Dim o As DataRow = FindOne("Orders", "DocNumber", strDocNumber)
+        Return If(o IsNot Nothing AndAlso Find("Orders", "MasterDocumentID", o("DocumentID")).Count > 0, CInt(o("DocumentID")), -1)
     End Function
 
-    ''' <summary>The orders of a master document (table Table, as the sub document lookup maps it).</summary>
+    ''' <summary>The orders of a master order (table Table, as the sub document lookup maps it); by location: those
+    ''' filled from the user's location.</summary>
     <WebMethod()>
     Public Function ShipSubDocumentsOfMasterDocument(ByVal MasterDocumentID As Integer) As DataSet
         Return SubDocuments(Find("Orders", "MasterDocumentID", MasterDocumentID))
@@ -21,50 +21,53 @@ Public Class transactions
 
     <WebMethod()>
     Public Function ShipSubDocumentsOfMasterDocumentByLocation(ByVal MasterDocumentID As Integer, ByVal LocationID As Integer) As DataSet
-        Return SubDocuments(Find("Orders", "MasterDocumentID", MasterDocumentID, "LocationID", LocationID))
+        Return SubDocuments(Find("Orders", "MasterDocumentID", MasterDocumentID, "FROMLocationID", LocationID))
     End Function
 
     Private Shared Function SubDocuments(ByVal orders As List(Of DataRow)) As DataSet
         Dim t As DataTable = Reply("Table", orders, "DocNumber", "FromClientName", "FromLocationName", "ToClientName", "ToLocationName", "StatusName")
         For i As Integer = 0 To orders.Count - 1
-            Dim lines As List(Of DataRow) = Find("OrderLines", "DocumentID", orders(i)("DocumentID"))
-            Dim picked As Decimal = lines.Sum(Function(l) CDec(l("QTYShipped")))
             t.Rows(i)("FromClientName") = FindOne("Clients", "ClientID", orders(i)("ClientID"))("ClientName")
             t.Rows(i)("ToClientName") = t.Rows(i)("FromClientName")
             t.Rows(i)("ToLocationName") = orders(i)("LocationName")
-            t.Rows(i)("StatusName") = If(picked = 0, "Open", If(picked < lines.Sum(Function(l) CDec(l("QTY"))), "Partly Picked", "Picked"))
+            t.Rows(i)("StatusName") = orders(i)("Status")
         Next
         Return DataSetOf(t)
     End Function
 
-    ''' <summary>The lines of a sales order with their parts (no rows for an unknown order).</summary>
+    ''' <summary>An order's lines with their parts, client and ship-to (table 0), the serial numbers picked on it
+    ''' (table 1) and the parts' cross references, here the UPC (table 2); no lines for an unknown number.</summary>
     <WebMethod()>
     Public Function SalesOrderDocument(ByVal strDocumentName As String) As DataSet
-        Dim o As DataRow = shipping.OrderByNumber(strDocumentName)
-        Dim t As New DataTable("Lines")
-        For Each c As String In {"DocumentDetailID", "DocumentID", "DocNumber", "PartID", "QTY", "QTYShipped", "PartName", "PartDescription"}
-            t.Columns.Add(c, If(c.StartsWith("QTY"), GetType(Decimal), If(c.EndsWith("ID"), GetType(Integer), GetType(String))))
+        Dim o As DataRow = FindOne("Orders", "DocNumber", strDocumentName)
+        Dim lines As List(Of DataRow) = If(o Is Nothing, New List(Of DataRow), Find("OrderLines", "DocumentID", o("DocumentID")))
+        Dim t As DataTable = Reply("Result", lines, "DocumentID", "DocumentDetailID", "PartID", "QTY", "QTYShipped", "Code", "PONumber")
+        For Each c As String In {"DocNumber", "PartName", "PartDescription", "ClientName", "LocationName"}
+            t.Columns.Add(c)
         Next
-        If o IsNot Nothing Then
-            For Each l As DataRow In Find("OrderLines", "DocumentID", o("DocumentID"))
-                Dim p As DataRow = FindOne("Parts", "PartID", l("PartID"))
-                t.Rows.Add(l("DocumentDetailID"), o("DocumentID"), o("DocNumber"), l("PartID"), l("QTY"), l("QTYShipped"), p("PartName"), p("Description"))
-            Next
-        End If
-        Return DataSetOf(t)
+        t.Columns.Add("LocationID", GetType(Integer))
+        t.Columns.Add("FROMLocationID", GetType(Integer))
+        t.Columns.Add("RequiresSerialNumber", GetType(Boolean))
+        t.Columns.Add("RequiresLot", GetType(Boolean))
+        Dim xrefs As DataTable = Reply("Xrefs", New DataRow() {}, "PartName", "UPC")
+        For Each r As DataRow In t.Rows
+            Dim p As DataRow = FindOne("Parts", "PartID", r("PartID"))
+            r.ItemArray = r.ItemArray.Take(7).Concat({o("DocNumber"), p("PartName"), p("Description"), FindOne("Clients", "ClientID", o("ClientID"))("ClientName"), o("LocationName"), o("LocationID"), o("FROMLocationID"), p("IsSerialized"), p("IsLot")}).ToArray()
+            If Not IsDBNull(p("UPC")) AndAlso xrefs.Select("PartName = '" & CStr(p("PartName")).Replace("'", "''") & "'").Length = 0 Then xrefs.Rows.Add(p("PartName"), p("UPC"))
+        Next
+        Return DataSetOf(t, Reply("Serials", Data.Tables("OrderPicks").Select("SerialNumber IS NOT NULL").Where(Function(k) lines.Any(Function(l) l("DocumentDetailID").Equals(k("DocumentDetailID")))), "SerialNumber"), xrefs)
     End Function
 
-    ''' <summary>The order's ID, -1 when no order has that number.</summary>
     <WebMethod()>
     Public Function DocumentID(ByVal strDocumentNumber As String) As Double
-        Dim o As DataRow = shipping.OrderByNumber(strDocumentNumber)
+        Dim o As DataRow = FindOne("Orders", "DocNumber", strDocumentNumber)
         Return If(o Is Nothing, -1, CDbl(o("DocumentID")))
     End Function
 
     <WebMethod()>
     Public Function DocumentNumber(ByVal dblDocumentID As Double) As String
         Dim o As DataRow = FindOne("Orders", "DocumentID", CInt(dblDocumentID))
-        If o Is Nothing Then Throw Refuse("Order " & dblDocumentID & " not found.")
+        If o Is Nothing Then Throw Refuse("Document " & dblDocumentID & " does not exist.")
         Return CStr(o("DocNumber"))
     End Function
 
