@@ -121,6 +121,23 @@ Public Class support
         Dim a As DataRow = FindOne("Assets", "SerialNumber", strSerialNumber)
         Return If(a Is Nothing, -1, CDbl(a("AssetID")))
     End Function
+
+    ' --- Packing ---
+
+    ''' <summary>A customer's own action. Lorsavex / WavePickBindersEmail: the binders (the orders) of the wave
+    ''' pick task named in input1 are sent to the printer in input2 and logged in table BinderEmails.</summary>
+    <WebMethod()>
+    Public Function dynByCustomer(ByVal actionInformation As clsDynByCustomer) As DataResult
+        Dim wave As String = If(actionInformation.input1, "").Trim(), printer As String = If(actionInformation.input2, "").Trim()
+        If wave = "" Then Return New DataResult With {.bIsError = True, .message = "Wave Pick Number is required."}
+        If printer = "" Then Return New DataResult With {.bIsError = True, .message = "Printer is required."}
+        Dim w As DataRow = FindOne("Tasks", "TaskName", wave, "TaskType", "Wave Pick")
+        If w Is Nothing Then Return New DataResult With {.bIsError = True, .message = "Wave pick " & wave & " not found."}
+        Dim orders As List(Of String) = Find("Orders", "TaskGUID", w("GUID")).Select(Function(o) CStr(o("DocNumber"))).ToList()
+        If orders.Count = 0 Then Return New DataResult With {.bIsError = True, .message = "Wave pick " & wave & " has no orders."}
+        Data.Tables("BinderEmails").Rows.Add(w("TaskName"), printer, String.Join(",", orders), Now)
+        Return New DataResult With {.message = orders.Count & " binder(s) of wave pick " & w("TaskName") & " (" & String.Join(", ", orders) & ") sent to " & printer & "."}
+    End Function
 End Class
 
 Public Class ExtraClientInfo
@@ -130,4 +147,25 @@ End Class
 
 Public Class ExtraServerInfo
     Public isBeta As Boolean
+End Class
+
+Public Enum InstanceType
+    Lorsavex
+End Enum
+
+Public Enum ActionType
+    WavePickBindersEmail
+End Enum
+
+Public Class clsDynByCustomer
+    Public instance As InstanceType
+    Public type As ActionType
+    Public input1 As String
+    Public input2 As String
+End Class
+
+Public Class DataResult
+    Public message As String
+    Public bIsError As Boolean
+    Public ds As DataSet
 End Class
