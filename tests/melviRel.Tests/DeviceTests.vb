@@ -101,6 +101,7 @@ Public Class StorageTests
     <Fact>
     Public Sub StorageCardWithHostIniIsFoundUnderTheRoot()
         Dim card As String = NewCard("host=etrack" & vbCrLf)
+        Dim before As Object = StoragePath.GetValue(Nothing)
         Try
             StoragePath.SetValue(Nothing, Nothing)
             Dim dir As String = Common.GetStorageDirectory()
@@ -109,13 +110,14 @@ Public Class StorageTests
             Assert.Equal("/", Path.GetDirectoryName(dir.TrimEnd("\"c)))
         Finally
             Directory.Delete(card, True)
-            StoragePath.SetValue(Nothing, Nothing)
+            StoragePath.SetValue(Nothing, before)
         End Try
     End Sub
 
     <Fact>
     Public Sub HostIniValuesGoToTheRegistry()
         Dim card As String = NewCard("hostoverride=127.0.0.1:8123" & vbCrLf & "username=tester" & vbCrLf & "password=x=y" & vbCrLf)
+        Dim before As Object = StoragePath.GetValue(Nothing)
         Try
             Dim key As Native.RegistryKey = Native.Registry.LocalMachine.CreateSubKey("SOFTWARE\Welmetec\eTrack")
             key.DeleteValue("password", False)
@@ -127,7 +129,10 @@ Public Class StorageTests
             Assert.Null(key.GetValue("password"))
         Finally
             Directory.Delete(card, True)
-            StoragePath.SetValue(Nothing, Nothing)
+            StoragePath.SetValue(Nothing, before)
+            ' the host setting of the card before (the server tests') comes back
+            If before IsNot Nothing Then SystemUtil.ReadSettings(Nothing, Nothing)
+            WS.ClearConnectionInfo()
         End Try
     End Sub
 End Class

@@ -19,6 +19,7 @@ Public Class WarehouseServerFixture
     Public Const WebPassword As String = "wh-secret"
     Public ReadOnly Host As String
     Private ReadOnly Server As Process
+    Private ReadOnly Card As String
 
     Public Sub New()
         Dim l As New Sockets.TcpListener(IPAddress.Loopback, 0)
@@ -40,6 +41,10 @@ Public Class WarehouseServerFixture
                 Threading.Thread.Sleep(100)
             End Try
         Next
+        ' The tests' own storage card, so that no card of a start (run.sh) or of another run is read or written.
+        Card = Path.Combine(Path.GetTempPath(), "melviRel.Tests card " & Host.Split(":"c)(1))
+        Directory.CreateDirectory(Card)
+        GetType(Common).GetField("_storagePath", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Card & "\")
         File.WriteAllLines(HostIni, New String() {"hostoverride=" & Host, "username=" & WebUser, "password=" & WebPassword})
         SystemUtil.ReadSettings(SystemConstants.PrinterIP, SystemConstants.WHPrintingURL)
         WS.ClearConnectionInfo()
@@ -63,6 +68,7 @@ Public Class WarehouseServerFixture
     Public Sub Dispose() Implements IDisposable.Dispose
         Server.Kill()
         Server.WaitForExit()
+        Directory.Delete(Card, True)
     End Sub
 End Class
 
@@ -104,7 +110,8 @@ Public Module Dialogs
         target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, New Object() {Nothing, EventArgs.Empty})
     End Sub
 
+    ''' <summary>A form's control by its field (the device's designer names no controls).</summary>
     Public Function Find(ByVal f As Control, ByVal name As String) As Control
-        Return f.Controls.Find(name, True).Single()
+        Return CType(f.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f, Nothing), Control)
     End Function
 End Module
