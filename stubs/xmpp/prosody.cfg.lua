@@ -13,4 +13,4 @@ modules_enabled = { "roster", "saslauth", "disco", "ping", "groups", "offline" }
 modules_disabled = { "s2s", "tls" }
 groups_file = ENV_BARK_DIR .. "/groups.txt"
 
-VirtualHost "localhost"
+VirtualHost(ENV_BARK_DOMAIN)

@@ -32,6 +32,7 @@ Public Class LoginTests
         Dim menu As frmMenu = Application.OpenForms.OfType(Of frmMenu)().Single()
         Assert.Equal("Pat Picker", Find(menu, "lblCurrentUser").Text)
         Assert.Equal("False", Settings("APP_BARK_ENABLE"))
+        Assert.DoesNotContain("Bark", From item In CType(Find(menu, "lb"), ListBoxEx).Items.Cast(Of ListItem)() Select item.Text)
         Assert.True(ping.Enabled)
 
         Click(menu.Controls.OfType(Of TopMenu)().Single(), "picLogout_Click")

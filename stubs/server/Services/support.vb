@@ -32,7 +32,7 @@ Public Class support
     End Function
 
     ''' <summary>The user row, the permissions of the user's group (Name, Flags) and the settings as one
-    ''' "Name=Value;..." text in table Settings. A wrong name or password is refused.</summary>
+    ''' "Name=Value;..." text in table Settings, the group's own first. A wrong name or password is refused.</summary>
     <WebMethod()>
     Public Function UserLogin(ByVal strUserName As String, ByVal strPassword As String) As DataSet
         Dim u As DataRow = FindOne("Users", "username", strUserName)
@@ -40,7 +40,7 @@ Public Class support
         u("dtLogin") = Now
         Dim settings As New DataTable("Settings")
         settings.Columns.Add("Settings")
-        settings.Rows.Add(String.Join(";", Find("Settings").Select(Function(s) s("Name") & "=" & s("Value"))))
+        settings.Rows.Add(String.Join(";", Find("Settings", "GroupName", u("GroupName")).Concat(Find("Settings", "GroupName", Nothing)).Select(Function(s) s("Name") & "=" & s("Value"))))
         Return DataSetOf(Reply("User", {u}, "username", "FirstName", "LastName", "LocationID", "MainUsername", "dtLogin"),
                          Reply("Permissions", Find("Permissions", "GroupName", u("GroupName")), "Name", "Flags"),
                          settings)
