@@ -34,6 +34,13 @@ Public Class LoginTests
         Assert.Equal("False", Settings("APP_BARK_ENABLE"))
         Assert.DoesNotContain("Bark", From item In CType(Find(menu, "lb"), ListBoxEx).Items.Cast(Of ListItem)() Select item.Text)
         Assert.True(ping.Enabled)
+        ' the bins of the user's location (1) are fetched in the background and cached on the card
+        For i As Integer = 1 To 100
+            If Directory.GetFiles(Common.GetStorageDirectory(), "binlist_1_*.dat").Length > 0 Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+        Dim bins As String() = (From b In Server.Table("Bins").Elements() Where b.Element("LocationID")?.Value = "1" Select b.Element("WHName").Value Order By Value).ToArray()
+        Assert.Equal(bins, File.ReadAllLines(Directory.GetFiles(Common.GetStorageDirectory(), "binlist_1_*.dat").Single()))
 
         Click(menu.Controls.OfType(Of TopMenu)().Single(), "picLogout_Click")
         Assert.Empty(Application.OpenForms.OfType(Of frmMenu)())
