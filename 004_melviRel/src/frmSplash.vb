@@ -56,6 +56,8 @@ Public Class frmSplash
                 Log.Info("Hours since last restart: " & New TimeSpan(Environment.TickCount).TotalHours())
                 Log.Info("topShelf Device Version: " & Assembly.GetExecutingAssembly.GetName.Version.ToString)
                 Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+                ' As on the device, an exception in a form's handler leaves Application.Run for the Catch below.
+                AddHandler Application.ThreadException, Sub(s, e) Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(e.Exception).Throw()
                 System.Windows.Forms.Application.Run(New frmSplash)
             Catch ex As Exception
                 Log.[Error]("Sub Main", ex)
