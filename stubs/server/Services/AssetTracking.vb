@@ -4,4 +4,10 @@
 Public Class AssetTracking
     Inherits WebService
 
+    ' --- Check In / Out, My Tasks ---
+    <WebMethod()>
+    Public Function GetClients() As DataSet
+        Return DataSetOf(Reply("Clients", Find("Clients"), "ClientID", "ClientName"))
+    End Function
+
 End Class

@@ -113,6 +113,63 @@ Public Class support
         Return DataSetOf(t)
     End Function
 
+    ' --- Check In / Out, My Tasks ---
+    ''' <summary>The users of the site (UserID, Name, username); Name is the short name the USER- bins of Check In / Out carry.</summary>
+    <WebMethod()>
+    Public Function GetUserList() As DataSet
+        Return UserList(Find("Users"))
+    End Function
+
+    <WebMethod()>
+    Public Function GetUserListByLocation(ByVal LocationID As Integer) As DataSet
+        Return UserList(Find("Users", "LocationID", LocationID))
+    End Function
+
+    Private Function UserList(ByVal users As IEnumerable(Of DataRow)) As DataSet
+        Dim t As DataTable = Reply("Users", users.OrderBy(Function(u) CStr(u("username"))), "UserID", "username")
+        t.Columns.Add("Name")
+        For Each r As DataRow In t.Rows
+            r("Name") = r("username")
+        Next
+        Return DataSetOf(t)
+    End Function
+
+    ''' <summary>The open tasks assigned to a user (by main user name); column 6 is the task's GUID.</summary>
+    <WebMethod()>
+    Public Function GetOpenUserTaskList(ByVal UserName As String) As DataSet
+        Dim rows = Find("Tasks", "AssignedTo", UserName).Where(Function(t) Not Done(t)).OrderBy(Function(t) If(IsDBNull(t("DueDate")), Date.MaxValue, CDate(t("DueDate"))))
+        Return DataSetOf(Reply("Table", rows, "TaskName", "TaskType", "Status", "Priority", "DueDate", "Notes", "GUID"))
+    End Function
+
+    Private Shared Function Done(ByVal w As DataRow) As Boolean
+        Return String.Equals(Convert.ToString(w("Status")), "Completed")
+    End Function
+
+    <WebMethod()>
+    Public Function GetUserTaskStatusList() As DataTable
+        Return Reply("TaskStatuses", Find("TaskStatuses"), "GUID", "StatusName")
+    End Function
+
+    ''' <summary>Gives a task the status's name; "" when done, else why not.</summary>
+    <WebMethod()>
+    Public Function UserTaskSetStatus(ByVal TaskGUID As Guid, ByVal TaskStatusGUID As Guid) As String
+        Dim t As DataRow = FindOne("Tasks", "GUID", TaskGUID)
+        Dim s As DataRow = FindOne("TaskStatuses", "GUID", TaskStatusGUID)
+        If t Is Nothing Then Return "Task " & TaskGUID.ToString() & " not found."
+        If s Is Nothing Then Return "Task status " & TaskStatusGUID.ToString() & " not found."
+        t("Status") = s("StatusName")
+        t("ModifiedDate") = Now
+        t("CompletedDate") = If(Done(t), CObj(Now), DBNull.Value)
+        Return ""
+    End Function
+
+    ''' <summary>The records a task is about: RecordType (Transactions, Work Orders, Kit Requests), RecordID, DocNumber.</summary>
+    <WebMethod()>
+    Public Function UserTaskGetRelatedRecords(ByVal TaskGUID As Guid) As DataSet
+        If FindOne("Tasks", "GUID", TaskGUID) Is Nothing Then Throw Refuse("Task " & TaskGUID.ToString() & " not found.")
+        Return DataSetOf(Reply("Table", Find("TaskRecords", "TaskGUID", TaskGUID), "RecordType", "RecordID", "DocNumber"))
+    End Function
+
 End Class
 
 Public Class ExtraClientInfo

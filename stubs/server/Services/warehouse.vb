@@ -243,6 +243,69 @@ Public Class warehouse
         Return DataSetOf(Reply("WarehouseLocation", {bin}, "WarehouseLocationID", "WHName", "LocationID", "ParentID"))
     End Function
 
+    ' --- Check In / Out, My Tasks ---
+    <WebMethod()>
+    Public Function MovePartQTY2(ByVal strPartName As String, ByVal strFROM As String, ByVal strTO As String, ByVal dblQTY As String, ByVal notes As String) As Boolean
+        Return MovePart(strPartName, strFROM, strTO, dblQTY, -1)
+    End Function
+
+    ''' <summary>Puts an asset into a bin: "" when done, "Bad Serial Number" for an unknown serial, else why not.</summary>
+    <WebMethod()>
+    Public Function WarehouseMove_AssetSN2(ByVal sAssetSN As String, ByVal strWarehouseLocation As String, ByVal notes As String) As String
+        If FindOne("Assets", "SerialNumber", sAssetSN) Is Nothing Then Return "Bad Serial Number"
+        Return MoveAsset(sAssetSN, strWarehouseLocation, -1)
+    End Function
+
+    ''' <summary>What a bin holds, one row per part: stock over its lots, or the count of its assets.</summary>
+    <WebMethod()>
+    Public Function GetPartsInBin(ByVal WHName As String) As DataSet
+        Dim t As New DataTable("PartsInBin")
+        For Each c As String In {"PartID:Int32", "PartName", "RequiresLot:Boolean", "RequiresSerialNumber:Boolean", "QTY:Decimal", "LocationID:Int32", "Custom2", "Custom3", "Custom4"}
+            t.Columns.Add(c.Split(":"c)(0), Type.GetType("System." & If(c.Contains(":"), c.Split(":"c)(1), "String")))
+        Next
+        Dim b As DataRow = FindOne("Bins", "WHName", WHName)
+        If b IsNot Nothing Then
+            Dim held = Find("Stock", "WarehouseLocationID", b("WarehouseLocationID")).Select(Function(s) New With {.Part = s("PartID"), .Qty = CDec(s("QTY"))}).
+                Concat(Find("Assets", "WarehouseLocationID", b("WarehouseLocationID")).Select(Function(a) New With {.Part = a("PartID"), .Qty = 1D}))
+            For Each g In held.GroupBy(Function(x) CInt(x.Part))
+                Dim p As DataRow = FindOne("Parts", "PartID", g.Key)
+                If g.Sum(Function(x) x.Qty) > 0 Then t.Rows.Add(g.Key, p("PartName"), p("IsLot"), p("IsSerialized"), g.Sum(Function(x) x.Qty), b("LocationID"))
+            Next
+        End If
+        Return DataSetOf(t)
+    End Function
+
+    ''' <summary>A new bin kept out of the device's bin lists (a user's or client's own bin); its ID. A taken name is refused.</summary>
+    <WebMethod()>
+    Public Function CreateWarehouseLocationDeviceHidden(ByVal NewWarehouseLocationName As String, ByVal LocationID As Integer) As Double
+        If String.IsNullOrEmpty(NewWarehouseLocationName) OrElse FindOne("Bins", "WHName", NewWarehouseLocationName) IsNot Nothing Then Throw Refuse("Bin " & NewWarehouseLocationName & " already exists.")
+        Dim id As Integer = NextID("Bins", "WarehouseLocationID")
+        Data.Tables("Bins").Rows.Add(id, NewWarehouseLocationName, If(LocationID > 0, CObj(LocationID), DBNull.Value))
+        Return id
+    End Function
+
+    ''' <summary>One row: the bin (WarehouseLocationID, WHName) and the type (CheckIOType) Check In / Out is locked to for the user, or nulls.</summary>
+    <WebMethod()>
+    Public Function GetUserCheckInCheckOutPreferences(ByVal shortUserName As String) As DataSet
+        If FindOne("Users", "username", shortUserName) Is Nothing Then Throw Refuse("Unknown user " & shortUserName & ".")
+        Dim p As DataRow = FindOne("CheckIOPreferences", "username", shortUserName)
+        Dim b As DataRow = If(p Is Nothing OrElse IsDBNull(p("WarehouseLocationID")), Nothing, FindOne("Bins", "WarehouseLocationID", p("WarehouseLocationID")))
+        Dim t As New DataTable("Preferences")
+        t.Columns.Add("WarehouseLocationID", GetType(Integer))
+        t.Columns.Add("WHName")
+        t.Columns.Add("CheckIOType")
+        t.Rows.Add(If(b Is Nothing, Nothing, b("WarehouseLocationID")), If(b Is Nothing, Nothing, b("WHName")), If(p Is Nothing, Nothing, p("CheckIOType")))
+        Return DataSetOf(t)
+    End Function
+
+    ''' <summary>The common locations (carts), of one location when locationID is given.</summary>
+    <WebMethod()>
+    Public Function CommonWarehouseListByLocationID(ByVal locationID As String) As DataSet
+        Dim bins As List(Of DataRow) = Find("Bins", "bCommonLocation", True)
+        If Not String.IsNullOrEmpty(locationID) Then bins = bins.Where(Function(b) b("LocationID").ToString() = locationID).ToList()
+        Return DataSetOf(Reply("Bins", bins, "WarehouseLocationID", "WHName", "LocationID"))
+    End Function
+
 End Class
 
 Public Enum ResultType
