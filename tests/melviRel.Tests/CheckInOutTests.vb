@@ -34,18 +34,22 @@ Public Class CheckInOutTests
         SystemUtil.AfterLogin()
     End Sub
 
-    ''' <summary>Runs an action; a modal frmDynamicInput gets the value chosen by its title and OK, any other modal form
-    ''' (a message) is closed. Gives the titles or texts seen.</summary>
+    ''' <summary>Runs an action; a modal form whose title is among the choices gets what follows it (a frmDynamicInput: the
+    ''' value chosen and OK; else a handler, then it is closed); any other modal form (a message) is closed. Gives the
+    ''' titles or texts seen.</summary>
     Friend Shared Function Answer(ByVal action As Action, ByVal ParamArray choices() As Object) As List(Of String)
-        Dim seen As New List(Of String)
+        Dim seen As New List(Of String), handled As New HashSet(Of Form)
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal OrElse Not f.Visible Then Continue For
+                                   If Not f.Modal OrElse Not f.Visible OrElse Not handled.Add(f) Then Continue For
                                    Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                    seen.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
                                    Dim i As Integer = Array.IndexOf(choices, f.Text)
-                                   If TypeOf f Is frmDynamicInput AndAlso i >= 0 Then
+                                   If i >= 0 AndAlso TypeOf choices(i + 1) Is Action(Of Form) Then
+                                       CType(choices(i + 1), Action(Of Form)).Invoke(f)
+                                       f.Close()
+                                   ElseIf TypeOf f Is frmDynamicInput AndAlso i >= 0 Then
                                        CType(f, frmDynamicInput).cmbEntry.SelectedValue = choices(i + 1)
                                        CType(f, frmDynamicInput).btnOk_Click(Nothing, EventArgs.Empty)
                                    Else
@@ -84,7 +88,12 @@ Public Class CheckInOutTests
         Return CStr(WS.Warehouse().CurrentWHLocation(serial).Tables(0).Rows(0)("WHName"))
     End Function
 
-    ''' <summary>Check Out: from bin, into type and whom, part, then quantity / lot and quantity / serial, and the button.</summary>
+    ''' <summary>Enter in the last field, as the scanner ends a scan.</summary>
+    Private Shared Sub Enter(ByVal f As Form, ByVal handler As String)
+        f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {Nothing, New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    ''' <summary>Check Out: from bin, into type and whom, part, then quantity / lot and quantity / serial, and Enter.</summary>
     Private Shared Function CheckOut(ByVal f As frmCheckInOut, ByVal bin As String, ByVal type As String, ByVal into As String, ByVal part As String,
                                      ByVal entry As String, Optional ByVal lotQty As String = "", Optional ByVal choices() As Object = Nothing) As List(Of String)
         f.rbCheckOut.Checked = True
@@ -94,7 +103,7 @@ Public Class CheckInOutTests
         f.OutPartSmart.Text = part
         f.OutQtySnLot.Text = entry
         f.OutLotQuantity.Text = lotQty
-        Return Answer(Sub() f.OutCheckOutBtn.PerformClick(), If(choices, New Object() {}))
+        Return Answer(Sub() Enter(f, If(f.OutLotQuantity.Visible, "OutLotQuantity_KeyUp", "OutQtySN_KeyUp")), If(choices, New Object() {}))
     End Function
 
     Private Shared Function CheckIn(ByVal f As frmCheckInOut, ByVal type As String, ByVal from As String, ByVal bin As String, ByVal part As String,
@@ -106,7 +115,7 @@ Public Class CheckInOutTests
         f.InPartSmart.Text = part
         f.InQtySnLot.Text = entry
         f.InLotQuantity.Text = lotQty
-        Return Answer(Sub() f.InCheckInBtn.PerformClick())
+        Return Answer(Sub() Enter(f, If(f.InLotQuantity.Visible, "InLotQuantity_KeyUp", "InQtySnLot_KeyUp")))
     End Function
 
     <Fact>
@@ -137,5 +146,98 @@ Public Class CheckInOutTests
         Assert.Equal(0D, Qty("USER-picker1", "SYR-250"))
         Assert.Empty(CheckIn(f, "Me", Nothing, "SHIP-DOCK", "PMP-900", "PMP0003"))
         Assert.Equal("SHIP-DOCK", AssetBin("PMP0003"))
+    End Sub
+    <Fact>
+    Public Sub CheckInOut_WrongEntriesAreRefusedAndMoveNothing()
+        Dim f As frmCheckInOut = Open()
+        Dim dock As Decimal = Qty("RECV-DOCK", "GLV-100")
+        Assert.Empty(CheckOut(f, "RECV-DOCK", "Process Bin", "SHIP-DOCK", "GLV-100", "five"))
+        Assert.Equal("Qty must be a number.", f.OutStatus.Text)
+        Assert.Equal("five", f.OutQtySnLot.Text)
+        ' More than the bin holds: the server's refusal is shown.
+        Dim shown As List(Of String) = CheckOut(f, "RECV-DOCK", "Process Bin", "SHIP-DOCK", "GLV-100", "9999")
+        Assert.Equal("Bin RECV-DOCK holds " & dock & "; cannot move 9999.", f.OutStatus.Text)
+        Assert.EndsWith("=Bin RECV-DOCK holds " & dock & "; cannot move 9999.", shown.Single())
+        Assert.Equal(dock, Qty("RECV-DOCK", "GLV-100"))
+
+        Assert.Empty(CheckOut(f, "RECV-DOCK", "Process Bin", "SHIP-DOCK", "SYR-250", "L9999", "1"))
+        Assert.Equal("Lot L9999 of SYR-250 not found." & vbNewLine, f.OutStatus.Text)
+        Assert.Equal(Drawing.Color.Red, f.lblOutQtySnLot.ForeColor)
+        Assert.Equal("L9999", f.OutQtySnLot.Text)
+
+        Dim pumps As String = AssetBin("PMP0003")
+        Assert.Empty(CheckIn(f, "Process Bin", pumps, If(pumps = "SHIP-DOCK", "RECV-DOCK", "SHIP-DOCK"), "PMP-900", "NO-SUCH-SN"))
+        Assert.Equal("Bad Serial Number", f.InStatus.Text)
+        Assert.Equal(Drawing.Color.Red, f.lblQtySn.ForeColor)
+    End Sub
+
+    <Fact>
+    Public Sub CheckInOut_ClientAndOtherUserBinsAreNamedAfterThem()
+        Dim f As frmCheckInOut = Open()
+        Assert.Equal(New String() {"Client Select", "Location Select"},
+                     CheckOut(f, "RECV-DOCK", "Client", "Borealis Labs", "GLV-100", "4", choices:={"Client Select", 2, "Location Select", 2}).ToArray())
+        Assert.Equal(4D, Qty("CLIENT-Borealis Labs", "GLV-100"))
+        Assert.True(WS.Warehouse().WarehouseLocationInLocationExists("CLIENT-Borealis Labs", 2))
+        ' The client's bin is found again for the check-in, and clerk1's bin is made without asking again.
+        Assert.Empty(CheckIn(f, "Client", "Borealis Labs", "RECV-DOCK", "GLV-100", "1"))
+        Assert.Equal(3D, Qty("CLIENT-Borealis Labs", "GLV-100"))
+        Assert.Empty(CheckOut(f, "RECV-DOCK", "Other User", "clerk1", "GLV-100", "2"))
+        Assert.Equal(2D, Qty("USER-clerk1", "GLV-100"))
+    End Sub
+
+    <Fact>
+    Public Sub CheckInOut_ByLocationListsOnlyItsProcessBinsAndUsersAndAsksNothing()
+        Settings = New DeviceSettings(CStr(dsACTIVE_USER.Tables("Settings").Rows(0)(0)) & ";INVENTORY_REQUIRE_LOCATION=True", 1)
+        Dim f As frmCheckInOut = Open()
+        f.rbCheckOut.Checked = True
+        Assert.Equal(New String() {"-- Please Select --", "RECV-DOCK", "SHIP-DOCK"}, f.OutFromBin.Items.Cast(Of Object)().Select(Function(i) f.OutFromBin.GetItemText(i)).ToArray())
+        f.OutFromBin.Text = "RECV-DOCK"
+        f.OutIntoType.Text = "Other User"
+        Assert.Equal(New String() {"-- Please Select --", "picker1"}, f.OutInto.Items.Cast(Of Object)().Select(Function(i) f.OutInto.GetItemText(i)).ToArray())
+        ' The client's bin is made in the user's location.
+        Assert.Empty(CheckOut(f, "RECV-DOCK", "Client", "Acme Medical", "SYR-250", "L2402", "1"))
+        Assert.True(WS.Warehouse().WarehouseLocationInLocationExists("CLIENT-Acme Medical", 1))
+        Assert.Equal(1D, Qty("CLIENT-Acme Medical", "SYR-250"))
+    End Sub
+
+    <Fact>
+    Public Sub CheckInOut_NoProcessBinInTheChosenLocationLeavesOnlyClose()
+        Login("clerk1", "clerk1")
+        Settings = New DeviceSettings(CStr(dsACTIVE_USER.Tables("Settings").Rows(0)(0)) & ";INVENTORY_REQUIRE_LOCATION=True", Nothing)
+        Dim f As New frmCheckInOut()
+        Assert.Equal(New String() {"Client Select", "Location Select"}, Answer(Sub() f.Show(), "Client Select", 2, "Location Select", 2).ToArray())
+        Assert.StartsWith("There are no bins marked as Process Bin in your location.", f.LoadValidationIssue.Text)
+        Assert.False(f.rbCheckIn.Enabled)
+        Assert.False(f.rbCheckOut.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub CheckInOut_PreferencesLockTheBinAndTheType()
+        Login("clerk1", "clerk1")
+        Dim f As New frmCheckInOut()
+        f.Show()
+        f.rbCheckOut.Checked = True
+        Assert.Equal("SHIP-DOCK", f.OutFromBin.Text)
+        Assert.False(f.OutFromBin.Enabled)
+        Assert.Equal("Me", f.OutIntoType.Text)
+        Assert.False(f.OutIntoType.Enabled)
+        f.rbCheckIn.Checked = True
+        Assert.Equal("Me", f.InFromType.Text)
+        Assert.Equal("clerk1", f.InFrom.Text)
+        Assert.Equal("SHIP-DOCK", f.InIntoBin.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CheckInOut_MenuItemWithoutPermissionSaysItIsAnAddOn()
+        Login("clerk1", "clerk1")
+        Dim menu As New frmMenu()
+        menu.Show()
+        Dim shown As List(Of String) = Answer(Sub()
+                                                  For i As Integer = 0 To menu.lb.Items.Count - 1
+                                                      If menu.lb.Items(i).Text = "Check In / Out" Then menu.lb.SelectedIndex = i
+                                                  Next
+                                              End Sub)
+        Assert.StartsWith("Check In/Out is an add on module.", shown.Single())
+        Assert.Empty(Application.OpenForms.OfType(Of frmCheckInOut)())
     End Sub
 End Class
