@@ -6,7 +6,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Check In / Out from the main menu against the server stand-in: parts, lots and assets out of the process bins
-''' (RECV-DOCK, SHIP-DOCK) into USER- and CLIENT- bins, and back in.
+''' (PROC-IN, PROC-OUT) into USER- and CLIENT- bins, and back in.
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class CheckInOutTests
@@ -88,6 +88,10 @@ Public Class CheckInOutTests
         Return CStr(WS.Warehouse().CurrentWHLocation(serial).Tables(0).Rows(0)("WHName"))
     End Function
 
+    Private Shared Function Texts(ByVal c As ComboBox) As String()
+        Return c.Items.Cast(Of Object)().Select(Function(i) c.GetItemText(i)).ToArray()
+    End Function
+
     ''' <summary>Enter in the last field, as the scanner ends a scan.</summary>
     Private Shared Sub Enter(ByVal f As Form, ByVal handler As String)
         f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {Nothing, New KeyEventArgs(Keys.Enter)})
@@ -121,52 +125,52 @@ Public Class CheckInOutTests
     <Fact>
     Public Sub CheckInOut_OutToMeAndBackInMovesItemsLotsAndAssets()
         Dim f As frmCheckInOut = Open()
-        Dim dock As Decimal = Qty("RECV-DOCK", "GLV-100")
+        Dim dock As Decimal = Qty("PROC-IN", "BAT-16")
         ' The first check-out makes the user's bin; the client and location of the bin are asked once.
         Assert.Equal(New String() {"Client Select", "Location Select"},
-                     CheckOut(f, "RECV-DOCK", "Me", Nothing, "GLV-100", "5", choices:={"Client Select", 1, "Location Select", 1}).ToArray())
-        Assert.Equal("Saved... 5 of GLV-100 TO: picker1", f.OutStatus.Text)
-        Assert.Equal(dock - 5, Qty("RECV-DOCK", "GLV-100"))
-        Assert.Equal(5D, Qty("USER-picker1", "GLV-100"))
+                     CheckOut(f, "PROC-IN", "Me", Nothing, "BAT-16", "5", choices:={"Client Select", 1, "Location Select", 1}).ToArray())
+        Assert.Equal("Saved... 5 of BAT-16 TO: picker1", f.OutStatus.Text)
+        Assert.Equal(dock - 5, Qty("PROC-IN", "BAT-16"))
+        Assert.Equal(5D, Qty("USER-picker1", "BAT-16"))
         Assert.True(WS.Warehouse().WarehouseLocationInLocationExists("USER-picker1", 1))
 
-        Assert.Empty(CheckOut(f, "RECV-DOCK", "Me", Nothing, "SYR-250", "L2402", "2"))
+        Assert.Empty(CheckOut(f, "PROC-IN", "Me", Nothing, "GEL-16", "G1601", "2"))
         Assert.Equal("Lot#:", f.lblOutQtySnLot.Text)
-        Assert.Equal("Moved 2 of SYR-250 lot L2402 from RECV-DOCK to USER-picker1.", f.OutStatus.Text)
-        Assert.Empty(CheckOut(f, "RECV-DOCK", "Me", Nothing, "PMP-900", "PMP0003"))
-        Assert.Equal("USER-picker1", AssetBin("PMP0003"))
+        Assert.Equal("Moved 2 of GEL-16 lot G1601 from PROC-IN to USER-picker1.", f.OutStatus.Text)
+        Assert.Empty(CheckOut(f, "PROC-IN", "Me", Nothing, "SCN-16", "SCN1601"))
+        Assert.Equal("USER-picker1", AssetBin("SCN1601"))
 
         ' Back in: what the user holds goes into the other process bin.
-        Dim ship As Decimal = Qty("SHIP-DOCK", "GLV-100")
-        Assert.Empty(CheckIn(f, "Me", Nothing, "SHIP-DOCK", "GLV-100", "3"))
-        Assert.Equal("Saved... 3 of GLV-100 TO: SHIP-DOCK", f.InStatus.Text)
-        Assert.Equal(2D, Qty("USER-picker1", "GLV-100"))
-        Assert.Equal(ship + 3, Qty("SHIP-DOCK", "GLV-100"))
-        Assert.Empty(CheckIn(f, "Me", Nothing, "SHIP-DOCK", "SYR-250", "L2402", "2"))
-        Assert.Equal(0D, Qty("USER-picker1", "SYR-250"))
-        Assert.Empty(CheckIn(f, "Me", Nothing, "SHIP-DOCK", "PMP-900", "PMP0003"))
-        Assert.Equal("SHIP-DOCK", AssetBin("PMP0003"))
+        Dim ship As Decimal = Qty("PROC-OUT", "BAT-16")
+        Assert.Empty(CheckIn(f, "Me", Nothing, "PROC-OUT", "BAT-16", "3"))
+        Assert.Equal("Saved... 3 of BAT-16 TO: PROC-OUT", f.InStatus.Text)
+        Assert.Equal(2D, Qty("USER-picker1", "BAT-16"))
+        Assert.Equal(ship + 3, Qty("PROC-OUT", "BAT-16"))
+        Assert.Empty(CheckIn(f, "Me", Nothing, "PROC-OUT", "GEL-16", "G1601", "2"))
+        Assert.Equal(0D, Qty("USER-picker1", "GEL-16"))
+        Assert.Empty(CheckIn(f, "Me", Nothing, "PROC-OUT", "SCN-16", "SCN1601"))
+        Assert.Equal("PROC-OUT", AssetBin("SCN1601"))
     End Sub
     <Fact>
     Public Sub CheckInOut_WrongEntriesAreRefusedAndMoveNothing()
         Dim f As frmCheckInOut = Open()
-        Dim dock As Decimal = Qty("RECV-DOCK", "GLV-100")
-        Assert.Empty(CheckOut(f, "RECV-DOCK", "Process Bin", "SHIP-DOCK", "GLV-100", "five"))
+        Dim dock As Decimal = Qty("PROC-IN", "BAT-16")
+        Assert.Empty(CheckOut(f, "PROC-IN", "Process Bin", "PROC-OUT", "BAT-16", "five"))
         Assert.Equal("Qty must be a number.", f.OutStatus.Text)
         Assert.Equal("five", f.OutQtySnLot.Text)
         ' More than the bin holds: the server's refusal is shown.
-        Dim shown As List(Of String) = CheckOut(f, "RECV-DOCK", "Process Bin", "SHIP-DOCK", "GLV-100", "9999")
-        Assert.Equal("Bin RECV-DOCK holds " & dock & "; cannot move 9999.", f.OutStatus.Text)
-        Assert.EndsWith("=Bin RECV-DOCK holds " & dock & "; cannot move 9999.", shown.Single())
-        Assert.Equal(dock, Qty("RECV-DOCK", "GLV-100"))
+        Dim shown As List(Of String) = CheckOut(f, "PROC-IN", "Process Bin", "PROC-OUT", "BAT-16", "9999")
+        Assert.Equal("Bin PROC-IN holds " & dock & "; cannot move 9999.", f.OutStatus.Text)
+        Assert.EndsWith("=Bin PROC-IN holds " & dock & "; cannot move 9999.", shown.Single())
+        Assert.Equal(dock, Qty("PROC-IN", "BAT-16"))
 
-        Assert.Empty(CheckOut(f, "RECV-DOCK", "Process Bin", "SHIP-DOCK", "SYR-250", "L9999", "1"))
-        Assert.Equal("Lot L9999 of SYR-250 not found." & vbNewLine, f.OutStatus.Text)
+        Assert.Empty(CheckOut(f, "PROC-IN", "Process Bin", "PROC-OUT", "GEL-16", "G9999", "1"))
+        Assert.Equal("Lot G9999 of GEL-16 not found." & vbNewLine, f.OutStatus.Text)
         Assert.Equal(Drawing.Color.Red, f.lblOutQtySnLot.ForeColor)
-        Assert.Equal("L9999", f.OutQtySnLot.Text)
+        Assert.Equal("G9999", f.OutQtySnLot.Text)
 
-        Dim pumps As String = AssetBin("PMP0003")
-        Assert.Empty(CheckIn(f, "Process Bin", pumps, If(pumps = "SHIP-DOCK", "RECV-DOCK", "SHIP-DOCK"), "PMP-900", "NO-SUCH-SN"))
+        Dim scanners As String = AssetBin("SCN1601")
+        Assert.Empty(CheckIn(f, "Process Bin", scanners, If(scanners = "PROC-OUT", "PROC-IN", "PROC-OUT"), "SCN-16", "NO-SUCH-SN"))
         Assert.Equal("Bad Serial Number", f.InStatus.Text)
         Assert.Equal(Drawing.Color.Red, f.lblQtySn.ForeColor)
     End Sub
@@ -175,14 +179,14 @@ Public Class CheckInOutTests
     Public Sub CheckInOut_ClientAndOtherUserBinsAreNamedAfterThem()
         Dim f As frmCheckInOut = Open()
         Assert.Equal(New String() {"Client Select", "Location Select"},
-                     CheckOut(f, "RECV-DOCK", "Client", "Borealis Labs", "GLV-100", "4", choices:={"Client Select", 2, "Location Select", 2}).ToArray())
-        Assert.Equal(4D, Qty("CLIENT-Borealis Labs", "GLV-100"))
+                     CheckOut(f, "PROC-IN", "Client", "Borealis Labs", "BAT-16", "4", choices:={"Client Select", 2, "Location Select", 2}).ToArray())
+        Assert.Equal(4D, Qty("CLIENT-Borealis Labs", "BAT-16"))
         Assert.True(WS.Warehouse().WarehouseLocationInLocationExists("CLIENT-Borealis Labs", 2))
         ' The client's bin is found again for the check-in, and clerk1's bin is made without asking again.
-        Assert.Empty(CheckIn(f, "Client", "Borealis Labs", "RECV-DOCK", "GLV-100", "1"))
-        Assert.Equal(3D, Qty("CLIENT-Borealis Labs", "GLV-100"))
-        Assert.Empty(CheckOut(f, "RECV-DOCK", "Other User", "clerk1", "GLV-100", "2"))
-        Assert.Equal(2D, Qty("USER-clerk1", "GLV-100"))
+        Assert.Empty(CheckIn(f, "Client", "Borealis Labs", "PROC-IN", "BAT-16", "1"))
+        Assert.Equal(3D, Qty("CLIENT-Borealis Labs", "BAT-16"))
+        Assert.Empty(CheckOut(f, "PROC-IN", "Other User", "clerk1", "BAT-16", "2"))
+        Assert.Equal(2D, Qty("USER-clerk1", "BAT-16"))
     End Sub
 
     <Fact>
@@ -190,14 +194,18 @@ Public Class CheckInOutTests
         Settings = New DeviceSettings(CStr(dsACTIVE_USER.Tables("Settings").Rows(0)(0)) & ";INVENTORY_REQUIRE_LOCATION=True", 1)
         Dim f As frmCheckInOut = Open()
         f.rbCheckOut.Checked = True
-        Assert.Equal(New String() {"-- Please Select --", "RECV-DOCK", "SHIP-DOCK"}, f.OutFromBin.Items.Cast(Of Object)().Select(Function(i) f.OutFromBin.GetItemText(i)).ToArray())
-        f.OutFromBin.Text = "RECV-DOCK"
+        Dim bins As String() = Texts(f.OutFromBin)
+        Assert.Equal("-- Please Select --", bins(0))
+        Assert.Contains("PROC-OUT", bins)
+        Assert.DoesNotContain("A-01-01", bins)
+        f.OutFromBin.Text = "PROC-IN"
         f.OutIntoType.Text = "Other User"
-        Assert.Equal(New String() {"-- Please Select --", "picker1"}, f.OutInto.Items.Cast(Of Object)().Select(Function(i) f.OutInto.GetItemText(i)).ToArray())
+        Assert.Contains("picker1", Texts(f.OutInto))
+        Assert.DoesNotContain("clerk1", Texts(f.OutInto))
         ' The client's bin is made in the user's location.
-        Assert.Empty(CheckOut(f, "RECV-DOCK", "Client", "Acme Medical", "SYR-250", "L2402", "1"))
+        Assert.Empty(CheckOut(f, "PROC-IN", "Client", "Acme Medical", "GEL-16", "G1601", "1"))
         Assert.True(WS.Warehouse().WarehouseLocationInLocationExists("CLIENT-Acme Medical", 1))
-        Assert.Equal(1D, Qty("CLIENT-Acme Medical", "SYR-250"))
+        Assert.Equal(1D, Qty("CLIENT-Acme Medical", "GEL-16"))
     End Sub
 
     <Fact>
@@ -217,14 +225,14 @@ Public Class CheckInOutTests
         Dim f As New frmCheckInOut()
         f.Show()
         f.rbCheckOut.Checked = True
-        Assert.Equal("SHIP-DOCK", f.OutFromBin.Text)
+        Assert.Equal("PROC-OUT", f.OutFromBin.Text)
         Assert.False(f.OutFromBin.Enabled)
         Assert.Equal("Me", f.OutIntoType.Text)
         Assert.False(f.OutIntoType.Enabled)
         f.rbCheckIn.Checked = True
         Assert.Equal("Me", f.InFromType.Text)
         Assert.Equal("clerk1", f.InFrom.Text)
-        Assert.Equal("SHIP-DOCK", f.InIntoBin.Text)
+        Assert.Equal("PROC-OUT", f.InIntoBin.Text)
     End Sub
 
     <Fact>

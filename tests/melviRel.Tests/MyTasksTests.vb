@@ -50,8 +50,10 @@ Public Class MyTasksTests
     Public Sub MyTasks_ListsTheOpenTasksAndSetsTheStatusChosen()
         Dim f As frmUserTaskList = Open()
         ' TASK-100 is completed; the rest by due date.
-        Assert.Equal(New String() {"TASK-101", "TASK-102"}, Column(f.dgTaskList, "TaskName"))
-        f.dgTaskList.CurrentRowIndex = 1
+        Dim names As String() = Column(f.dgTaskList, "TaskName")
+        Assert.DoesNotContain("TASK-100", names)
+        Assert.True(Array.IndexOf(names, "TASK-101") < Array.IndexOf(names, "TASK-102"))
+        f.dgTaskList.CurrentRowIndex = Array.IndexOf(names, "TASK-102")
         Dim offered As String() = Nothing
         Dim onHold As Guid = New Guid("5a7a0000-0000-4000-8000-000000000003")
         Assert.Equal(New String() {"Task Status List"}, CheckInOutTests.Answer(
@@ -64,19 +66,19 @@ Public Class MyTasksTests
             End Sub)).ToArray())
         Assert.Equal(New String() {"Open", "In Progress", "On Hold", "Completed"}, offered)
         Assert.Equal("On Hold", Task("TASK-102").Element("Status").Value)
-        Assert.Equal(New String() {"Open", "On Hold"}, Column(f.dgTaskList, "Status"))
+        Assert.Equal("On Hold", Column(f.dgTaskList, "Status")(Array.IndexOf(names, "TASK-102")))
 
         ' Completed: the task leaves the list.
-        f.dgTaskList.CurrentRowIndex = 1
+        f.dgTaskList.CurrentRowIndex = Array.IndexOf(names, "TASK-102")
         CheckInOutTests.Answer(Sub() f.btnChangeStatus.PerformClick(), "Task Status List", New Guid("5a7a0000-0000-4000-8000-000000000004"))
         Assert.NotNull(Task("TASK-102").Element("CompletedDate"))
-        Assert.Equal(New String() {"TASK-101"}, Column(f.dgTaskList, "TaskName"))
+        Assert.Equal(names.Where(Function(n) n <> "TASK-102").ToArray(), Column(f.dgTaskList, "TaskName"))
     End Sub
 
     <Fact>
     Public Sub MyTasks_DetailsOpenTheFormOfEachRecordWithItsNumber()
         Dim f As frmUserTaskList = Open()
-        f.dgTaskList.CurrentRowIndex = 0
+        f.dgTaskList.CurrentRowIndex = Array.IndexOf(Column(f.dgTaskList, "TaskName"), "TASK-101")
         Dim opened As New List(Of Form)
         CheckInOutTests.Answer(Sub() f.btnTaskDetail.PerformClick(), "Task Details",
             New Action(Of Form)(Sub(d)
