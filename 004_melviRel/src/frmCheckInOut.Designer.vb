@@ -116,7 +116,7 @@ Partial Class frmCheckInOut
         'OutLotQuantity
         '
         Me.OutLotQuantity.Location = New System.Drawing.Point(77, 146)
-        Me.OutLotQuantity.Multiline = True
+        Me.OutLotQuantity.Multiline = False
         Me.OutLotQuantity.Name = "OutLotQuantity"
         Me.OutLotQuantity.Size = New System.Drawing.Size(76, 23)
         Me.OutLotQuantity.TabIndex = 34
@@ -149,7 +149,7 @@ Partial Class frmCheckInOut
         'OutQtySnLot
         '
         Me.OutQtySnLot.Location = New System.Drawing.Point(77, 120)
-        Me.OutQtySnLot.Multiline = True
+        Me.OutQtySnLot.Multiline = False
         Me.OutQtySnLot.Name = "OutQtySnLot"
         Me.OutQtySnLot.Size = New System.Drawing.Size(151, 23)
         Me.OutQtySnLot.TabIndex = 26
@@ -239,7 +239,7 @@ Partial Class frmCheckInOut
         'InLotQuantity
         '
         Me.InLotQuantity.Location = New System.Drawing.Point(77, 146)
-        Me.InLotQuantity.Multiline = True
+        Me.InLotQuantity.Multiline = False
         Me.InLotQuantity.Name = "InLotQuantity"
         Me.InLotQuantity.Size = New System.Drawing.Size(76, 23)
         Me.InLotQuantity.TabIndex = 28
@@ -274,7 +274,7 @@ Partial Class frmCheckInOut
         'InQtySnLot
         '
         Me.InQtySnLot.Location = New System.Drawing.Point(77, 120)
-        Me.InQtySnLot.Multiline = True
+        Me.InQtySnLot.Multiline = False
         Me.InQtySnLot.Name = "InQtySnLot"
         Me.InQtySnLot.Size = New System.Drawing.Size(151, 23)
         Me.InQtySnLot.TabIndex = 9
