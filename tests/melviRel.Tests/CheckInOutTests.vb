@@ -1,5 +1,4 @@
 Option Strict Off
-Imports System.Globalization
 Imports System.Reflection
 Imports melviRel
 Imports Xunit
@@ -11,11 +10,9 @@ Imports Xunit
 <Collection("WarehouseServer")>
 Public Class CheckInOutTests
     Implements IDisposable
-    Private ReadOnly Server As WarehouseServerFixture
     Private ReadOnly Saved As DeviceSettings
 
     Public Sub New(ByVal server As WarehouseServerFixture)
-        Me.Server = server
         Login("picker1", "pick1")
         Saved = Settings
     End Sub

@@ -275,7 +275,7 @@ Public Class warehouse
         Return DataSetOf(t)
     End Function
 
-    ''' <summary>A new bin kept out of the device's bin lists (a user's or client's own bin); its ID. A taken name is refused.</summary>
+    ''' <summary>A bin the device makes for a user's or client's own stock (USER-, CLIENT-); its ID. A taken name is refused.</summary>
     <WebMethod()>
     Public Function CreateWarehouseLocationDeviceHidden(ByVal NewWarehouseLocationName As String, ByVal LocationID As Integer) As Double
         If String.IsNullOrEmpty(NewWarehouseLocationName) OrElse FindOne("Bins", "WHName", NewWarehouseLocationName) IsNot Nothing Then Throw Refuse("Bin " & NewWarehouseLocationName & " already exists.")
