@@ -302,6 +302,15 @@ Public Class transactions
         Return New OrderVerifyResult With {.bSuccess = True, .SuccessMsg = "Carton " & cr("CartonNumber") & " of " & ord("DocNumber") & " verified. " &
             If(left = 0, "All cartons verified.", left & If(left = 1, " carton", " cartons") & " left.")}
     End Function
+
+    ' --- Check In / Out, My Tasks ---
+    ''' <summary>Whether a document is a receipt (purchase order) rather than an order to pick; an unknown one is refused.</summary>
+    <WebMethod()>
+    Public Function TransactionIsReceiving(ByVal DocNumber As String) As Boolean
+        Dim o As DataRow = FindOne("Orders", "DocNumber", DocNumber)
+        If o Is Nothing Then Throw Refuse("Document " & DocNumber & " not found.")
+        Return o("IsReceiving").Equals(True)
+    End Function
 End Class
 
 Public Class OrderVerifyResult
