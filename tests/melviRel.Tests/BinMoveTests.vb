@@ -138,9 +138,9 @@ Public Class BinMoveTests
         Dim subMenu As frmSubMenu2 = Nothing
         Dim f As frmWarehouseMove = CType(Open("Asset Move", subMenu), frmWarehouseMove)
         Try
-            Dim home As String = AssetBin("PMP0001")
+            Dim home As String = AssetBin("PMP0042")
             Handle(f, "txtSerialNumber_GotFocus")
-            CType(Member(f, "txtSerialNumber"), TextBox).Text = "PMP0001"
+            CType(Member(f, "txtSerialNumber"), TextBox).Text = "PMP0042"
             Handle(f, "txtSerialNumber_KeyPress", ChrW(13))
             Assert.Equal(home, CType(Member(f, "lblFROMLocation"), Label).Text)
             ' The suggested bins are those holding the part's assets; another of them takes no override.
@@ -148,11 +148,11 @@ Public Class BinMoveTests
             Dim target As String = suggested.First(Function(b) b <> home)
             CType(Member(f, "txtWHSLocation"), TextBox).Text = target
             Assert.Empty(Modal(Sub() Handle(f, "btnSave_Click")))
-            Assert.Equal(target, AssetBin("PMP0001"))
-            Assert.Equal("'PMP0001'" & vbCrLf & "Moved FROM " & home & vbCrLf & "TO: " & target, CType(Member(f, "lblMessage"), Label).Text)
+            Assert.Equal(target, AssetBin("PMP0042"))
+            Assert.Equal("'PMP0042'" & vbCrLf & "Moved FROM " & home & vbCrLf & "TO: " & target, CType(Member(f, "lblMessage"), Label).Text)
 
-            Assert.Empty(Modal(Sub() MoveAsset(f, "PMP0001", home)))
-            Assert.Equal(home, AssetBin("PMP0001"))
+            Assert.Empty(Modal(Sub() MoveAsset(f, "PMP0042", home)))
+            Assert.Equal(home, AssetBin("PMP0042"))
             Assert.Equal("1", CType(Member(f, "lblCount"), Label).Text)
         Finally
             Close(f, subMenu)
@@ -201,10 +201,10 @@ Public Class BinMoveTests
         Dim f As frmWarehouseMove = CType(Open("Asset Move", subMenu), frmWarehouseMove)
         Try
             Assert.IsType(Of BinTextBox)(Member(f, "txtWHSLocation"))
-            Dim home As String = AssetBin("PMP0001")
-            Assert.Empty(Modal(Sub() MoveAsset(f, "PMP0001", "C-01-01")))
+            Dim home As String = AssetBin("PMP0042")
+            Assert.Empty(Modal(Sub() MoveAsset(f, "PMP0042", "C-01-01")))
             Assert.Equal("Error - Check Bin", CType(Member(f, "lblMessage"), Label).Text)
-            Assert.Equal(home, AssetBin("PMP0001"))
+            Assert.Equal(home, AssetBin("PMP0042"))
         Finally
             Close(f, subMenu)
         End Try
