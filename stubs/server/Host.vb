@@ -41,7 +41,7 @@ End Class
 Public Class Host
     Inherits MarshalByRefObject
 
-    Private Shared ReadOnly Gate As New Object()
+    Friend Shared ReadOnly Gate As New Object()
     Private Files As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
     Private OpenFiles As New List(Of String)
 
@@ -58,11 +58,16 @@ Public Class Host
 
     Public Sub Load(ByVal seed As String)
         Store.Load(seed)
+        AppDomain.CurrentDomain.SetData("Versions", IO.Path.Combine(IO.Path.GetDirectoryName(seed), "versions"))
         For Each kv In ServiceFiles()
             Dim a = CType(kv.Key.GetCustomAttributes(GetType(ServicePathAttribute), False)(0), ServicePathAttribute)
             Files(a.Path) = kv.Value
             If a.Open Then OpenFiles.Add(kv.Value)
         Next
+    End Sub
+
+    Public Sub StartPrinter(ByVal ports As Integer())
+        Printer.Start(ports)
     End Sub
 
     Public Overrides Function InitializeLifetimeService() As Object
@@ -75,6 +80,7 @@ Public Class Host
             Dim file As String = Nothing
             If Not Files.TryGetValue(rq.Path, file) Then
                 If rq.Path.ToLower().StartsWith("/data") AndAlso rq.Verb = "GET" Then Return DataDump(rq.Path.Substring(5).Trim("/"c))
+                If rq.Path.ToLower().StartsWith(Update.FilesPath.ToLower()) AndAlso rq.Verb = "GET" Then Return Update.Download(rq.Path.Substring(Update.FilesPath.Length))
                 Return Text(404, "Not found: " & rq.Path)
             End If
             If Not OpenFiles.Contains(file) AndAlso Not Store.Authorized(rq.Header("Authorization")) Then
@@ -110,7 +116,7 @@ Public Class Host
         Return rp
     End Function
 
-    Private Shared Function Text(ByVal status As Integer, ByVal s As String) As ReplyData
+    Friend Shared Function Text(ByVal status As Integer, ByVal s As String) As ReplyData
         Dim rp As New ReplyData()
         rp.Status = status
         rp.Headers.Add(New String() {"Content-Type", "text/plain"})

@@ -1,7 +1,8 @@
 ' Stand-in for the warehouse web services (the .asmx services under IIS that the hand-held program and its
 ' proxies call). System.Web is hosted in process: an HttpListener on 127.0.0.1:<port> hands each request to
 ' ASP.NET (Host.vb), which serves one .asmx per class marked <ServicePath> in Services/.
-' Usage: mono WarehouseServer.exe <port> [seed.xml]   (the data: Store.vb, loaded from seed.xml)
+' Usage: mono WarehouseServer.exe <port> [seed.xml] [printer=<port>[,<port>]]   (the data: Store.vb, loaded from
+' seed.xml; the label printer stand-in: Printer.vb)
 Imports System.IO
 Imports System.Net
 Imports System.Web.Hosting
@@ -15,6 +16,8 @@ Module Program
         End If
         Dim port As Integer = CInt(args(0))
         Dim exe As String = GetType(Program).Assembly.Location
+        Dim printers As String = args.Skip(1).FirstOrDefault(Function(a) a.StartsWith("printer="))
+        args = args.Where(Function(a) a IsNot printers).ToArray()
         Dim seed As String = Path.GetFullPath(If(args.Length > 1, args(1), Path.Combine(Path.GetDirectoryName(exe), "seed.xml")))
 
         ' The site: one generated .asmx per service and this assembly in bin/, where ASP.NET looks for the classes.
@@ -32,6 +35,7 @@ Module Program
 
         Dim h As Host = CType(ApplicationHost.CreateApplicationHost(GetType(Host), "/", site), Host)
         h.Load(seed)
+        If printers IsNot Nothing Then h.StartPrinter(printers.Substring(8).Split(","c).Select(Function(p) CInt(p)).ToArray())
 
         Dim listener As New HttpListener()
         listener.Prefixes.Add("http://127.0.0.1:" & port & "/")

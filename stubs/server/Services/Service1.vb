@@ -5,4 +5,15 @@
 Public Class Service1
     Inherits WebService
 
+    ' --- Label Printing ---
+    ''' <summary>Prints a bin's label (template WHLabel) on this service's printer; an unknown bin is refused.</summary>
+    <WebMethod()>
+    Public Function PrintWHLocation(ByVal strWarehouseLocationName As String) As Boolean
+        If FindOne("Bins", "WHName", strWarehouseLocationName) Is Nothing Then Throw Refuse("Bin " & strWarehouseLocationName & " does not exist.")
+        Dim t As DataRow = FindOne("LabelTemplates", "TemplateName", "WHLabel")
+        If t Is Nothing Then Throw Refuse("No bin label template.")
+        Printer.Send(CStr(t("Body")).Replace("{WHName}", strWarehouseLocationName))
+        Return True
+    End Function
+
 End Class

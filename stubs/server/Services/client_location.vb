@@ -18,4 +18,11 @@ Public Class client_location
         Return DataSetOf(Reply("Locations", Find("Locations", "ClientID", CInt(intClientID)), "LocationID", "LocationName"))
     End Function
 
+    ' --- Label Printing ---
+    ''' <summary>The client locations that have bins: LocationID, LocationName.</summary>
+    <WebMethod()>
+    Public Function LocationsWithWH() As DataSet
+        Return DataSetOf(Reply("Locations", Find("Locations").Where(Function(l) Find("Bins", "LocationID", l("LocationID")).Count > 0), "LocationID", "LocationName"))
+    End Function
+
 End Class

@@ -38,6 +38,13 @@ Public Class notification
                                                  If(lot Is Nothing, p("SerialNumber").ToString(), "Lot " & lot("LotNumber"))))
                     Next
                 Next
+            Case "MassBinPrint"
+                ' Bins from StartBin to EndBin by name (a blank end is open), each on the WHLabel template.
+                Dim first As String = If(arg("StartBin"), "").Trim(), last As String = If(arg("EndBin"), "").Trim()
+                For Each b As DataRow In Find("Bins").OrderBy(Function(r) CStr(r("WHName")))
+                    Dim n As String = CStr(b("WHName"))
+                    If (first = "" OrElse String.Compare(n, first, True) >= 0) AndAlso (last = "" OrElse String.Compare(n, last, True) <= 0) Then labels.Add(New String(Fill("WHLabel", "WHName", n)))
+                Next
             Case Else
                 Throw Refuse("Unknown label set " & labelSet & ".")
         End Select
@@ -61,4 +68,31 @@ Public Class notification
         Next
         Return body.ToCharArray()
     End Function
+    ' --- Label Printing, Mass Bin Print, Settings ---
+    <WebMethod()>
+    Public Function AssetTemplate(ByVal SerialNumber As String, ByVal PONumber As String, ByVal PartNumber As String, ByVal FullUserName As String, ByVal WHName As String, ByVal TemplateName As String) As Char()
+        Return Fill(TemplateName, "SerialNumber", SerialNumber, "PONumber", PONumber, "PartNumber", PartNumber, "FullUserName", FullUserName, "WHName", WHName)
+    End Function
+
+    <WebMethod()>
+    Public Function LotTemplate(ByVal LotNumber As String, ByVal Qty As String, ByVal PONumber As String, ByVal PartNumber As String, ByVal FullUserName As String, ByVal WHName As String, ByVal TemplateName As String) As Char()
+        Return Fill(TemplateName, "LotNumber", LotNumber, "Qty", Qty, "PONumber", PONumber, "PartNumber", PartNumber, "FullUserName", FullUserName, "WHName", WHName)
+    End Function
+
+    <WebMethod()>
+    Public Function ItemTemplate(ByVal QTY As String, ByVal PONumber As String, ByVal PartNumber As String, ByVal FullUserName As String, ByVal WHName As String, ByVal TemplateName As String) As Char()
+        Return Fill(TemplateName, "QTY", QTY, "PONumber", PONumber, "PartNumber", PartNumber, "FullUserName", FullUserName, "WHName", WHName)
+    End Function
+
+    ''' <summary>The label printers (table Printers): PrinterName, PrinterIP, PrinterPort.</summary>
+    <WebMethod()>
+    Public Function GetPrinters() As DataSet
+        Return DataSetOf(Reply("Printers", Find("Printers"), "PrinterName", "PrinterIP", "PrinterPort"))
+    End Function
+
+    <WebMethod()>
+    Public Function GetPrintersByLocation(ByVal LocationID As Integer) As DataSet
+        Return DataSetOf(Reply("Printers", Find("Printers", "LocationID", LocationID), "PrinterName", "PrinterIP", "PrinterPort"))
+    End Function
+
 End Class

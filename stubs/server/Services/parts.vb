@@ -57,4 +57,31 @@ Public Class parts
         t.Columns("WHName").ColumnName = "Bin"
         Return DataSetOf(t)
     End Function
+    ' --- Label Printing, Lookup ---
+    <WebMethod()>
+    Public Function PartRequires(ByVal PartID As Integer) As PartType
+        Dim p As DataRow = FindOne("Parts", "PartID", PartID)
+        If p Is Nothing Then Throw Refuse("Part " & PartID & " does not exist.")
+        Return If(p("IsSerialized").Equals(True), PartType.Asset, If(p("IsLot").Equals(True), PartType.Lot, PartType.Item))
+    End Function
+
+    <WebMethod()>
+    Public Function LotExistForPart(ByVal PartId As Integer, ByVal LotNumber As String) As Boolean
+        Return FindOne("Lots", "PartID", PartId, "LotNumber", LotNumber) IsNot Nothing
+    End Function
+
+    ''' <summary>A part by UPC or name; without one, message says so and the table is empty.</summary>
+    <WebMethod()>
+    Public Function PartLookup(ByVal ref As String, ByRef message As String) As DataSet
+        Dim p As DataRow = If(FindOne("Parts", "UPC", ref), FindOne("Parts", "PartName", ref))
+        message = If(p Is Nothing, "No part found for '" & ref & "'.", "")
+        Return DataSetOf(Reply("Part", If(p Is Nothing, New DataRow() {}, {p}), "PartID", "PartName", "Description", "UPC"))
+    End Function
+
 End Class
+
+Public Enum PartType
+    Asset
+    Item
+    Lot
+End Enum

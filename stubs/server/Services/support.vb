@@ -138,6 +138,58 @@ Public Class support
         Data.Tables("BinderEmails").Rows.Add(w("TaskName"), printer, String.Join(",", orders), Now)
         Return New DataResult With {.message = orders.Count & " binder(s) of wave pick " & w("TaskName") & " (" & String.Join(", ", orders) & ") sent to " & printer & "."}
     End Function
+    ' --- Lookup (attributes) ---
+    <WebMethod()>
+    Public Function GetAttributes2(ByVal AttributeType As String, ByVal AttributeRecordID As String) As DataSet
+        Return GetAttributes3(AttributeType, AttributeRecordID, Nothing)
+    End Function
+
+    ''' <summary>The attributes of an object type with the values of one record (the detail record, else the record):
+    ''' name, value and how the value is edited.</summary>
+    <WebMethod()>
+    Public Function GetAttributes3(ByVal AttributeType As String, ByVal AttributeRecordID As String, ByVal AttributeDetailRecordID As String) As DataSet
+        Dim record As String = If(String.IsNullOrEmpty(AttributeDetailRecordID) OrElse AttributeDetailRecordID = "-1", AttributeRecordID, AttributeDetailRecordID)
+        Dim t As DataTable = NewTable("Table", "AttributeID:int,Attb Name,Attb Value,AttributeDetailID:int,IsCheckBox:bool,IsDropDown:bool,ReadOnly:bool,Required:bool,ConfirmLeaveBlank:bool,DefaultAttributeValueID:int")
+        For Each a As DataRow In Find("Attributes", "ObjectType", AttributeType)
+            Dim d As DataRow = FindOne("AttributeDetails", "AttributeID", a("AttributeID"), "RecordID", record)
+            t.Rows.Add(a("AttributeID"), a("Name"), If(d Is Nothing, Nothing, d("Value")), If(d Is Nothing, Nothing, d("AttributeDetailID")), a("IsCheckBox"), a("IsDropDown"),
+                       a("ReadOnly"), a("Required"), a("ConfirmLeaveBlank"), a("DefaultAttributeValueID"))
+        Next
+        Return DataSetOf(t)
+    End Function
+
+    <WebMethod()>
+    Public Function GetAttributeDDValues(ByVal AttributeID As Integer) As DataSet
+        Return DataSetOf(Reply("Table", Find("AttributeValues", "AttributeID", AttributeID), "AttributeValueID", "ValueOption"))
+    End Function
+
+    ''' <summary>The text stored for a value: the text given, or the option chosen from the attribute's list.</summary>
+    Private Shared Function AttributeText(ByVal attributeID As Integer, ByVal value As String, ByVal valueID As Integer) As Object
+        If value IsNot Nothing Then Return value
+        Dim v As DataRow = FindOne("AttributeValues", "AttributeValueID", valueID, "AttributeID", attributeID)
+        If v Is Nothing Then Throw Refuse("Not an option of this attribute.")
+        Return v("ValueOption")
+    End Function
+
+    <WebMethod()>
+    Public Function AttributeDetailsValueInsert(ByVal AttributeID As Integer, ByVal RecordID As String, ByVal AttributeValue As String, ByVal AttributeValueID As Integer) As Object
+        Dim a As DataRow = FindOne("Attributes", "AttributeID", AttributeID)
+        If a Is Nothing Then Throw Refuse("No attribute " & AttributeID & ".")
+        If a("ReadOnly").Equals(True) Then Throw Refuse(a("Name") & " is read only.")
+        Dim id As Integer = NextID("AttributeDetails", "AttributeDetailID")
+        Data.Tables("AttributeDetails").Rows.Add(id, AttributeID, RecordID, AttributeText(AttributeID, AttributeValue, AttributeValueID))
+        Return id
+    End Function
+
+    <WebMethod()>
+    Public Function AttributeDetailsValueUpdate(ByVal AttributeDetailID As Integer, ByVal AttributeValue As String, ByVal AttributeValueID As Integer) As Object
+        Dim d As DataRow = FindOne("AttributeDetails", "AttributeDetailID", AttributeDetailID)
+        If d Is Nothing Then Throw Refuse("No attribute value " & AttributeDetailID & ".")
+        If FindOne("Attributes", "AttributeID", d("AttributeID"))("ReadOnly").Equals(True) Then Throw Refuse("This attribute is read only.")
+        d("Value") = AttributeText(CInt(d("AttributeID")), AttributeValue, AttributeValueID)
+        Return AttributeDetailID
+    End Function
+
 End Class
 
 Public Class ExtraClientInfo
