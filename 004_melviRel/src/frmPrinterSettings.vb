@@ -75,7 +75,7 @@ Public Class frmPrinterSettings
 #End Region
 
     Private Sub OkButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
-        SystemUtil.WriteSettings(txtIP.Text, "")
+        SystemUtil.WriteSettings(txtIP.Text, SystemConstants.WHPrintingURL)
 
         Me.Close()
     End Sub

@@ -18,6 +18,7 @@ Public Class WarehouseServerFixture
     Public Const WebUser As String = "warehouse"
     Public Const WebPassword As String = "wh-secret"
     Public ReadOnly Host As String
+    Public ReadOnly PrinterPort As Integer ' the label printer stand-in (in the server, table PrintedLabels)
     Private ReadOnly Server As Process
 
     Public Sub New()
@@ -25,11 +26,15 @@ Public Class WarehouseServerFixture
         l.Start()
         Host = "127.0.0.1:" & CType(l.LocalEndpoint, IPEndPoint).Port
         l.Stop()
+        l = New Sockets.TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        PrinterPort = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
         Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         Do Until File.Exists(Path.Combine(dir.FullName, "stubs/server/bin/Debug/net48/WarehouseServer.exe"))
             dir = dir.Parent
         Loop
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(dir.FullName, "stubs/server/bin/Debug/net48/WarehouseServer.exe") & """ " & Host.Split(":"c)(1))
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(dir.FullName, "stubs/server/bin/Debug/net48/WarehouseServer.exe") & """ " & Host.Split(":"c)(1) & " printer=" & PrinterPort)
         psi.UseShellExecute = False
         Server = Process.Start(psi)
         For i As Integer = 1 To 300
