@@ -17,7 +17,7 @@ PORT=${PORT:-8080}
 mkdir -p "$CARD" "$DATA/registry"
 # host.ini: the server and the web login (a WebAccounts row of stubs/server/seed.xml)
 [ -f "$CARD/host.ini" ] || printf 'hostoverride=127.0.0.1:%s\r\nusername=warehouse\r\npassword=wh-secret\r\n' "$PORT" > "$CARD/host.ini"
-[ -f "$CARD/settings.ini" ] || printf '127.0.0.1\r\nhttp://127.0.0.1:%s/Printing/Printing.asmx\r\n' "$PORT" > "$CARD/settings.ini"
+[ -f "$CARD/settings.ini" ] || printf '127.0.0.1:9101\r\n127.0.0.1:%s/Printing\r\n' "$PORT" > "$CARD/settings.ini"
 # Common.GetStorageDirectory looks for the card in the device's root "\", which is "/" here.
 if [ -L "/Storage Card" ] || [ ! -e "/Storage Card" ]; then ln -sfn "$CARD" "/Storage Card"; fi
 
@@ -25,12 +25,13 @@ if [ -L "/Storage Card" ] || [ ! -e "/Storage Card" ]; then ln -sfn "$CARD" "/St
 # each unless one already runs there; those started here stop when the program ends.
 up() { (exec 3<> "/dev/tcp/127.0.0.1/$1") 2> /dev/null; }
 PIDS=
-up "$PORT" || { mono "$SERVER" "$PORT" >> "$DATA/server.log" 2>&1 & PIDS=$!; }
+up "$PORT" || { mono "$SERVER" "$PORT" printer=9101,9102,9103 >> "$DATA/server.log" 2>&1 & PIDS=$!; }
 if command -v prosody > /dev/null && ! up 5222 && BARK=$("$ROOT/stubs/xmpp/start.sh" 2>> "$DATA/server.log"); then PIDS="$PIDS $(cat "$BARK/prosody.pid")"; fi
 trap '[ -z "$PIDS" ] || kill $PIDS 2> /dev/null' EXIT
 for i in $(seq 100); do up "$PORT" && break; sleep 0.2; done
 
-export MONO_IOMAP=all MONO_REGISTRY_PATH="$DATA/registry"
+# The label printers of the seed listen inside the server; stubs/native holds the device's installer (wceload).
+export MONO_IOMAP=all MONO_REGISTRY_PATH="$DATA/registry" PATH="$ROOT/stubs/native:$PATH"
 cd "$BIN"
 # Without a display: Xvfb, and a window manager where one is installed, so that forms fill the screen as on the device.
 if [ -n "$DISPLAY" ]; then mono melviRel.exe "$@"; else
