@@ -76,4 +76,23 @@ End Class
 
 Public Class ExtraServerInfo
     Public isBeta As Boolean
+
+    ' --- Receiving ---
+    <WebMethod()>
+    Public Function GetSerialNumber(ByVal AssetID As Integer) As String
+        Dim a As DataRow = FindOne("Assets", "AssetID", AssetID)
+        If a Is Nothing Then Throw Refuse("Asset " & AssetID & " does not exist.")
+        Return CStr(a("SerialNumber"))
+    End Function
+
+    <WebMethod()>
+    Public Function GetPartLocationsByPartID(ByVal partID As Double) As DataSet
+        Return PartLocations(CInt(partID), Nothing)
+    End Function
+
+    <WebMethod()>
+    Public Function GetPartLocationsByPartIDAndLocation(ByVal partID As Double, ByVal LocationID As Integer) As DataSet
+        Return PartLocations(CInt(partID), LocationID)
+    End Function
+
 End Class
