@@ -174,7 +174,7 @@ Public Class frmPOReceive2
         Dim allMatches As New List(Of ReceiveLineEntity)
         Dim validNameFromXref As String
         Dim allUnderReceiveMatches As New List(Of ReceiveLineEntity)
-        If bUseXRrefs Then validNameFromXref = PartNameFromXref(PartnameScan)
+        If bUseXRrefs Then validNameFromXref = PartNameFromXref(PartnameScan) Else validNameFromXref = PartnameScan
 
         If validNameFromXref Is Nothing Then Return Nothing
 

@@ -67,16 +67,6 @@ Public Class support
         Return d
     End Function
 
-End Class
-
-Public Class ExtraClientInfo
-    Public DeviceUID As String
-    Public CurrentVersion As String
-End Class
-
-Public Class ExtraServerInfo
-    Public isBeta As Boolean
-
     ' --- Receiving ---
     <WebMethod()>
     Public Function GetSerialNumber(ByVal AssetID As Integer) As String
@@ -95,4 +85,13 @@ Public Class ExtraServerInfo
         Return PartLocations(CInt(partID), LocationID)
     End Function
 
+End Class
+
+Public Class ExtraClientInfo
+    Public DeviceUID As String
+    Public CurrentVersion As String
+End Class
+
+Public Class ExtraServerInfo
+    Public isBeta As Boolean
 End Class

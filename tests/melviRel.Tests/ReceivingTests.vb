@@ -1,0 +1,151 @@
+Option Strict Off
+Imports System.Reflection
+Imports System.Xml.Linq
+Imports melviRel
+
+''' <summary>
+''' Receiving (frmPOReceive2, frmPOReceive, the Receiving sub menu) and Receive Pre Assets against the server
+''' stand-in, from the menu as the user opens them; purchase orders PO-1001 (item, lot, asset lines), PO-1002
+''' (pre-received assets) and PO-1003 (master of PO-1003-A and -B) of the seed.
+''' </summary>
+<Collection("WarehouseServer")>
+Public Class ReceivingTests
+    Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
+    Private ReadOnly Server As WarehouseServerFixture
+
+    Public Sub New(ByVal server As WarehouseServerFixture)
+        Me.Server = server
+        dsACTIVE_USER = WS.Support().UserLogin("picker1", "pick1")
+        activeUserPermissionList = Nothing
+        SystemUtil.AfterLogin()
+    End Sub
+
+    ''' <summary>Settings as the server sent them with these put first (the first of a name wins).</summary>
+    Private Shared Sub UseSettings(ByVal ParamArray pairs() As String)
+        Dim t As DataTable = dsACTIVE_USER.Tables("Settings")
+        t.Rows(0)(0) = String.Join(";", pairs) & ";" & t.Rows(0)(0)
+        SystemUtil.AfterLogin()
+    End Sub
+
+    Private Shared Function Field(ByVal obj As Object, ByVal name As String) As Object
+        Dim t As Type = obj.GetType()
+        Do
+            Dim f As FieldInfo = t.GetField(name, Flags)
+            If f IsNot Nothing Then Return f.GetValue(obj)
+            Dim p As PropertyInfo = t.GetProperty(name, Flags)
+            If p IsNot Nothing Then Return p.GetValue(obj, Nothing)
+            t = t.BaseType
+        Loop
+    End Function
+
+    Private Shared Sub Enter(ByVal form As Object, ByVal box As String, ByVal text As String, ByVal handler As String)
+        CType(Field(form, box), TextBox).Text = text
+        form.GetType().GetMethod(handler, Flags).Invoke(form, New Object() {Nothing, New KeyPressEventArgs(ChrW(13))})
+    End Sub
+
+    ''' <summary>Opens an entry of a menu form's list as a tap does; the form it opens.</summary>
+    Private Shared Function Choose(ByVal menu As Form, ByVal entry As String) As Form
+        Dim lb As Object = Field(menu, "lb")
+        For i As Integer = 0 To lb.Items.Count - 1
+            If lb.Items(i).Text = entry Then lb.SelectedIndex = i
+        Next
+        Return CType(Field(menu, "frm"), Form)
+    End Function
+
+    ''' <summary>Runs code that opens modal forms: each in turn goes to the next answer (then is left to close
+    ''' itself), one with no answer left is closed; gives the texts of all of them.</summary>
+    Private Shared Function Drive(ByVal action As Action, ByVal ParamArray answers() As Action(Of Form)) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim done As New Dictionary(Of Form, Date)
+        Dim queue As New Queue(Of Action(Of Form))(answers)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If Not f.Modal OrElse Not f.Visible Then Continue For
+                                   If done.ContainsKey(f) Then
+                                       If Now > done(f).AddSeconds(5) Then f.Close()
+                                       Continue For
+                                   End If
+                                   done(f) = Now
+                                   Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", Flags)
+                                   seen.Add(If(msg Is Nothing, f.GetType().Name, CStr(msg.GetValue(f))))
+                                   If queue.Count > 0 Then queue.Dequeue().Invoke(f) Else f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action.Invoke()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    ''' <summary>Answers a message box with one of its buttons.</summary>
+    Private Shared Function Press(ByVal button As String) As Action(Of Form)
+        Return Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+    End Function
+
+    ''' <summary>Enters the document number in the receiving prompt.</summary>
+    Private Shared Function DocNumber(ByVal number As String) As Action(Of Form)
+        Return Sub(f)
+                   CType(f, frmDynamicInput).txtEntry.Text = number
+                   CType(f, frmDynamicInput).btnOk_Click(Nothing, Nothing)
+               End Sub
+    End Function
+
+    Private Function Row(ByVal table As String, ByVal ParamArray pairs() As String) As XElement
+        Return Server.Table(table).Elements(table).FirstOrDefault(Function(r) Enumerable.Range(0, pairs.Length \ 2).All(Function(i) CStr(r.Element(pairs(2 * i))) = pairs(2 * i + 1)))
+    End Function
+
+    <Fact>
+    Public Sub Probe()
+        Try
+            Console.WriteLine(WS.Receiving().ReceiveAssetPrompt(3).Custom1Prompt)
+        Catch ex As Exception
+            Console.WriteLine("P1 " & ex.ToString())
+        End Try
+        Try
+            Dim ds = WS.Receiving().ReceiveAssetWithCustomFields(3, 1, "PO-1001", "A-01-01", "X1", 101, 103, "picker1", New WELMETEC_Receiving.AssetReceiveInformation With {.Custom1 = "1.0"})
+            Console.WriteLine(ds.Tables(0).Rows(0)(1))
+            Console.WriteLine(WS.Support().GetSerialNumber(ds.Tables(0).Rows(0)(0)))
+        Catch ex As Exception
+            Console.WriteLine("P2 " & ex.ToString())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Receiving_ByQuantityLotAndAsset()
+        Using menu As New frmMenu()
+            menu.Show()
+            Dim sub1 As Form = Choose(menu, "Shipping / Receiving")
+            Dim rec As frmPOReceive2 = Nothing
+            Dim shown As List(Of String) = Drive(Sub() rec = CType(Choose(sub1, "Receiving"), frmPOReceive2), DocNumber("PO-1001"))
+            Assert.Equal(New String() {"frmDynamicInput"}, shown.ToArray())
+            Enter(rec, "txtRecBin", "A-01-01", "txtRecBin_KeyPress")
+            Enter(rec, "txtInput", "GLV-100", "txtInput_KeyPress")
+            Enter(rec, "txtInput", "2", "txtInput_KeyPress")
+            Assert.Equal("Successfully received 20!", CType(Field(rec, "lblMessage"), Label).Text)
+            ' a new lot asks for its expiry (frmLotAdd), then for the quantity
+            Enter(rec, "txtInput", "SYR-250", "txtInput_KeyPress")
+            shown = Drive(Sub() Enter(rec, "txtInput", "L2403", "txtInput_KeyPress"), Sub(f) f.GetType().GetMethod("btnOk_Click", Flags).Invoke(f, {Nothing, EventArgs.Empty}))
+            Assert.Equal(New String() {"frmLotAdd"}, shown.ToArray())
+            Enter(rec, "txtInput", "4", "txtInput_KeyPress")
+            Assert.Equal("Successfully received 4!", CType(Field(rec, "lblMessage"), Label).Text)
+            ' a serialized part asks for its serial, then its fields (frmAssetAdd)
+            Enter(rec, "txtInput", "PMP-900", "txtInput_KeyPress")
+            shown = Drive(Sub() Enter(rec, "txtInput", "PMP2001", "txtInput_KeyPress"),
+                          Sub(f)
+                              CType(Field(f, "txtCust1"), TextBox).Text = "2.1"
+                              f.GetType().GetMethod("btnOk_Click", Flags).Invoke(f, {Nothing, EventArgs.Empty})
+                          End Sub)
+            Console.WriteLine(String.Join("|", shown))
+            Assert.Equal(New String() {"frmAssetAdd"}, shown.ToArray())
+            Assert.Equal("Successfully received!", CType(Field(rec, "lblMessage"), Label).Text)
+            shown = Drive(Sub() rec.Close(), Press("Yes"), Sub(f) f.Close())
+            sub1.Close()
+            Console.WriteLine(String.Join("|", shown))
+        End Using
+    End Sub
+End Class
