@@ -99,53 +99,98 @@ Public Class ReceivingTests
         Return Server.Table(table).Elements(table).FirstOrDefault(Function(r) Enumerable.Range(0, pairs.Length \ 2).All(Function(i) CStr(r.Element(pairs(2 * i))) = pairs(2 * i + 1)))
     End Function
 
-    <Fact>
-    Public Sub Probe()
-        Try
-            Console.WriteLine(WS.Receiving().ReceiveAssetPrompt(3).Custom1Prompt)
-        Catch ex As Exception
-            Console.WriteLine("P1 " & ex.ToString())
-        End Try
-        Try
-            Dim ds = WS.Receiving().ReceiveAssetWithCustomFields(3, 1, "PO-1001", "A-01-01", "X1", 101, 103, "picker1", New WELMETEC_Receiving.AssetReceiveInformation With {.Custom1 = "1.0"})
-            Console.WriteLine(ds.Tables(0).Rows(0)(1))
-            Console.WriteLine(WS.Support().GetSerialNumber(ds.Tables(0).Rows(0)(0)))
-        Catch ex As Exception
-            Console.WriteLine("P2 " & ex.ToString())
-        End Try
+    Private Shared Sub Click(ByVal form As Object, ByVal handler As String)
+        form.GetType().GetMethod(handler, Flags).Invoke(form, New Object() {Nothing, EventArgs.Empty})
     End Sub
 
+    Private Shared Function Message(ByVal form As Object) As String
+        Return CType(Field(form, "lblMessage"), Control).Text
+    End Function
+
     <Fact>
-    Public Sub Receiving_ByQuantityLotAndAsset()
+    Public Sub Receiving_ByQuantityLotAndAssetFromTheMenu()
         Using menu As New frmMenu()
             menu.Show()
             Dim sub1 As Form = Choose(menu, "Shipping / Receiving")
             Dim rec As frmPOReceive2 = Nothing
-            Dim shown As List(Of String) = Drive(Sub() rec = CType(Choose(sub1, "Receiving"), frmPOReceive2), DocNumber("PO-1001"))
-            Assert.Equal(New String() {"frmDynamicInput"}, shown.ToArray())
+            Assert.Equal(New String() {"frmDynamicInput"}, Drive(Sub() rec = CType(Choose(sub1, "Receiving"), frmPOReceive2), DocNumber("PO-1001")).ToArray())
             Enter(rec, "txtRecBin", "A-01-01", "txtRecBin_KeyPress")
+            ' a quantity, in the part's default receiving unit (BOX of 10)
             Enter(rec, "txtInput", "GLV-100", "txtInput_KeyPress")
             Enter(rec, "txtInput", "2", "txtInput_KeyPress")
-            Assert.Equal("Successfully received 20!", CType(Field(rec, "lblMessage"), Label).Text)
+            Assert.Equal("Successfully received 20!", Message(rec))
             ' a new lot asks for its expiry (frmLotAdd), then for the quantity
             Enter(rec, "txtInput", "SYR-250", "txtInput_KeyPress")
-            shown = Drive(Sub() Enter(rec, "txtInput", "L2403", "txtInput_KeyPress"), Sub(f) f.GetType().GetMethod("btnOk_Click", Flags).Invoke(f, {Nothing, EventArgs.Empty}))
-            Assert.Equal(New String() {"frmLotAdd"}, shown.ToArray())
+            Assert.Equal(New String() {"frmLotAdd"}, Drive(Sub() Enter(rec, "txtInput", "L2403", "txtInput_KeyPress"), Sub(f) Click(f, "btnOk_Click")).ToArray())
             Enter(rec, "txtInput", "4", "txtInput_KeyPress")
-            Assert.Equal("Successfully received 4!", CType(Field(rec, "lblMessage"), Label).Text)
-            ' a serialized part asks for its serial, then its fields (frmAssetAdd)
+            Assert.Equal("Successfully received 4!", Message(rec))
+            ' a serialized part asks for its serial number, then for its fields (frmAssetAdd)
             Enter(rec, "txtInput", "PMP-900", "txtInput_KeyPress")
-            shown = Drive(Sub() Enter(rec, "txtInput", "PMP2001", "txtInput_KeyPress"),
-                          Sub(f)
-                              CType(Field(f, "txtCust1"), TextBox).Text = "2.1"
-                              f.GetType().GetMethod("btnOk_Click", Flags).Invoke(f, {Nothing, EventArgs.Empty})
-                          End Sub)
-            Console.WriteLine(String.Join("|", shown))
-            Assert.Equal(New String() {"frmAssetAdd"}, shown.ToArray())
-            Assert.Equal("Successfully received!", CType(Field(rec, "lblMessage"), Label).Text)
-            shown = Drive(Sub() rec.Close(), Press("Yes"), Sub(f) f.Close())
+            Assert.Equal(New String() {"frmAssetAdd"}, Drive(Sub() Enter(rec, "txtInput", "PMP2001", "txtInput_KeyPress"),
+                                                             Sub(f)
+                                                                 CType(Field(f, "txtCust1"), TextBox).Text = "2.1"
+                                                                 Click(f, "btnOk_Click")
+                                                             End Sub).ToArray())
+            Assert.Equal("Successfully received!", Message(rec))
+
+            Assert.Equal("60", Row("Stock", "WarehouseLocationID", "1", "PartID", "1").Element("QTY").Value)
+            Dim lot As XElement = Row("Lots", "LotNumber", "L2403")
+            Assert.Equal("4", Row("Stock", "WarehouseLocationID", "1", "LotID", lot.Element("LotID").Value).Element("QTY").Value)
+            Assert.Equal("2.1", Row("Assets", "SerialNumber", "PMP2001", "WarehouseLocationID", "1").Element("Custom1").Value)
+            Assert.Equal({"20", "4", "1"}, {"101", "102", "103"}.Select(Function(id) Row("OrderLines", "DocumentDetailID", id).Element("QTYReceived").Value))
+
+            ' closing a short order: yes, close it, and give the reason of the first short line
+            Dim shown As List(Of String) = Drive(Sub() rec.Close(), Press("Yes"),
+                                                 Sub(f)
+                                                     CType(CType(Field(f, "alDiscrepancyRows"), ArrayList)(0), frmDiscrepancy2.DiscrepancyRow).cmbReason.SelectedIndex = 1
+                                                     f.GetType().GetMethod("menTop_SaveAndClose", Flags).Invoke(f, Nothing)
+                                                 End Sub)
+            Assert.Equal(New String() {"This receive order is not complete.  Are you sure you would like to close it?", "frmDiscrepancy2"}, shown.ToArray())
+            Assert.Equal("6", Row("Discrepancies", "DocumentDetailID", "102", "Description", "Miscount").Element("QTY").Value)
+            Assert.Equal("1", Row("Discrepancies", "DocumentDetailID", "103").Element("QTY").Value)
+            Assert.True(SpinUntil(Function() Row("Events", "EventName", "Incomplete Receiving", "Field", "101") IsNot Nothing))
             sub1.Close()
-            Console.WriteLine(String.Join("|", shown))
+        End Using
+    End Sub
+
+    Private Shared Function SpinUntil(ByVal condition As Func(Of Boolean)) As Boolean
+        Return Threading.SpinWait.SpinUntil(condition, 5000)
+    End Function
+
+    <Fact>
+    Public Sub LegacyReceiving_SubDocumentOfAMasterOrderByQuantity()
+        UseSettings("USE_LEGACY_RECEIVE_FORM=True")
+        Using menu As New frmMenu()
+            menu.Show()
+            Dim sub1 As Form = Choose(menu, "Shipping / Receiving")
+            Dim rec As frmPOReceive = CType(Choose(sub1, "Receiving"), frmPOReceive)
+            ' the master order offers its open sub-documents; the search picks one
+            Dim shown As List(Of String) = Drive(Sub() Enter(rec, "txtPO", "PO-1003", "txtPO_KeyPress"),
+                                                 Sub(f) Enter(f, "txtSearch", "PO-1003-B", "txtSearch_KeyPress"))
+            Assert.Equal(New String() {"dynGridLookup"}, shown.ToArray())
+            Assert.Equal("PO-1003-B", rec.txtPO.Text)
+            Assert.False(rec.txtPO.Enabled)
+            Assert.Equal("TAPE-20", rec.cmbPartNumber.Text)
+            Assert.Equal("QTY", rec.lblSN.Text)
+            ' the header of the order
+            Dim header As String = Nothing
+            Drive(Sub() Click(rec, "picInfo_Click"), Sub(f)
+                                                          header = CType(Field(f, "txtResult"), TextBox).Text
+                                                          f.Close()
+                                                      End Sub)
+            Assert.Contains("Vendor:" & vbCrLf & "    Northwind Tape", header)
+            rec.txtWHSLocation.Text = "A-01-01"
+            rec.txtSerialNumber.Text = "12"
+            Click(rec, "btnSave_Click")
+            Assert.Equal("SAVED...", Message(rec))
+            Assert.Equal("112", Row("Stock", "WarehouseLocationID", "1", "PartID", "4").Element("QTY").Value)
+            Assert.Equal("12", Row("OrderLines", "DocumentDetailID", "106").Element("QTYReceived").Value)
+            ' done with the order: it is complete
+            Click(rec, "btnNew_Click")
+            Assert.True(rec.txtPO.Enabled)
+            Assert.True(SpinUntil(Function() Row("Events", "EventName", "Complete Receiving", "Field", "105") IsNot Nothing))
+            rec.Close()
+            sub1.Close()
         End Using
     End Sub
 End Class
