@@ -163,7 +163,7 @@ Public Class frmLookupTransaction
 
         ' Spec is "Table|" plus comma-joined "Column:Header:Width" entries, e.g.
         ' "Table|Doc::100,PartNumber::80".
-        FormatDatagrid2(sTmp, "Table|" & String.Join(",", alHeader.ToArray(GetType(String))), dgTransactions, arCols, 50, Nothing, Nothing, Nothing)
+        FormatDatagrid2(sTmp, "Table|" & String.Join(",", CType(alHeader.ToArray(GetType(String)), String())), dgTransactions, arCols, 50, Nothing, Nothing, Nothing)
 
         dgTransactions.DataSource = dsLook.Tables(0)
         ' Open is enabled only when rows exist, and the first row is preselected so Open works
@@ -230,7 +230,7 @@ Public Class frmLookupTransaction
             alHeader.Add(sLine)
         Next
 
-        FormatDatagrid2(sTmp, "Table|" & String.Join(",", alHeader.ToArray(GetType(String))), dgTransactions, arCols, 50, Nothing, Nothing, Nothing)
+        FormatDatagrid2(sTmp, "Table|" & String.Join(",", CType(alHeader.ToArray(GetType(String)), String())), dgTransactions, arCols, 50, Nothing, Nothing, Nothing)
 
         dgTransactions.DataSource = dsLook.Tables(0)
         If dsLook.Tables(0).Rows.Count > 0 Then
@@ -293,7 +293,7 @@ Public Class frmLookupTransaction
             alHeader.Add(sLine)
         Next
 
-        FormatDatagrid2(sTmp, "Table|" & String.Join(",", alHeader.ToArray(GetType(String))), dgTransactions, arCols, 50, Nothing, Nothing, Nothing)
+        FormatDatagrid2(sTmp, "Table|" & String.Join(",", CType(alHeader.ToArray(GetType(String)), String())), dgTransactions, arCols, 50, Nothing, Nothing, Nothing)
 
         dgTransactions.DataSource = dsLook.Tables(0)
         If dsLook.Tables(0).Rows.Count > 0 Then
@@ -374,7 +374,7 @@ Public Class frmLookupTransaction
                 End If
             Next
 
-            FormatDatagrid2(sTmp, "Table|" & String.Join(",", alHeader.ToArray(GetType(String))), dgTransactions, arCols, 50, Nothing, Nothing, Nothing)
+            FormatDatagrid2(sTmp, "Table|" & String.Join(",", CType(alHeader.ToArray(GetType(String)), String())), dgTransactions, arCols, 50, Nothing, Nothing, Nothing)
 
             dgTransactions.DataSource = dsLook.Tables(0)
             If dsLook.Tables(0).Rows.Count > 0 Then

@@ -121,7 +121,8 @@ Public Class frmPOReceive2
                 done = LookupPO()
             Else
                 bCanceling = True
-                Me.Close()
+                ' Closed once Show is over: a form closed inside its Load is disposed before Show has finished (Mono).
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 Exit Sub
             End If
         End While
@@ -129,7 +130,7 @@ Public Class frmPOReceive2
         ' Check if received completely
         If IsPOComplete() Then
             If MsgBox("This PO has been fully received! Continue anyway?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             Else
                 nextPart_SkipNotifyComplete = True
 

@@ -46,7 +46,7 @@ Public Module Store
             Dim ok As Boolean = True
             For i As Integer = 0 To pairs.Length - 1 Step 2
                 Dim v As Object = r(CStr(pairs(i)))
-                If IsDBNull(v) OrElse pairs(i + 1) Is Nothing Then
+                If IsDBNull(v) OrElse pairs(i + 1) Is Nothing OrElse IsDBNull(pairs(i + 1)) Then
                     ok = IsDBNull(v) AndAlso (pairs(i + 1) Is Nothing OrElse IsDBNull(pairs(i + 1)))
                 ElseIf TypeOf v Is String Then
                     ok = String.Compare(CStr(v), Convert.ToString(pairs(i + 1)), True) = 0

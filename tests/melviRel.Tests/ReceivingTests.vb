@@ -10,14 +10,28 @@ Imports melviRel
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class ReceivingTests
+    Implements IDisposable
     Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
     Private ReadOnly Server As WarehouseServerFixture
+    ''' <summary>Closes a modal form no answer waits for (after 10 s), so a test fails instead of hanging.</summary>
+    Private ReadOnly Watchdog As New Timer With {.Interval = 10000}
 
     Public Sub New(ByVal server As WarehouseServerFixture)
         Me.Server = server
         dsACTIVE_USER = WS.Support().UserLogin("picker1", "pick1")
         activeUserPermissionList = Nothing
         SystemUtil.AfterLogin()
+        AddHandler Watchdog.Tick, Sub()
+                                      For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                          Console.WriteLine("Unanswered: " & If(f.GetType().GetField("msgbox_text", Flags)?.GetValue(f), f.Text))
+                                          f.Close()
+                                      Next
+                                  End Sub
+        Watchdog.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Watchdog.Dispose()
     End Sub
 
     ''' <summary>Settings as the server sent them with these put first (the first of a name wins).</summary>
@@ -190,6 +204,52 @@ Public Class ReceivingTests
             Assert.True(rec.txtPO.Enabled)
             Assert.True(SpinUntil(Function() Row("Events", "EventName", "Complete Receiving", "Field", "105") IsNot Nothing))
             rec.Close()
+            sub1.Close()
+        End Using
+    End Sub
+    <Fact>
+    Public Sub ReceivePreAssets_FromTheReceivingSubMenu()
+        UseSettings("ALLOW_RECEIVE_PRERECEIVED_ASSETS=True")
+        Using menu As New frmMenu()
+            menu.Show()
+            Dim sub1 As Form = Choose(menu, "Shipping / Receiving")
+            Dim sub6 As frmSubMenu6 = CType(Choose(sub1, "Receiving"), frmSubMenu6)
+            ' its Receiving entry is the receiving screen (left at the order prompt)
+            Dim rec As Form = Nothing
+            Drive(Sub() rec = Choose(sub6, "Receiving"), Sub(f) Click(f, "btnCancel_Click"))
+            Assert.IsType(Of frmPOReceive2)(rec)
+            Application.DoEvents()
+            Assert.True(rec.IsDisposed)
+
+            Dim pre As frmReceivePreReceivedAssets = CType(Choose(sub6, "Receive Pre Assets"), frmReceivePreReceivedAssets)
+            ' the order is picked from the open receiving orders of a day
+            Click(pre, "picPOLookup_Click")
+            Dim look As frmLookupTransaction = Application.OpenForms.OfType(Of frmLookupTransaction)().Single()
+            look.DateTimePicker1.Text = "05/03/2024"
+            Click(look, "btnOpenLookup_Click")
+            Dim grid As DataGrid = look.dgTransactions
+            grid.CurrentRowIndex = CType(grid.DataSource, DataTable).Rows.IndexOf(CType(grid.DataSource, DataTable).Select("Doc = 'PO-1002'")(0))
+            Click(look, "btnOpenTransaction_Click")
+            Assert.True(look.IsDisposed)
+            Assert.Equal("PO-1002", pre.txtPO.Text)
+            Assert.False(pre.txtPO.Enabled)
+
+            pre.txtWHSLocation.Text = "B-02-01"
+            Enter(pre, "txtSerialNumber", "PMP9999", "txtSerialNumber_KeyPress")
+            Assert.Equal("The information given does not match any unfulfilled PreReceived assets!", Message(pre))
+            For Each sn As String In {"PMP1001", "PMP1002"}
+                Enter(pre, "txtSerialNumber", sn, "txtSerialNumber_KeyPress")
+                Assert.Equal("SAVED...", Message(pre))
+                Assert.NotNull(Row("Assets", "SerialNumber", sn, "WarehouseLocationID", "3"))
+            Next
+            Assert.Equal({"1", "1"}, {"101", "102"}.Select(Function(id) Row("PrePicks", "PreDocumentLineItemID", id).Element("QTYPicked").Value))
+            Assert.Equal("2", Row("OrderLines", "DocumentDetailID", "104").Element("QTYReceived").Value)
+            ' a pre-received asset already received is no longer open
+            Enter(pre, "txtSerialNumber", "PMP1001", "txtSerialNumber_KeyPress")
+            Assert.Equal("This serial number has already been scanned in.", Message(pre))
+            Assert.Empty(Drive(Sub() pre.Close()))
+            Assert.True(SpinUntil(Function() Row("Events", "EventName", "Complete Receiving", "Field", "102") IsNot Nothing))
+            sub6.Close()
             sub1.Close()
         End Using
     End Sub

@@ -184,9 +184,9 @@ Public Class transactions
     ''' <summary>Open documents created on or after the start date.</summary>
     <WebMethod()>
     Public Function GetOpenTransactions4(ByVal dtStartDate As Date, ByVal isReceiving As Boolean, ByVal dateToday As Date?, ByVal UserLocation As Integer?, ByVal doTimeConversion As Boolean) As DataSet
-        Dim t As DataTable = NewTable("Table", "DocNumber,DocumentID:int,ClientName,Updated:date")
+        Dim t As DataTable = NewTable("Table", "Doc,ClientName,Updated:date,DocumentID:int")
         For Each doc As DataRow In OpenDocuments(isReceiving, UserLocation)
-            If IsDBNull(doc("dtCreated")) OrElse CDate(doc("dtCreated")) >= dtStartDate.Date Then t.Rows.Add(doc("DocNumber"), doc("DocumentID"), FindOne("Clients", "ClientID", doc("ClientID"))("ClientName"), doc("dtCreated"))
+            If IsDBNull(doc("dtCreated")) OrElse CDate(doc("dtCreated")) >= dtStartDate.Date Then t.Rows.Add(doc("DocNumber"), FindOne("Clients", "ClientID", doc("ClientID"))("ClientName"), doc("dtCreated"), doc("DocumentID"))
         Next
         Return DataSetOf(t)
     End Function
