@@ -8,7 +8,7 @@ Imports melviRel.WELMETEC_Update
 Imports melviRel.WELMETEC_Parts
 
 Public Class Common
-    Private Shared strLastSuccessfulWarehouseLocation As String
+    Private Shared strLastSuccessfulWarehouseLocation As String = ""
     Private Shared imgLookup, imgRefresh As System.Drawing.Image
     Private Shared imgTopTitle As System.Drawing.Image
     Private Shared imgCloseButton As System.Drawing.Image

@@ -121,6 +121,8 @@ Public Class frmPOReceive2
                 done = LookupPO()
             Else
                 bCanceling = True
+                ' No order is loaded, also when the number entered before was not found.
+                DocNumber = ""
                 ' Closed once Show is over: a form closed inside its Load is disposed before Show has finished (Mono).
                 Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 Exit Sub

@@ -18,6 +18,7 @@ Public Class ReceivingTests
 
     Public Sub New(ByVal server As WarehouseServerFixture)
         Me.Server = server
+        Common.UpdateWS()
         dsACTIVE_USER = WS.Support().UserLogin("picker1", "pick1")
         activeUserPermissionList = Nothing
         SystemUtil.AfterLogin()
@@ -66,16 +67,17 @@ Public Class ReceivingTests
         Return CType(Field(menu, "frm"), Form)
     End Function
 
-    ''' <summary>Runs code that opens modal forms: each in turn goes to the next answer (then is left to close
-    ''' itself), one with no answer left is closed; gives the texts of all of them.</summary>
+    ''' <summary>Runs code that opens modal forms: each new one in turn goes to the next answer (then is left to
+    ''' close itself), one with no answer left is closed; gives the texts of all of them.</summary>
     Private Shared Function Drive(ByVal action As Action, ByVal ParamArray answers() As Action(Of Form)) As List(Of String)
         Dim seen As New List(Of String)
         Dim done As New Dictionary(Of Form, Date)
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
         Dim queue As New Queue(Of Action(Of Form))(answers)
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal OrElse Not f.Visible Then Continue For
+                                   If Not f.Modal OrElse Not f.Visible OrElse before.Contains(f) Then Continue For
                                    If done.ContainsKey(f) Then
                                        If Now > done(f).AddSeconds(5) Then f.Close()
                                        Continue For
@@ -96,9 +98,12 @@ Public Class ReceivingTests
         Return seen
     End Function
 
-    ''' <summary>Answers a message box with one of its buttons.</summary>
+    ''' <summary>Answers a message box with one of its buttons (closes another form).</summary>
     Private Shared Function Press(ByVal button As String) As Action(Of Form)
-        Return Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+        Return Sub(f)
+                   Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = button)
+                   If b Is Nothing Then f.Close() Else b.PerformClick()
+               End Sub
     End Function
 
     ''' <summary>Enters the document number in the receiving prompt.</summary>
@@ -127,6 +132,7 @@ Public Class ReceivingTests
             menu.Show()
             Dim sub1 As Form = Choose(menu, "Shipping / Receiving")
             Dim rec As frmPOReceive2 = Nothing
+            Dim before As Decimal = CDec(Row("Stock", "WarehouseLocationID", "1", "PartID", "1").Element("QTY").Value)
             Assert.Equal(New String() {"frmDynamicInput"}, Drive(Sub() rec = CType(Choose(sub1, "Receiving"), frmPOReceive2), DocNumber("PO-1001")).ToArray())
             Enter(rec, "txtRecBin", "A-01-01", "txtRecBin_KeyPress")
             ' a quantity, in the part's default receiving unit (BOX of 10)
@@ -147,7 +153,7 @@ Public Class ReceivingTests
                                                              End Sub).ToArray())
             Assert.Equal("Successfully received!", Message(rec))
 
-            Assert.Equal("60", Row("Stock", "WarehouseLocationID", "1", "PartID", "1").Element("QTY").Value)
+            Assert.Equal(before + 20, CDec(Row("Stock", "WarehouseLocationID", "1", "PartID", "1").Element("QTY").Value))
             Dim lot As XElement = Row("Lots", "LotNumber", "L2403")
             Assert.Equal("4", Row("Stock", "WarehouseLocationID", "1", "LotID", lot.Element("LotID").Value).Element("QTY").Value)
             Assert.Equal("2.1", Row("Assets", "SerialNumber", "PMP2001", "WarehouseLocationID", "1").Element("Custom1").Value)
@@ -194,7 +200,12 @@ Public Class ReceivingTests
                                                       End Sub)
             Assert.Contains("Vendor:" & vbCrLf & "    Northwind Tape", header)
             rec.txtWHSLocation.Text = "A-01-01"
-            rec.txtSerialNumber.Text = "12"
+            ' the quantity in cartons of 6 (frmUoMCalc)
+            Assert.Equal(New String() {"frmUoMCalc"}, Drive(Sub() Click(rec, "btnUoM_Click"), Sub(f)
+                                                                                                 CType(Field(f, "txtQty"), TextBox).Text = "2"
+                                                                                                 Click(f, "btnCalc_Click")
+                                                                                             End Sub).ToArray())
+            Assert.Equal("12", rec.txtSerialNumber.Text)
             Click(rec, "btnSave_Click")
             Assert.Equal("SAVED...", Message(rec))
             Assert.Equal("112", Row("Stock", "WarehouseLocationID", "1", "PartID", "4").Element("QTY").Value)
@@ -252,5 +263,186 @@ Public Class ReceivingTests
             sub6.Close()
             sub1.Close()
         End Using
+    End Sub
+    ''' <summary>The receiving screen opened on an order, with these settings.</summary>
+    Private Shared Function OpenReceiving(ByVal order As String, ByVal ParamArray settings() As String) As frmPOReceive2
+        UseSettings(settings)
+        Dim rec As New frmPOReceive2()
+        Drive(Sub() rec.Show(), DocNumber(order))
+        Return rec
+    End Function
+
+    <Fact>
+    Public Sub Receiving_RefusesAnUnknownBinAZeroAndAnOverReceipt()
+        Dim rec As frmPOReceive2 = OpenReceiving("PO-1004", "PREVENT_OVERREC=True", "PROMPT_FOR_DISCREPANCY=false")
+        Dim before As Decimal = CDec(Row("Stock", "WarehouseLocationID", "2", "PartID", "1").Element("QTY").Value)
+        Enter(rec, "txtRecBin", "Z-99-99", "txtRecBin_KeyPress")
+        Assert.Equal("Invalid bin/location", Message(rec))
+        Assert.False(rec.txtInput.Visible)
+        Enter(rec, "txtRecBin", "A-01-02", "txtRecBin_KeyPress")
+        Enter(rec, "txtInput", "GLV-100", "txtInput_KeyPress")
+        Enter(rec, "txtInput", "0", "txtInput_KeyPress")
+        Assert.Equal("Quantity can not be zero", Message(rec))
+        Enter(rec, "txtInput", "x", "txtInput_KeyPress")
+        Assert.Equal("Invalid quantity", Message(rec))
+        Enter(rec, "txtInput", "1", "txtInput_KeyPress")
+        Assert.Equal("Over receive! Only 5 needed!", Message(rec))
+        Assert.Equal("0", Row("OrderLines", "DocumentDetailID", "107").Element("QTYReceived").Value)
+        rec.cbUoM.SelectedIndex = rec.cbUoM.Items.Count - 1
+        Enter(rec, "txtInput", "5", "txtInput_KeyPress")
+        Assert.Equal("Successfully received 5!", Message(rec))
+        Assert.Equal(before + 5, CDec(Row("Stock", "WarehouseLocationID", "2", "PartID", "1").Element("QTY").Value))
+        Enter(rec, "txtInput", "GLV-100", "txtInput_KeyPress")
+        Assert.Equal("Over receive", Message(rec))
+        Assert.Equal(New String() {"Warning: This receive order is not complete. Closing."}, Drive(Sub() rec.Close()).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Receiving_UnknownOrderIsAskedForAgain()
+        Dim second As String = Nothing
+        Dim rec As New frmPOReceive2()
+        Drive(Sub() rec.Show(), DocNumber("PO-9999"), Sub(f)
+                                                           second = CType(Field(f, "lblMessage"), Label).Text
+                                                           Click(f, "btnCancel_Click")
+                                                       End Sub)
+        Assert.Equal("This Purchase Order was not found or has already been received.", second)
+        Application.DoEvents()
+        Assert.True(rec.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub Receiving_ChecksTheAssetFieldsAndRefusesAKnownSerial()
+        Dim rec As frmPOReceive2 = OpenReceiving("PO-1004", "PROMPT_FOR_DISCREPANCY=false")
+        Enter(rec, "txtRecBin", "B-02-01", "txtRecBin_KeyPress")
+        Enter(rec, "txtInput", "PMP-900", "txtInput_KeyPress")
+        Dim formatError As String = Nothing
+        Dim shown As List(Of String) = Drive(Sub() Enter(rec, "txtInput", "PMP0001", "txtInput_KeyPress"),
+                                             Sub(f)
+                                                 CType(Field(f, "txtCust1"), TextBox).Text = "abc"
+                                                 Click(f, "btnOk_Click")
+                                                 formatError = Message(f)
+                                                 CType(Field(f, "txtCust1"), TextBox).Text = "3.0"
+                                                 Click(f, "btnOk_Click")
+                                             End Sub)
+        Assert.Equal("Invalid format for Firmware", formatError)
+        Assert.Equal(New String() {"frmAssetAdd", "Serial number PMP0001 already exists."}, shown.ToArray())
+        Assert.Equal("Error receiving!", Message(rec))
+        Assert.Equal("3", Row("Assets", "SerialNumber", "PMP0001").Element("WarehouseLocationID").Value)
+        Assert.Equal("0", Row("OrderLines", "DocumentDetailID", "108").Element("QTYReceived").Value)
+        Drive(Sub() rec.Close())
+    End Sub
+
+    <Fact>
+    Public Sub LegacyReceiving_NewLotNeedsAnExpiryNotPast()
+        UseSettings("USE_TEXTBOX_FOR_LOT_DATE=true")
+        Dim rec As New frmPOReceive()
+        rec.Show()
+        Enter(rec, "txtPO", "PO-1005", "txtPO_KeyPress")
+        Assert.Equal("LOT", rec.lblSN.Text)
+        rec.txtWHSLocation.Text = "A-01-02"
+        rec.txtSerialNumber.Text = "L2404"
+        Dim refused As String = Nothing
+        Dim shown As List(Of String) = Drive(Sub() Click(rec, "btnSave_Click"),
+                                             Sub(f)
+                                                 CType(Field(f, "txtQty"), TextBox).Text = "6"
+                                                 CType(Field(f, "dateTimeControl"), TextBox).Text = "01/01/2020"
+                                                 Click(f, "btnOk_Click")
+                                                 refused = CType(Field(f, "lblStatus"), Label).Text
+                                                 CType(Field(f, "dateTimeControl"), TextBox).Text = "12/31/2030"
+                                                 Click(f, "btnOk_Click")
+                                             End Sub)
+        Assert.Equal(New String() {"frmLotAdd"}, shown.ToArray())
+        Assert.Equal("The expiration date is in the past." & vbCrLf, refused)
+        Assert.Equal("SAVED...", Message(rec))
+        Dim lot As XElement = Row("Lots", "LotNumber", "L2404")
+        Assert.StartsWith("2030-12-31", lot.Element("ExpirationDate").Value)
+        Assert.Equal("6", Row("Stock", "WarehouseLocationID", "2", "LotID", lot.Element("LotID").Value).Element("QTY").Value)
+        Assert.Equal("6", Row("OrderLines", "DocumentDetailID", "109").Element("QTYReceived").Value)
+        Assert.Empty(Drive(Sub() rec.Close()))
+    End Sub
+
+    <Fact>
+    Public Sub Receiving_PrintsTheLabelOfAReceipt()
+        Dim printer As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        printer.Start()
+        Dim printerIP As String = SystemConstants.PrinterIP
+        SystemConstants.PrinterIP = "127.0.0.1:" & CType(printer.LocalEndpoint, Net.IPEndPoint).Port
+        Dim received As Task(Of String) = Task.Run(Function()
+                                                       Using c As Net.Sockets.TcpClient = printer.AcceptTcpClient(), r As New StreamReader(c.GetStream())
+                                                           Return r.ReadToEnd()
+                                                       End Using
+                                                   End Function)
+        Try
+            Dim rec As frmPOReceive2 = OpenReceiving("PO-1003-A", "PRINT_RECEIVING_DEFAULT_CHECKED=true", "PROMPT_FOR_DISCREPANCY=false")
+            Assert.True(rec.chkPrint.Checked)
+            Enter(rec, "txtRecBin", "A-01-02", "txtRecBin_KeyPress")
+            Enter(rec, "txtInput", "TAPE-20", "txtInput_KeyPress")
+            ' the number of labels is asked
+            Dim shown As List(Of String) = Drive(Sub() Enter(rec, "txtInput", "1", "txtInput_KeyPress"),
+                                                 Sub(f)
+                                                     CType(f, frmDynamicInput).txtEntry.Text = "2"
+                                                     CType(f, frmDynamicInput).btnOk_Click(Nothing, Nothing)
+                                                 End Sub)
+            Assert.Equal(New String() {"frmDynamicInput"}, shown.ToArray())
+            Assert.True(received.Wait(5000))
+            Dim label As String = "^XA^FO30,30^A0N,30,30^FDTAPE-20  x1^FS^FO30,70^A0N,24,24^FDPO PO-1003-A  Bin A-01-02^FS^XZ"
+            Assert.Equal(label & label, received.Result)
+            Drive(Sub() rec.Close())
+        Finally
+            SystemConstants.PrinterIP = printerIP
+            printer.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Receiving_AddsALineForAPartNotOnTheOrder()
+        Dim rec As frmPOReceive2 = OpenReceiving("PO-1004", "APP_ALLOW_ADD_POLINE=true", "PROMPT_FOR_DISCREPANCY=false")
+        Enter(rec, "txtRecBin", "A-01-01", "txtRecBin_KeyPress")
+        Dim shown As List(Of String) = Drive(Sub() Enter(rec, "txtInput", "NOPE-1", "txtInput_KeyPress"), Press("Yes"))
+        Assert.Equal(New String() {"Part 'NOPE-1' is not on order. Do you wish to add it?"}, shown.ToArray())
+        Assert.Equal("Part does not exist", Message(rec))
+        shown = Drive(Sub() Enter(rec, "txtInput", "TAPE-20", "txtInput_KeyPress"), Press("Yes"),
+                      Sub(f)
+                          CType(f, frmAddQty).txtLineQty.Text = "3"
+                          Click(f, "btnOk_Click")
+                      End Sub)
+        Assert.Equal(New String() {"Part 'TAPE-20' is not on order. Do you wish to add it?", "frmAddQty"}, shown.ToArray())
+        Assert.Equal("TAPE-20", rec.lblInstruction2.Text)
+        Assert.Equal("3", Row("OrderLines", "DocumentID", "106", "PartID", "4").Element("QTY").Value)
+        Drive(Sub() rec.Close())
+    End Sub
+
+    <Fact>
+    Public Sub ReceivePreAssets_IntoANewPalletBinFoundFromThePreList()
+        UseSettings("ALLOW_CHILD_BIN_CREATE=true", "RETURN_BIN_NAME=true")
+        Dim pre As New frmReceivePreReceivedAssets()
+        pre.Show()
+        Enter(pre, "txtPO", "PO-1006", "txtPO_KeyPress_1")
+        ' the pre-received assets and the bins of their part
+        Click(pre, "picLookup_Click")
+        Dim list As frmPreList = Application.OpenForms.OfType(Of frmPreList)().Single()
+        Assert.Equal("PMP1003", CType(list.PreListDataGrid.DataSource, DataTable).Rows(0)("SerialNumber"))
+        Click(list, "OkButton_Click")
+        Assert.True(list.IsDisposed)
+        Assert.Equal("B-02-01", pre.txtWHSLocation.Text)
+        ' a pallet in that bin; an unknown parent is refused first
+        Dim refused As List(Of String) = Nothing
+        Dim shown As List(Of String) = Drive(Sub() Click(pre, "btnNewBin_Click"),
+                                             Sub(f)
+                                                 CType(Field(f, "txtParentBin"), TextBox).Text = "Q-00"
+                                                 refused = Drive(Sub() Click(f, "btnSave_Click"))
+                                                 CType(Field(f, "txtParentBin"), TextBox).Text = "B-02-01"
+                                                 Click(f, "btnSave_Click")
+                                             End Sub)
+        Assert.Equal(New String() {"frmCreateChildBin"}, shown.ToArray())
+        Assert.Equal(New String() {"Parent Bin Does Not Exist. Create Child Bin Aborted."}, refused.ToArray())
+        Assert.Equal("B-02-01-P1", pre.txtWHSLocation.Text)
+        Assert.Equal("3", Row("Bins", "WHName", "B-02-01-P1").Element("ParentID").Value)
+        ' a bin that does not hold the part is taken when the user overrides
+        shown = Drive(Sub() Enter(pre, "txtSerialNumber", "PMP1003", "txtSerialNumber_KeyPress"), Press("Yes"))
+        Assert.Equal(New String() {"Invalid Bin. Override?"}, shown.ToArray())
+        Assert.Equal("SAVED...", Message(pre))
+        Assert.Equal(Row("Bins", "WHName", "B-02-01-P1").Element("WarehouseLocationID").Value, Row("Assets", "SerialNumber", "PMP1003").Element("WarehouseLocationID").Value)
+        Assert.Empty(Drive(Sub() pre.Close()))
     End Sub
 End Class
