@@ -18,6 +18,7 @@ Public Class frmAssetAdd
 
         ' Add any initialization after the InitializeComponent() call.
         Me.oPrompt = oPrompt
+        lblSN.Text = SN
         FormatCustoms(lblCust1, txtCust1, oPrompt.Custom1Prompt, oPrompt.Custom1Readonly, oPrompt.Custom1Value, oPrompt.Custom1Enabled)
         FormatCustoms(lblCust2, txtCust2, oPrompt.Custom2Prompt, oPrompt.Custom2Readonly, oPrompt.Custom2Value, oPrompt.Custom2Enabled)
         FormatCustoms(lblCust3, txtCust3, oPrompt.Custom3Prompt, oPrompt.Custom3Readonly, oPrompt.Custom3Value, oPrompt.Custom3Enabled)

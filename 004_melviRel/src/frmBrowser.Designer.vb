@@ -18,7 +18,7 @@ Partial Class frmBrowser
         'htmlViewer
         '
         Me.htmlViewer.Size = New System.Drawing.Size(240, 296)
-        Me.htmlViewer.Url = New System.Uri("")
+        Me.htmlViewer.Url = New System.Uri("about:blank")
         '
         'frmBrowser
         '

@@ -210,6 +210,9 @@ Public Class ReceivingTests
             Assert.Equal("SAVED...", Message(rec))
             Assert.Equal("112", Row("Stock", "WarehouseLocationID", "1", "PartID", "4").Element("QTY").Value)
             Assert.Equal("12", Row("OrderLines", "DocumentDetailID", "106").Element("QTYReceived").Value)
+            ' the line's page opens in the program's browser screen
+            Click(rec, "btnDetail_Click")
+            Application.OpenForms.OfType(Of frmBrowser)().Single().Close()
             ' done with the order: it is complete
             Click(rec, "btnNew_Click")
             Assert.True(rec.txtPO.Enabled)
