@@ -5,8 +5,9 @@ Imports melviRel
 
 ''' <summary>
 ''' Receiving (frmPOReceive2, frmPOReceive, the Receiving sub menu) and Receive Pre Assets against the server
-''' stand-in, from the menu as the user opens them; purchase orders PO-1001 (item, lot, asset lines), PO-1002
-''' (pre-received assets) and PO-1003 (master of PO-1003-A and -B) of the seed.
+''' stand-in, from the menu as the user opens them; purchase orders of the seed: PO-1001 (item, lot, asset lines),
+''' PO-1002 and PO-1006 (pre-received assets), PO-1003 (master of PO-1003-A and -B), PO-1004 and PO-1005 for the rules.
+''' Each test uses its own order lines, and quantities in shared bins are compared with what was there before.
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class ReceivingTests
@@ -139,8 +140,13 @@ Public Class ReceivingTests
             Enter(rec, "txtInput", "GLV-100", "txtInput_KeyPress")
             Enter(rec, "txtInput", "2", "txtInput_KeyPress")
             Assert.Equal("Successfully received 20!", Message(rec))
-            ' a new lot asks for its expiry (frmLotAdd), then for the quantity
-            Enter(rec, "txtInput", "SYR-250", "txtInput_KeyPress")
+            ' the part picked from the order's list; a new lot asks for its expiry (frmLotAdd), then for the quantity
+            Drive(Sub() Click(rec, "btnPartList_Click"), Sub(f)
+                                                            CType(Field(f, "dgLookup"), DataGrid).CurrentRowIndex = 1
+                                                            Click(f, "btnOpen_Click")
+                                                        End Sub)
+            Enter(rec, "txtInput", rec.txtInput.Text, "txtInput_KeyPress")
+            Assert.Equal("SYR-250", rec.lblInstruction2.Text)
             Assert.Equal(New String() {"frmLotAdd"}, Drive(Sub() Enter(rec, "txtInput", "L2403", "txtInput_KeyPress"), Sub(f) Click(f, "btnOk_Click")).ToArray())
             Enter(rec, "txtInput", "4", "txtInput_KeyPress")
             Assert.Equal("Successfully received 4!", Message(rec))

@@ -194,9 +194,9 @@ Public Class transactions
     Private Function OpenSubDocuments(ByVal master As Integer, ByVal isReceiving As Boolean, ByVal locationID As Integer?) As DataSet
         Dim t As DataTable = NewTable("Table", "DocNumber,VendorName,ToClientName,ToLocationName,StatusName")
         For Each doc As DataRow In OpenDocuments(isReceiving, locationID)
+            Dim v As DataRow = FindOne("Vendors", "VendorID", doc("VendorID"))
             If doc("MasterDocumentID").Equals(master) Then
-                t.Rows.Add(doc("DocNumber"), FindOne("Vendors", "VendorID", doc("VendorID"))("VendorName"), FindOne("Clients", "ClientID", doc("ClientID"))("ClientName"),
-                           doc("LocationName"), doc("Status"))
+                t.Rows.Add(doc("DocNumber"), If(v Is Nothing, Nothing, v("VendorName")), FindOne("Clients", "ClientID", doc("ClientID"))("ClientName"), doc("LocationName"), doc("Status"))
             End If
         Next
         Return DataSetOf(t)
