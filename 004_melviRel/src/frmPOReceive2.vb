@@ -121,7 +121,10 @@ Public Class frmPOReceive2
                 done = LookupPO()
             Else
                 bCanceling = True
-                Me.Close()
+                ' No order is loaded, also when the number entered before was not found.
+                DocNumber = ""
+                ' Closed once Show is over: a form closed inside its Load is disposed before Show has finished (Mono).
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 Exit Sub
             End If
         End While
@@ -129,7 +132,7 @@ Public Class frmPOReceive2
         ' Check if received completely
         If IsPOComplete() Then
             If MsgBox("This PO has been fully received! Continue anyway?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             Else
                 nextPart_SkipNotifyComplete = True
 
@@ -174,7 +177,7 @@ Public Class frmPOReceive2
         Dim allMatches As New List(Of ReceiveLineEntity)
         Dim validNameFromXref As String
         Dim allUnderReceiveMatches As New List(Of ReceiveLineEntity)
-        If bUseXRrefs Then validNameFromXref = PartNameFromXref(PartnameScan)
+        If bUseXRrefs Then validNameFromXref = PartNameFromXref(PartnameScan) Else validNameFromXref = PartnameScan
 
         If validNameFromXref Is Nothing Then Return Nothing
 

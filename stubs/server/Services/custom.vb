@@ -47,6 +47,17 @@ Public Class custom
                     Dim b As DataRow = If(IsDBNull(a("WarehouseLocationID")), Nothing, FindOne("Bins", "WarehouseLocationID", a("WarehouseLocationID")))
                     t.Rows.Add(a("SerialNumber"), FindOne("Parts", "PartID", a("PartID"))("PartName"), If(b Is Nothing, Nothing, b("WHName")))
                 End If
+            Case "sp_Lookup_DocumentHeader"
+                t = NewTable("Table", "DocNumber,Client,Vendor,Location,Status,Lines:int,Ordered:decimal,Received:decimal")
+                Dim doc As DataRow = FindOne("Orders", "DocNumber", If(prm.ContainsKey("@DocNumber"), prm("@DocNumber"), Nothing))
+                If doc IsNot Nothing Then
+                    Dim lines As List(Of DataRow) = Find("OrderLines", "DocumentID", doc("DocumentID"))
+                    Dim vd As DataRow = FindOne("Vendors", "VendorID", doc("VendorID"))
+                    t.Rows.Add(doc("DocNumber"), FindOne("Clients", "ClientID", doc("ClientID"))("ClientName"), If(vd Is Nothing, Nothing, vd("VendorName")), doc("LocationName"), doc("Status"),
+                               lines.Count, lines.Sum(Function(l) CDec(l("QTY"))), lines.Sum(Function(l) Received(l)))
+                End If
+                strMessage = t.Rows.Count & " row(s)"
+                Return DataSetOf(t)
             Case Else
                 Throw Refuse("Unknown lookup " & strCommandName & ".")
         End Select

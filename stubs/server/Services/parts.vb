@@ -78,10 +78,54 @@ Public Class parts
         Return DataSetOf(Reply("Part", If(p Is Nothing, New DataRow() {}, {p}), "PartID", "PartName", "Description", "UPC"))
     End Function
 
+
+    ''' <summary>The part's units (Table: PartUnitOfMeasureID, PartID, UnitOfMeasure, UnitMultiplier, RowNum); WithDefault:
+    ''' Table1 names the unit used by default for the action.</summary>
+    <WebMethod()>
+    Public Function GetPartUnitOfMeasures(ByVal PartId As Integer) As DataSet
+        Return Units(PartId, Nothing)
+    End Function
+
+    <WebMethod()>
+    Public Function GetPartUnitOfMeasuresWithDefault2(ByVal PartId As Integer, ByVal Action As UoMActions, ByVal DocumentDetailID As Integer?) As DataSet
+        Return Units(PartId, Action.ToString())
+    End Function
+
+    ''' <summary>The bins that hold the part (WHName, QTY); IsPutAwayBin stays empty for the device to mark added bins.</summary>
+    <WebMethod()>
+    Public Function PartWarehouseLocations(ByVal partID As String) As DataSet
+        Return Holding(CInt(partID), Nothing)
+    End Function
+
+    <WebMethod()>
+    Public Function PartWarehouseLocationsByLocation(ByVal partID As String, ByVal ClientLocationID As Integer) As DataSet
+        Return Holding(CInt(partID), ClientLocationID)
+    End Function
+
+    Private Function Holding(ByVal partID As Integer, ByVal locationID As Integer?) As DataSet
+        Dim t As DataTable = NewTable("Table", "WHName,PartName,QTY:decimal,IsPutAwayBin")
+        Dim name As Object = FindOne("Parts", "PartID", partID)("PartName")
+        For Each r As DataRow In PartLocations(partID, locationID).Tables(0).Rows
+            t.Rows.Add(r("WHName"), name, r("QTY"))
+        Next
+        Return DataSetOf(t)
+    End Function
 End Class
 
 Public Enum PartType
     Asset
     Item
     Lot
+End Enum
+
+Public Enum UoMActions
+    OrderPick
+    Receiving
+    BinMove
+    AddInv
+    RemInv
+    LabelPrint
+    KitPick
+    KitBuild
+    WorkOrder
 End Enum

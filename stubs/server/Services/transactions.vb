@@ -12,24 +12,12 @@ Public Class transactions
         Return If(o IsNot Nothing AndAlso Find("Orders", "MasterDocumentID", o("DocumentID")).Count > 0, CInt(o("DocumentID")), -1)
     End Function
 
-    ''' <summary>The sub-orders of a master not yet complete (sales orders: none when receiving).</summary>
-    <WebMethod()>
-    Public Function OpenSubDocumentsOfMasterDocument2(<Xml.Serialization.XmlElement("MasterDocumentID")> ByVal masterID As Integer, ByVal IsReceiving As Boolean) As DataSet
-        Dim t As New DataTable("SubDocuments")
-        For Each c As String In {"DocNumber", "ToClientName", "ToLocationName", "StatusName"}
-            t.Columns.Add(c)
-        Next
-        For Each o As DataRow In Find("Orders", "MasterDocumentID", masterID).Where(Function(x) Not IsReceiving AndAlso Not x("Status").Equals("Complete"))
-            t.Rows.Add(o("DocNumber"), FindOne("Clients", "ClientID", o("ClientID"))("ClientName"), o("LocationName"), o("Status"))
-        Next
-        Return DataSetOf(t)
-    End Function
-
     ''' <summary>An order's lines with their parts, client and ship-to (table 0), the serial numbers picked on it
     ''' (table 1) and the parts' cross references, here the UPC (table 2); no lines for an unknown number.</summary>
     <WebMethod()>
     Public Function SalesOrderDocument(ByVal strDocumentName As String) As DataSet
         Dim o As DataRow = FindOne("Orders", "DocNumber", strDocumentName)
+        If o IsNot Nothing AndAlso o("IsReceiving").Equals(True) Then o = Nothing
         Dim lines As List(Of DataRow) = If(o Is Nothing, New List(Of DataRow), Find("OrderLines", "DocumentID", o("DocumentID")))
         Dim t As DataTable = Reply("Result", lines, "DocumentID", "DocumentDetailID", "PartID", "QTY", "QTYShipped", "Code", "PONumber")
         For Each c As String In {"DocNumber", "PartName", "PartDescription", "ClientName", "LocationName"}
@@ -310,6 +298,118 @@ Public Class transactions
         Dim o As DataRow = FindOne("Orders", "DocNumber", DocNumber)
         If o Is Nothing Then Throw Refuse("Document " & DocNumber & " not found.")
         Return o("IsReceiving").Equals(True)
+    End Function
+
+    ' --- Receiving ---
+    <WebMethod()>
+    Public Function PurchaseOrderDocument(ByVal strDocumentName As String) As DataSet
+        Return OrderLines(PurchaseOrder(strDocumentName))
+    End Function
+
+    <WebMethod()>
+    Public Function PurchaseOrderDocument2(ByVal strDocumentName As String) As DataSet
+        Return OrderLines(PurchaseOrder(strDocumentName))
+    End Function
+
+    <WebMethod()>
+    Public Function PurchaseOrderIsCompleteByDocNumber(ByVal DocNumber As String) As Boolean
+        Dim doc As DataRow = PurchaseOrder(DocNumber)
+        If doc Is Nothing Then Throw Refuse("Purchase order " & DocNumber & " does not exist.")
+        Return Find("OrderLines", "DocumentID", doc("DocumentID")).All(Function(d) Received(d) >= CDec(d("QTY")))
+    End Function
+
+    <WebMethod()>
+    Public Function OpenSubDocumentsOfMasterDocument2(ByVal MasterDocumentID As Integer, ByVal IsReceiving As Boolean) As DataSet
+        Return OpenSubDocuments(MasterDocumentID, IsReceiving, Nothing)
+    End Function
+
+    <WebMethod()>
+    Public Function OpenSubDocumentsOfMasterDocumentByLocation2(ByVal MasterDocumentID As Integer, ByVal IsReceiving As Boolean, ByVal LocationID As Integer) As DataSet
+        Return OpenSubDocuments(MasterDocumentID, IsReceiving, LocationID)
+    End Function
+
+    <WebMethod()>
+    Public Function GetPreDocumentLineItem(ByVal PreDocumentLineItemID As Integer) As DataSet
+        Return PreLines(Find("PrePicks", "PreDocumentLineItemID", PreDocumentLineItemID))
+    End Function
+
+    <WebMethod()>
+    Public Function GetPreDocumentLineItems(ByVal DocumentDetailID As Integer) As DataSet
+        Return PreLines(Find("PrePicks", "DocumentDetailID", DocumentDetailID).Where(AddressOf IsOpen))
+    End Function
+
+    <WebMethod()>
+    Public Function GetPreChosenAssets(ByVal DocumentID As Integer) As DataSet
+        Return PreLines(Find("OrderLines", "DocumentID", DocumentID).SelectMany(Function(d) Find("PrePicks", "DocumentDetailID", d("DocumentDetailID"))).Where(Function(p) IsOpen(p) AndAlso Not IsDBNull(p("SerialNumber"))))
+    End Function
+
+    <WebMethod()>
+    Public Function GetDiscrepancyByDocID(ByVal iDocumentID As Integer) As DataSet
+        Return DataSetOf(Reply("Table", Find("Discrepancies", "DocumentID", iDocumentID), "DocumentDetailID", "PartID", "QTY", "Description"))
+    End Function
+
+    ''' <summary>Records (or replaces) the reason for a line's short or over receipt.</summary>
+    <WebMethod()>
+    Public Function SaveDiscrepancy2(ByVal dblDocumentID As Double, ByVal dblPartID As Double, ByVal dblQTY As Double, ByVal strReason As String, ByVal createdBy As String, ByVal DocumentDetailID As Integer) As Double
+        If FindOne("Orders", "DocumentID", CInt(dblDocumentID)) Is Nothing Then Throw Refuse("Document " & dblDocumentID & " does not exist.")
+        Dim r As DataRow = FindOne("Discrepancies", "DocumentID", CInt(dblDocumentID), "DocumentDetailID", DocumentDetailID, "PartID", CInt(dblPartID))
+        If r Is Nothing Then r = Data.Tables("Discrepancies").Rows.Add(CInt(dblDocumentID), DocumentDetailID, CInt(dblPartID))
+        r("QTY") = CDec(dblQTY)
+        r("Description") = strReason
+        r("CreatedBy") = createdBy
+        Return Data.Tables("Discrepancies").Rows.IndexOf(r) + 1
+    End Function
+
+    ''' <summary>Lines of open documents of one client, vendor or part (-2: any), in the user's location when given.</summary>
+    <WebMethod()>
+    Public Function TransactionLookup2(ByVal dblVendorID As Double, ByVal dblClientID As Double, ByVal dblPartID As Double, ByVal isReceiving As Boolean, ByVal dtDate As Date, ByVal UserLocation As Integer?) As DataSet
+        Dim t As DataTable = NewTable("Table", "Doc,PartName,QTY:decimal,QtyRec:decimal")
+        For Each doc As DataRow In OpenDocuments(isReceiving, UserLocation)
+            If (dblVendorID = -2 OrElse doc("VendorID").Equals(CInt(dblVendorID))) AndAlso (dblClientID = -2 OrElse doc("ClientID").Equals(CInt(dblClientID))) Then
+                For Each d As DataRow In Find("OrderLines", "DocumentID", doc("DocumentID"))
+                    If dblPartID = -2 OrElse d("PartID").Equals(CInt(dblPartID)) Then t.Rows.Add(doc("DocNumber"), PartOf(d("PartID"))("PartName"), d("QTY"), If(isReceiving, Received(d), d("QTYShipped")))
+                Next
+            End If
+        Next
+        Return DataSetOf(t)
+    End Function
+
+    ''' <summary>Open documents created on or after the start date.</summary>
+    <WebMethod()>
+    Public Function GetOpenTransactions4(ByVal dtStartDate As Date, ByVal isReceiving As Boolean, ByVal dateToday As Date?, ByVal UserLocation As Integer?, ByVal doTimeConversion As Boolean) As DataSet
+        Dim t As DataTable = NewTable("Table", "Doc,ClientName,Updated:date,DocumentID:int")
+        For Each doc As DataRow In OpenDocuments(isReceiving, UserLocation)
+            If IsDBNull(doc("dtCreated")) OrElse CDate(doc("dtCreated")) >= dtStartDate.Date Then t.Rows.Add(doc("DocNumber"), FindOne("Clients", "ClientID", doc("ClientID"))("ClientName"), doc("dtCreated"), doc("DocumentID"))
+        Next
+        Return DataSetOf(t)
+    End Function
+
+    Private Function OpenSubDocuments(ByVal master As Integer, ByVal isReceiving As Boolean, ByVal locationID As Integer?) As DataSet
+        Dim t As DataTable = NewTable("Table", "DocNumber,VendorName,ToClientName,ToLocationName,StatusName")
+        For Each doc As DataRow In OpenDocuments(isReceiving, locationID)
+            Dim v As DataRow = FindOne("Vendors", "VendorID", doc("VendorID"))
+            If doc("MasterDocumentID").Equals(master) Then
+                t.Rows.Add(doc("DocNumber"), If(v Is Nothing, Nothing, v("VendorName")), FindOne("Clients", "ClientID", doc("ClientID"))("ClientName"), doc("LocationName"), doc("Status"))
+            End If
+        Next
+        Return DataSetOf(t)
+    End Function
+
+    Private Function IsOpen(ByVal pre As DataRow) As Boolean
+        Return CDec(pre("QTYPicked")) < CDec(pre("QTY"))
+    End Function
+
+    Private Function PreLines(ByVal rows As IEnumerable(Of DataRow)) As DataSet
+        Dim t As DataTable = NewTable("Table", "PreDocumentLineItemID:int,DocumentDetailID:int,PartID:int,PartName,PartDescription,SerialNumber,LotNumber,QTY:decimal,WHName,LocationName")
+        For Each p As DataRow In rows
+            Dim d As DataRow = Line(CInt(p("DocumentDetailID")))
+            Dim part As DataRow = PartOf(d("PartID"))
+            Dim b As DataRow = FindOne("Bins", "WarehouseLocationID", p("WarehouseLocationID"))
+            Dim lot As DataRow = FindOne("Lots", "LotID", p("LotID"))
+            t.Rows.Add(p("PreDocumentLineItemID"), d("DocumentDetailID"), d("PartID"), part("PartName"), part("Description"), p("SerialNumber"), If(lot Is Nothing, Nothing, lot("LotNumber")),
+                       CDec(p("QTY")) - CDec(p("QTYPicked")), If(b Is Nothing, Nothing, b("WHName")), FindOne("Orders", "DocumentID", d("DocumentID"))("LocationName"))
+        Next
+        Return DataSetOf(t)
     End Function
 End Class
 
