@@ -147,7 +147,11 @@ Public Class ReceivingTests
                                                         End Sub)
             Enter(rec, "txtInput", rec.txtInput.Text, "txtInput_KeyPress")
             Assert.Equal("SYR-250", rec.lblInstruction2.Text)
-            Assert.Equal(New String() {"frmLotAdd"}, Drive(Sub() Enter(rec, "txtInput", "L2403", "txtInput_KeyPress"), Sub(f) Click(f, "btnOk_Click")).ToArray())
+            Assert.Equal(New String() {"frmLotAdd"}, Drive(Sub() Enter(rec, "txtInput", "L2403", "txtInput_KeyPress"),
+                                                           Sub(f)
+                                                               CType(Field(f, "dateTimeControl"), DateTimePicker).Value = New Date(2030, 12, 31)
+                                                               Click(f, "btnOk_Click")
+                                                           End Sub).ToArray())
             Enter(rec, "txtInput", "4", "txtInput_KeyPress")
             Assert.Equal("Successfully received 4!", Message(rec))
             ' a serialized part asks for its serial number, then for its fields (frmAssetAdd)

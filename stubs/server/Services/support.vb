@@ -258,12 +258,12 @@ Public Class support
 
     <WebMethod()>
     Public Function GetPartLocationsByPartID(ByVal partID As Double) As DataSet
-        Return PartLocations(CInt(partID), Nothing)
+        Return Receipts.PartLocations(CInt(partID), Nothing)
     End Function
 
     <WebMethod()>
     Public Function GetPartLocationsByPartIDAndLocation(ByVal partID As Double, ByVal LocationID As Integer) As DataSet
-        Return PartLocations(CInt(partID), LocationID)
+        Return Receipts.PartLocations(CInt(partID), LocationID)
     End Function
 End Class
 
