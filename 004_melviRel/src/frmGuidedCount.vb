@@ -28,6 +28,26 @@ Public Class frmGuidedCount
     ''' </summary>
     Private InTask As Boolean
     Private _PanelDict As Dictionary(Of Panels, Panel)
+
+    Public Sub New()
+        InitializeComponent()
+        menTop = New TopMenu(TopMenu.Buttons.Done)
+        SystemUtil.PreFormatWindow(Me, menTop)
+        oSupport = WS.Support
+        oCycle = WS.Cycle
+        SearchDictionary = New Dictionary(Of String, String)
+        PanelPoint = openGuidedOrderPick.Location
+        PanelSize = openGuidedOrderPick.Size
+        For Each item As String In New String() {"Open", "Search Cycle Counts", "Return To Inventory Menu"}
+            lb.Items.Add(New ListItem() With {.Text = item, .ForeColor = Color.White})
+        Next
+    End Sub
+
+    Private Sub frmGuidedCount_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        SystemUtil.FormatWindow(Me)
+        LoadPanel(Panels.Landing)
+        countNumberText.Focus()
+    End Sub
     ''' <summary>
     ''' This is built once, on first access. The panel fields must already exist by then, or Nothing
     ''' is stored for good. None maps to Nothing, so LoadPanel(None) only hides everything.
@@ -337,6 +357,7 @@ Public Class frmGuidedCount
         End If
 
         Me.TaskName = TaskName
+        countNumberLabel.Text = "Count #: " & TaskName
         Me.TaskGUID = New Guid(dt.Rows(0).Item("TaskGUID").ToString)
         CountDictionary = New Dictionary(Of String, CylceCountBinItem)
         PartDictionary = New Dictionary(Of String, PartCycleCount)

@@ -4,4 +4,11 @@
 Public Class client_location
     Inherits WebService
 
+    ' --- Add Client Inventory ---
+    <WebMethod()>
+    Public Function GetLocationIdByBinName(ByVal binName As String) As Integer
+        Dim b As DataRow = FindOne("Bins", "WHName", If(binName, "").Trim())
+        Return If(b Is Nothing OrElse IsDBNull(b("LocationID")), -1, CInt(b("LocationID")))
+    End Function
+
 End Class

@@ -4,4 +4,10 @@
 Public Class notification
     Inherits WebService
 
+    ' --- Add Client Inventory ---
+    <WebMethod()>
+    Public Sub ETrackEvent(ByVal eventName As String, ByVal sendingType As String, ByVal field As String)
+        Data.Tables("Events").Rows.Add(Now, eventName, sendingType, field)
+    End Sub
+
 End Class

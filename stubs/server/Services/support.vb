@@ -67,6 +67,97 @@ Public Class support
         Return d
     End Function
 
+    ' --- Add and Remove Client Inventory ---
+    ''' <summary>The enabled reason codes of a type (e.g. "Add Client Inventory").</summary>
+    <WebMethod()>
+    Public Function GetReasonCodes(ByVal ReasonCodeType As String) As DataSet
+        Return DataSetOf(Reply("ReasonCodes", Find("ReasonCodes", "ReasonCodeType", ReasonCodeType, "bDisabled", False), "ReasonCodeID", "ReasonCodeTypeID", "ReasonCode", "bDisabled"))
+    End Function
+
+    ''' <summary>Adds a quantity of an item (not lot or serial) part to a bin.</summary>
+    <WebMethod()>
+    Public Function InsertPartQTY5(ByVal dblPartID As Double, ByVal strWareHouselocation As String, ByVal dblQTY As Double, ByVal AuditNotes As String, ByVal AuditReasonCodeID As Integer, ByVal WorkOrderID As Integer) As Boolean
+        Dim b As DataRow = BinNamed(strWareHouselocation)
+        Dim p As DataRow = PartRow(dblPartID)
+        If Kind(p) <> "Item" Then Throw Refuse(p("PartName") & " is tracked by " & Kind(p).ToLower() & ", not by quantity.")
+        If dblQTY <= 0 Then Throw Refuse("The quantity must be greater than 0.")
+        AddStock(b("WarehouseLocationID"), p("PartID"), Nothing, CDec(dblQTY))
+        Audit("Add Client Inventory", p("PartID"), b("WarehouseLocationID"), CDec(dblQTY), AuditReasonCodeID, AuditNotes)
+        Return True
+    End Function
+
+    ''' <summary>Puts an asset into a bin: a new serial becomes a new asset, one out of the warehouse is re-added;
+    ''' -1 when the serial is already in a bin.</summary>
+    <WebMethod()>
+    Public Function AddReaddAssetAtLocation3(ByVal dblLocationID As Double, ByVal dblPartID As Double, ByVal strSerialNumber As String, ByVal strBarcode As String, ByVal strWarehouseLocation As String, ByVal ClientLocationID As Double, ByVal IntegrationOut As Boolean, ByVal AuditNotes As String, ByVal AuditReasonCodeID As Integer, ByVal WorkOrderID As Integer) As Double
+        Dim b As DataRow = BinNamed(strWarehouseLocation)
+        Dim p As DataRow = PartRow(dblPartID)
+        If Kind(p) <> "Asset" Then Throw Refuse(p("PartName") & " is not a serialized part.")
+        Dim sn As String = If(strSerialNumber, "").Trim()
+        If sn = "." Then sn = p("PartName") & "-" & NextID("Assets", "AssetID").ToString("00000")
+        Dim a As DataRow = FindOne("Assets", "SerialNumber", sn)
+        If a IsNot Nothing AndAlso Not a("PartID").Equals(p("PartID")) Then Throw Refuse("Serial " & sn & " belongs to part " & PartRow(a("PartID"))("PartName") & ".")
+        If a IsNot Nothing AndAlso Not IsDBNull(a("WarehouseLocationID")) Then Return -1
+        If a Is Nothing Then a = Data.Tables("Assets").Rows.Add(NextID("Assets", "AssetID"), p("PartID"), sn)
+        a("WarehouseLocationID") = b("WarehouseLocationID")
+        Audit("Add Client Inventory", p("PartID"), b("WarehouseLocationID"), 1, AuditReasonCodeID, AuditNotes)
+        Return CDbl(a("AssetID"))
+    End Function
+
+    <WebMethod()>
+    Public Function GetSerialNumber(ByVal AssetID As Integer) As String
+        Dim a As DataRow = FindOne("Assets", "AssetID", AssetID)
+        Return If(a Is Nothing, "", CStr(a("SerialNumber")))
+    End Function
+
+    <WebMethod()>
+    Public Function GetPartLocationsByPartID(ByVal partID As Double) As DataSet
+        Return DataSetOf(BinQuantities(CInt(partID)))
+    End Function
+
+    <WebMethod()>
+    Public Function RemoveClientPartQTY4(ByVal dblPartID As Double, ByVal strWareHouseLocation As String, ByVal dblQTY As Double, ByVal AuditNotes As String, ByVal AuditReasonCodeID As Integer) As Boolean
+        Dim b As DataRow = BinNamed(strWareHouseLocation)
+        Dim p As DataRow = PartRow(dblPartID)
+        If Kind(p) <> "Item" OrElse dblQTY <= 0 Then Return False
+        TakeStock(b("WarehouseLocationID"), p("PartID"), Nothing, CDec(dblQTY))
+        Audit("Remove Client Inventory", p("PartID"), b("WarehouseLocationID"), -CDec(dblQTY), AuditReasonCodeID, AuditNotes)
+        Return True
+    End Function
+
+    ''' <summary>Takes a quantity of one lot out of a bin; the answer is empty, or what went wrong.</summary>
+    <WebMethod()>
+    Public Function RemoveClientLotQTY4(ByVal dblPartID As Double, ByVal lotLocation As String, ByVal lotNumber As String, ByVal dblQTY As Double, ByVal AuditNotes As String, ByVal AuditReasonCodeID As Integer) As String
+        Try
+            Dim b As DataRow = BinNamed(lotLocation)
+            Dim l As DataRow = LotRow(CInt(dblPartID), lotNumber)
+            If l Is Nothing OrElse OnHand(b("WarehouseLocationID"), l("PartID"), l("LotID")) = 0 Then Return "Lot '" & lotNumber & "' is not in bin " & b("WHName") & "."
+            If dblQTY <= 0 Then Return "The quantity must be greater than 0."
+            TakeStock(b("WarehouseLocationID"), l("PartID"), l("LotID"), CDec(dblQTY))
+            Audit("Remove Client Inventory", l("PartID"), b("WarehouseLocationID"), -CDec(dblQTY), AuditReasonCodeID, AuditNotes)
+            Return ""
+        Catch ex As SoapException
+            Return ex.Message
+        End Try
+    End Function
+
+    ''' <summary>The asset of a serial number; -1 when none.</summary>
+    <WebMethod()>
+    Public Function GetAssetIDBySerialNumber(ByVal strSerialNumber As String) As Double
+        Dim a As DataRow = FindOne("Assets", "SerialNumber", If(strSerialNumber, "").Trim())
+        Return If(a Is Nothing, -1, CDbl(a("AssetID")))
+    End Function
+
+    ''' <summary>Takes an asset out of the warehouse (it keeps its serial and can be re-added); False when it is in no bin.</summary>
+    <WebMethod()>
+    Public Function RemoveClientAssetFromWarehouse4(ByVal assetID As Integer, ByVal AuditNotes As String, ByVal AuditReasonCodeID As Integer) As Boolean
+        Dim a As DataRow = FindOne("Assets", "AssetID", assetID)
+        If a Is Nothing OrElse IsDBNull(a("WarehouseLocationID")) Then Return False
+        Audit("Remove Client Inventory", a("PartID"), a("WarehouseLocationID"), -1, AuditReasonCodeID, AuditNotes)
+        a("WarehouseLocationID") = DBNull.Value
+        Return True
+    End Function
+
 End Class
 
 Public Class ExtraClientInfo
