@@ -67,6 +67,7 @@ Partial Class frmSubMenu4
         Me.lb.Items.Add(Me.ListItem1)
         Me.lb.Items.Add(Me.ListItem2)
         Me.lb.Items.Add(Me.ListItem3)
+        Me.lb.Items.Add(Me.ListItem4)
         Me.lb.LineColor = System.Drawing.Color.White
         Me.lb.Location = New System.Drawing.Point(8, 40)
         Me.lb.SelectedIndex = -1

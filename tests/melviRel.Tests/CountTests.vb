@@ -1,0 +1,211 @@
+Option Strict Off
+Imports System.Reflection
+Imports System.Xml.Linq
+Imports melviRel
+Imports Xunit
+
+''' <summary>
+''' Inventory > Cycle Count (Blind, Technical, Guided Count, count confirmation), Not Found Commit and
+''' Add / Remove Client Inventory, from the menu behind the licence check against the server stand-in.
+''' </summary>
+<Collection("WarehouseServer")>
+Public Class CountTests
+    Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
+    Private ReadOnly Server As WarehouseServerFixture
+    Private ReadOnly Menu As frmMenu
+
+    Public Sub New(ByVal server As WarehouseServerFixture)
+        Me.Server = server
+        dsACTIVE_USER = WS.Support().UserLogin("picker1", "pick1")
+        activeUserPermissionList = Nothing
+        SystemUtil.AfterLogin()
+        Menu = New frmMenu()
+        Menu.Show()
+    End Sub
+
+    ''' <summary>Picks a menu item as a tap does and gives the form it opened.</summary>
+    Private Shared Function Pick(ByVal menu As Form, ByVal item As String) As Form
+        Dim lb As Object = Field(menu, "lb")
+        For i As Integer = 0 To lb.Items.Count - 1
+            If lb.Items(i).Text = item Then lb.SelectedIndex = i
+        Next
+        Return Field(menu, "frm")
+    End Function
+
+    ''' <summary>A member of a form: a WithEvents field (a property) or a plain field.</summary>
+    Private Shared Function Field(ByVal obj As Object, ByVal name As String) As Object
+        Dim p As PropertyInfo = obj.GetType().GetProperty(name, Flags)
+        Return If(p IsNot Nothing, p.GetValue(obj, Nothing), obj.GetType().GetField(name, Flags).GetValue(obj))
+    End Function
+
+    ''' <summary>Types into a field of the form (or a control of it) and presses Enter, as a scan does.</summary>
+    Private Shared Sub Scan(ByVal f As Form, ByVal box As String, ByVal text As String, Optional ByVal handler As String = Nothing)
+        Find(f, box).Text = text
+        f.GetType().GetMethod(If(handler, box & "_KeyPress"), Flags).Invoke(f, New Object() {Nothing, New KeyPressEventArgs(ChrW(13))})
+    End Sub
+
+    ''' <summary>
+    ''' Runs code that opens modal dialogs and answers each in turn: a String presses the button of that text,
+    ''' an Action(Of Form) works the dialog, nothing left closes it. Gives the texts the dialogs showed.
+    ''' </summary>
+    Private Shared Function Answer(ByVal action As Action, ByVal ParamArray replies() As Object) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim handled As New HashSet(Of Form)
+        Dim queue As New Queue(Of Object)(replies)
+        Dim t As New Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If Not f.Modal OrElse Not f.Visible OrElse handled.Contains(f) Then Continue For
+                                   handled.Add(f)
+                                   Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                   seen.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
+                                   Dim reply As Object = If(queue.Count > 0, queue.Dequeue(), Nothing)
+                                   If TypeOf reply Is String Then
+                                       Buttons(f).First(Function(b) b.Text.Replace("&", "") = CStr(reply)).PerformClick()
+                                   ElseIf reply IsNot Nothing Then
+                                       CType(reply, Action(Of Form)).Invoke(f)
+                                   Else
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action.Invoke()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    Private Shared Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
+        Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control)().SelectMany(Function(x) Buttons(x)))
+    End Function
+
+    ''' <summary>Signs the count confirmation and presses OK.</summary>
+    Private Shared ReadOnly Sign As Action(Of Form) = Sub(f)
+                                                         Click(f, "pictureBox1_Click")
+                                                         Click(f, "cmdOK_Click")
+                                                     End Sub
+
+    ''' <summary>Picks a reason code by its text and saves the reason dialog.</summary>
+    Private Shared Function Reason(ByVal code As String, Optional ByVal notes As String = "") As Action(Of Form)
+        Return Sub(f)
+                   Dim cmb As ComboBox = Find(f, "cmbReason")
+                   cmb.SelectedIndex = Enumerable.Range(0, cmb.Items.Count).First(Function(i) cmb.GetItemText(cmb.Items(i)) = code)
+                   Find(f, "txtReasonNotes").Text = notes
+                   Click(f, "btnSave_Click")
+               End Sub
+    End Function
+
+    Private Function Rows(ByVal table As String) As List(Of XElement)
+        Return Server.Table(table).Elements(table).ToList()
+    End Function
+
+    Private Function OnHand(ByVal bin As Integer, ByVal part As Integer, Optional ByVal lot As Integer = 0) As Decimal
+        Return Rows("Stock").Where(Function(s) CInt(s.Element("WarehouseLocationID")) = bin AndAlso CInt(s.Element("PartID")) = part AndAlso
+                                       (lot = 0 OrElse (s.Element("LotID") IsNot Nothing AndAlso CInt(s.Element("LotID")) = lot))).Sum(Function(s) CDec(s.Element("QTY").Value))
+    End Function
+
+    Private Function NotFound(ByVal bin As Integer, ByVal part As Integer, Optional ByVal lot As String = "") As Decimal
+        Return Rows("NotFound").Where(Function(n) CInt(n.Element("WarehouseLocationID")) = bin AndAlso CInt(n.Element("PartID")) = part AndAlso
+                                          CStr(n.Element("LotNumber")) = lot).Sum(Function(n) CDec(n.Element("QTY").Value))
+    End Function
+
+    Private Sub CloseAll()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not TypeOf x Is frmSplash).Reverse().ToList()
+            f.Dispose()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub BlindCount_CountedQuantitiesBecomeTheBinsStockWhenTheCountIsSigned()
+        Dim glv As Decimal = OnHand(2, 1), syr As Decimal = OnHand(2, 2)
+        Try
+            Dim blind As frmBlindCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Blind Count")
+            Assert.Empty(Answer(Sub() Scan(blind, "txtBin", "A-01-02")))
+            Assert.True(Find(blind, "pnlDetail").Enabled)
+            Find(blind, "txtPN").Text = "GLV-100"
+            Scan(blind, "txtQty", (glv + 3).ToString())
+            Find(blind, "txtPN").Text = "012345000024"          ' SYR-250 scanned by its UPC
+            Scan(blind, "txtQty", (syr - 2).ToString())
+            Dim lv As ListView = Find(blind, "lvDetail")
+            Assert.Equal({"GLV-100", "SYR-250"}, lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+
+            Assert.Equal({"Count Confirmation"}, Answer(Sub() Click(blind, "cmdDone_Click"), Sign).ToArray())
+            Assert.True(Find(blind, "txtBin").Enabled)
+        Finally
+            CloseAll()
+        End Try
+        Assert.Equal(glv + 3, OnHand(2, 1))
+        Assert.Equal(syr, OnHand(2, 2))
+        Assert.Equal(2D, NotFound(2, 2))
+        Assert.Equal("Closed", Rows("CycleCounts").Last().Element("Status").Value)
+    End Sub
+
+    <Fact>
+    Public Sub TechnicalCount_ScannedSerialsStayAnUnexpectedOneMovesInAndTheMissingAreReported()
+        Dim expected As List(Of String) = Rows("Assets").Where(Function(a) a.Element("WarehouseLocationID") IsNot Nothing AndAlso
+            CInt(a.Element("WarehouseLocationID")) = 3 AndAlso CInt(a.Element("PartID")) = 3).Select(Function(a) a.Element("SerialNumber").Value).ToList()
+        Try
+            Dim tech As frmTechCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Technical Count")
+            Assert.Empty(Answer(Sub() Scan(tech, "txtBin", "B-02-01")))
+            Scan(tech, "partName", "PMP-900")
+            Dim needed As ListView = Find(tech, "lvScanNeeded"), scanned As ListView = Find(tech, "lvScanned")
+            Assert.Equal(expected.OrderBy(Function(s) s).ToArray(), needed.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+            Scan(tech, "txtSNScan", expected(0).ToLower())
+            Assert.Equal({"SN 'PMP0777' Unexpected in this bin." & vbNewLine & "Save record to this bin?"}, Answer(Sub() Scan(tech, "txtSNScan", "PMP0777"), "Yes").ToArray())
+            Assert.Equal({expected(0), "PMP0777"}, scanned.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+            Assert.Equal(expected.Count - 1, needed.Items.Count)
+            Assert.Equal({"Count Confirmation"}, Answer(Sub() Click(tech, "btnNext2_Click"), Sign).ToArray())
+        Finally
+            CloseAll()
+        End Try
+        Dim assets As List(Of XElement) = Rows("Assets")
+        Assert.Equal(3, CInt(assets.Single(Function(a) a.Element("SerialNumber").Value = "PMP0777").Element("WarehouseLocationID")))
+        For Each sn As String In expected.Skip(1)
+            Assert.Equal(1D, NotFound(3, 3, sn))
+        Next
+        Assert.Equal(0D, NotFound(3, 3, expected(0)))
+    End Sub
+
+    ''' <summary>Types into a box of the guided count and releases Enter there.</summary>
+    Private Shared Sub EnterUp(ByVal f As Form, ByVal box As String, ByVal text As String)
+        Find(f, box).Text = text
+        f.GetType().GetMethod(box & "_KeyUp", Flags).Invoke(f, New Object() {Nothing, New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    ''' <summary>Counts a part in the blind count a guided count opened and finishes the bin.</summary>
+    Private Shared Function CountAndFinish(ByVal part As String, ByVal qty As Decimal) As Action(Of Form)
+        Return Sub(f)
+                   Find(f, "txtPN").Text = part
+                   Scan(f, "txtQty", qty.ToString())
+                   Click(f, "cmdDone_Click")
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub GuidedCount_CountsEachBinOfTheTaskAndClosesThemAllWithOneSignature()
+        Dim bin1 As Decimal = OnHand(1, 1), bin2 As Decimal = OnHand(2, 1)
+        Try
+            Dim guided As frmGuidedCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Guided Count")
+            EnterUp(guided, "countNumberText", "1002")
+            Dim bins As ListBoxEx = Find(guided, "binList")
+            Assert.Equal({"A-01-01 Not Started", "A-01-02 Not Started"}, bins.Items.Cast(Of ListItem)().Select(Function(i) i.Text & " " & i.SecondText).ToArray())
+            Assert.Equal({"Blind Count"}, Answer(Sub() EnterUp(guided, "binTextBox", "A-01-01"), CountAndFinish("GLV-100", bin1)).ToArray())
+            Assert.Equal("Complete", CType(bins.Items(0), ListItem).SecondText)
+            Answer(Sub() EnterUp(guided, "binTextBox", "A-01-02"), CountAndFinish("GLV-100", bin2 - 1))
+            Assert.Equal({"Count Confirmation"}, Answer(Sub() guided.GetType().GetMethod("menTop_Done", Flags).Invoke(guided, Nothing), Sign).ToArray())
+            Assert.True(Find(guided, "openGuidedOrderPick").Visible)
+        Finally
+            CloseAll()
+        End Try
+        Assert.Equal(bin1, OnHand(1, 1))
+        Assert.Equal(bin2, OnHand(2, 1))
+        Assert.Equal(1D, NotFound(2, 1))
+        Dim task As XElement = Rows("GuidedCounts").Single(Function(t) t.Element("TaskName").Value = "1002")
+        Assert.Equal("Complete", task.Element("Status").Value)
+        Assert.Equal(2, Rows("CycleCounts").Where(Function(c) c.Element("TaskGUID")?.Value = task.Element("TaskGUID").Value AndAlso c.Element("Status").Value = "Closed").Count())
+    End Sub
+End Class
