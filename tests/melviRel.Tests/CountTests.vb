@@ -208,4 +208,68 @@ Public Class CountTests
         Assert.Equal("Complete", task.Element("Status").Value)
         Assert.Equal(2, Rows("CycleCounts").Where(Function(c) c.Element("TaskGUID")?.Value = task.Element("TaskGUID").Value AndAlso c.Element("Status").Value = "Closed").Count())
     End Sub
+
+    <Fact>
+    Public Sub NotFoundCommit_ABinScanThenNoTakesTheReportedStockOutAndYesKeepsIt()
+        Dim tape As Decimal = OnHand(1, 4), reported As Decimal = NotFound(1, 4)
+        Dim others As List(Of XElement) = Rows("NotFound").Where(Function(n) CInt(n.Element("PartID")) <> 4 OrElse CInt(n.Element("WarehouseLocationID")) <> 1).ToList()
+        Dim stock As String = Server.Table("Stock").ToString()
+        Dim shown As New List(Of String)
+        Try
+            Dim review As frmNotFoundReview = Nothing
+            Answer(Sub() review = Pick(Pick(Menu, "Inventory"), "Not Found Commit"))
+            Assert.Equal("Part reviews remaining : " & (others.Count + 1), Find(review, "lblProgress").Text)
+            Scan(review, "txtScan", "Z-99")
+            Assert.Equal("Incorrect bin!", Find(review, "lblMessage").Text)
+            Do While review.Visible
+                If Find(review, "pnlBin").Enabled Then Scan(review, "txtScan", Find(review, "lblBin2").Text)
+                Dim line As String = Find(review, "lblBin2").Text & " " & Find(review, "lblPart2").Text
+                shown.AddRange(Answer(Sub() Click(review, If(line = "A-01-01 TAPE-20", "btnNo_Click", "btnYes_Click"))))
+            Loop
+        Finally
+            CloseAll()
+        End Try
+        Assert.Equal({"Not found review completed"}, shown.ToArray())
+        Assert.Empty(Rows("NotFound"))
+        Assert.Equal(tape - reported, OnHand(1, 4))
+        Assert.Equal("Not Found Commit", Rows("InventoryAudit").Last().Element("Action").Value)
+    End Sub
+
+    <Fact>
+    Public Sub AddClientInventory_AQuantityOfAnItemGoesIntoTheBinWithTheReasonGiven()
+        Dim before As Decimal = OnHand(3, 1)
+        Try
+            Dim add As frmInventory = Pick(Pick(Menu, "Inventory"), "Add Client Inventory")
+            CObj(Find(add, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
+            Assert.Equal("Nitrile gloves box", Find(add, "lblDescription").Text)
+            Scan(add, "txtWHLoc", "B-02-01")
+            Assert.Equal({"Reason"}, Answer(Sub() Scan(add, "txtSerialNumber", "5"), Reason("Client delivery", "pallet 12")).ToArray())
+            Assert.Equal("Saved...", Find(add, "lblMessage").Text)
+        Finally
+            CloseAll()
+        End Try
+        Assert.Equal(before + 5, OnHand(3, 1))
+        Dim audit As XElement = Rows("InventoryAudit").Last()
+        Assert.Equal({"Add Client Inventory", "2", "pallet 12"}, {audit.Element("Action").Value, audit.Element("ReasonCodeID").Value, audit.Element("Notes").Value})
+        Assert.Equal("Add Inventory Item", Rows("Events").Last().Element("EventName").Value)
+    End Sub
+
+    <Fact>
+    Public Sub RemoveClientInventory_AfterTheWarningAQuantityLeavesTheBinWithTheReasonGiven()
+        Dim before As Decimal = OnHand(1, 1)
+        Try
+            Dim remove As frmRemoveQty = Pick(Pick(Menu, "Inventory"), "Remove Client Inventory")
+            Assert.Equal({"Inventory removed using this page is not tied to a transaction.  Are you sure you wish to continue?"},
+                         Answer(Sub() Click(remove, "tmrVerifyContinueToRemove_Tick"), "Yes").ToArray())
+            CObj(Find(remove, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
+            Scan(remove, "txtBin", "A-01-01")
+            Answer(Sub() Scan(remove, "txtQty", "4", "txtQtySerialNumber_KeyPress"), Reason("Damaged"))
+            Assert.Equal("The Items have been removed!", Find(remove, "lblMessage").Text)
+            Assert.True(remove.Visible)
+        Finally
+            CloseAll()
+        End Try
+        Assert.Equal(before - 4, OnHand(1, 1))
+        Assert.Equal({"Remove Client Inventory", "4"}, {Rows("InventoryAudit").Last().Element("Action").Value, Rows("InventoryAudit").Last().Element("ReasonCodeID").Value})
+    End Sub
 End Class
