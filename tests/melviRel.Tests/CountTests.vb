@@ -10,6 +10,7 @@ Imports Xunit
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class CountTests
+    Implements IDisposable
     Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
     Private ReadOnly Server As WarehouseServerFixture
     Private ReadOnly Menu As frmMenu
@@ -19,6 +20,7 @@ Public Class CountTests
         dsACTIVE_USER = WS.Support().UserLogin("picker1", "pick1")
         activeUserPermissionList = Nothing
         SystemUtil.AfterLogin()
+        Common.UpdateWS()     ' as the login screen does: part lookup boxes ask the program's parts service
         Menu = New frmMenu()
         Menu.Show()
     End Sub
@@ -61,7 +63,9 @@ Public Class CountTests
                                    seen.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
                                    Dim reply As Object = If(queue.Count > 0, queue.Dequeue(), Nothing)
                                    If TypeOf reply Is String Then
-                                       Buttons(f).First(Function(b) b.Text.Replace("&", "") = CStr(reply)).PerformClick()
+                                       Dim bt As Button = Buttons(f).FirstOrDefault(Function(b) b.Text.Replace("&", "") = CStr(reply))
+                                       If bt Is Nothing Then Throw New Exception(seen.Last() & " has no " & CStr(reply) & ": " & String.Join("|", Buttons(f).Select(Function(b) b.Text)))
+                                       bt.PerformClick()
                                    ElseIf reply IsNot Nothing Then
                                        CType(reply, Action(Of Form)).Invoke(f)
                                    Else
@@ -113,31 +117,34 @@ Public Class CountTests
                                           CStr(n.Element("LotNumber")) = lot).Sum(Function(n) CDec(n.Element("QTY").Value))
     End Function
 
+    ''' <summary>Closes what the test opened over the menu, as the device's Close does.</summary>
     Private Sub CloseAll()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not TypeOf x Is frmSplash).Reverse().ToList()
-            f.Dispose()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not TypeOf x Is frmSplash AndAlso x IsNot Menu).Reverse().ToList()
+            f.Close()
+            If Not f.IsDisposed Then f.Dispose()
         Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Answer(AddressOf CloseAll)
+        Menu.Dispose()
     End Sub
 
     <Fact>
     Public Sub BlindCount_CountedQuantitiesBecomeTheBinsStockWhenTheCountIsSigned()
         Dim glv As Decimal = OnHand(2, 1), syr As Decimal = OnHand(2, 2)
-        Try
-            Dim blind As frmBlindCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Blind Count")
-            Assert.Empty(Answer(Sub() Scan(blind, "txtBin", "A-01-02")))
-            Assert.True(Find(blind, "pnlDetail").Enabled)
-            Find(blind, "txtPN").Text = "GLV-100"
-            Scan(blind, "txtQty", (glv + 3).ToString())
-            Find(blind, "txtPN").Text = "012345000024"          ' SYR-250 scanned by its UPC
-            Scan(blind, "txtQty", (syr - 2).ToString())
-            Dim lv As ListView = Find(blind, "lvDetail")
-            Assert.Equal({"GLV-100", "SYR-250"}, lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+        Dim blind As frmBlindCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Blind Count")
+        Assert.Empty(Answer(Sub() Scan(blind, "txtBin", "A-01-02")))
+        Assert.True(Find(blind, "pnlDetail").Enabled)
+        Find(blind, "txtPN").Text = "GLV-100"
+        Scan(blind, "txtQty", (glv + 3).ToString())
+        Find(blind, "txtPN").Text = "012345000024"          ' SYR-250 scanned by its UPC
+        Scan(blind, "txtQty", (syr - 2).ToString())
+        Dim lv As ListView = Find(blind, "lvDetail")
+        Assert.Equal({"GLV-100", "SYR-250"}, lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
 
-            Assert.Equal({"Count Confirmation"}, Answer(Sub() Click(blind, "cmdDone_Click"), Sign).ToArray())
-            Assert.True(Find(blind, "txtBin").Enabled)
-        Finally
-            CloseAll()
-        End Try
+        Assert.Equal({"Count Confirmation"}, Answer(Sub() Click(blind, "cmdDone_Click"), Sign).ToArray())
+        Assert.True(Find(blind, "txtBin").Enabled)
         Assert.Equal(glv + 3, OnHand(2, 1))
         Assert.Equal(syr, OnHand(2, 2))
         Assert.Equal(2D, NotFound(2, 2))
@@ -148,20 +155,16 @@ Public Class CountTests
     Public Sub TechnicalCount_ScannedSerialsStayAnUnexpectedOneMovesInAndTheMissingAreReported()
         Dim expected As List(Of String) = Rows("Assets").Where(Function(a) a.Element("WarehouseLocationID") IsNot Nothing AndAlso
             CInt(a.Element("WarehouseLocationID")) = 3 AndAlso CInt(a.Element("PartID")) = 3).Select(Function(a) a.Element("SerialNumber").Value).ToList()
-        Try
-            Dim tech As frmTechCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Technical Count")
-            Assert.Empty(Answer(Sub() Scan(tech, "txtBin", "B-02-01")))
-            Scan(tech, "partName", "PMP-900")
-            Dim needed As ListView = Find(tech, "lvScanNeeded"), scanned As ListView = Find(tech, "lvScanned")
-            Assert.Equal(expected.OrderBy(Function(s) s).ToArray(), needed.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
-            Scan(tech, "txtSNScan", expected(0).ToLower())
-            Assert.Equal({"SN 'PMP0777' Unexpected in this bin." & vbNewLine & "Save record to this bin?"}, Answer(Sub() Scan(tech, "txtSNScan", "PMP0777"), "Yes").ToArray())
-            Assert.Equal({expected(0), "PMP0777"}, scanned.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
-            Assert.Equal(expected.Count - 1, needed.Items.Count)
-            Assert.Equal({"Count Confirmation"}, Answer(Sub() Click(tech, "btnNext2_Click"), Sign).ToArray())
-        Finally
-            CloseAll()
-        End Try
+        Dim tech As frmTechCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Technical Count")
+        Assert.Empty(Answer(Sub() Scan(tech, "txtBin", "B-02-01")))
+        Scan(tech, "partName", "PMP-900")
+        Dim needed As ListView = Find(tech, "lvScanNeeded"), scanned As ListView = Find(tech, "lvScanned")
+        Assert.Equal(expected.OrderBy(Function(s) s).ToArray(), needed.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+        Scan(tech, "txtSNScan", expected(0).ToLower())
+        Assert.Equal({"SN 'PMP0777' Unexpected in this bin." & vbNewLine & "Save record to this bin?"}, Answer(Sub() Scan(tech, "txtSNScan", "PMP0777"), "Yes").ToArray())
+        Assert.Equal({expected(0), "PMP0777"}, scanned.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+        Assert.Equal(expected.Count - 1, needed.Items.Count)
+        Assert.Equal({"Count Confirmation"}, Answer(Sub() Click(tech, "btnNext2_Click"), Sign).ToArray())
         Dim assets As List(Of XElement) = Rows("Assets")
         Assert.Equal(3, CInt(assets.Single(Function(a) a.Element("SerialNumber").Value = "PMP0777").Element("WarehouseLocationID")))
         For Each sn As String In expected.Skip(1)
@@ -188,19 +191,15 @@ Public Class CountTests
     <Fact>
     Public Sub GuidedCount_CountsEachBinOfTheTaskAndClosesThemAllWithOneSignature()
         Dim bin1 As Decimal = OnHand(1, 1), bin2 As Decimal = OnHand(2, 1)
-        Try
-            Dim guided As frmGuidedCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Guided Count")
-            EnterUp(guided, "countNumberText", "1002")
-            Dim bins As ListBoxEx = Find(guided, "binList")
-            Assert.Equal({"A-01-01 Not Started", "A-01-02 Not Started"}, bins.Items.Cast(Of ListItem)().Select(Function(i) i.Text & " " & i.SecondText).ToArray())
-            Assert.Equal({"Blind Count"}, Answer(Sub() EnterUp(guided, "binTextBox", "A-01-01"), CountAndFinish("GLV-100", bin1)).ToArray())
-            Assert.Equal("Complete", CType(bins.Items(0), ListItem).SecondText)
-            Answer(Sub() EnterUp(guided, "binTextBox", "A-01-02"), CountAndFinish("GLV-100", bin2 - 1))
-            Assert.Equal({"Count Confirmation"}, Answer(Sub() guided.GetType().GetMethod("menTop_Done", Flags).Invoke(guided, Nothing), Sign).ToArray())
-            Assert.True(Find(guided, "openGuidedOrderPick").Visible)
-        Finally
-            CloseAll()
-        End Try
+        Dim guided As frmGuidedCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Guided Count")
+        EnterUp(guided, "countNumberText", "1002")
+        Dim bins As ListBoxEx = Find(guided, "binList")
+        Assert.Equal({"A-01-01 Not Started", "A-01-02 Not Started"}, bins.Items.Cast(Of ListItem)().Select(Function(i) i.Text & " " & i.SecondText).ToArray())
+        Assert.Equal({"Blind Count"}, Answer(Sub() EnterUp(guided, "binTextBox", "A-01-01"), CountAndFinish("GLV-100", bin1)).ToArray())
+        Assert.Equal("Complete", CType(bins.Items(0), ListItem).SecondText)
+        Answer(Sub() EnterUp(guided, "binTextBox", "A-01-02"), CountAndFinish("GLV-100", bin2 - 1))
+        Assert.Equal({"Count Confirmation"}, Answer(Sub() guided.GetType().GetMethod("menTop_Done", Flags).Invoke(guided, Nothing), Sign).ToArray())
+        Assert.True(Find(guided, "openGuidedOrderPick").Visible)
         Assert.Equal(bin1, OnHand(1, 1))
         Assert.Equal(bin2, OnHand(2, 1))
         Assert.Equal(1D, NotFound(2, 1))
@@ -215,20 +214,16 @@ Public Class CountTests
         Dim others As List(Of XElement) = Rows("NotFound").Where(Function(n) CInt(n.Element("PartID")) <> 4 OrElse CInt(n.Element("WarehouseLocationID")) <> 1).ToList()
         Dim stock As String = Server.Table("Stock").ToString()
         Dim shown As New List(Of String)
-        Try
-            Dim review As frmNotFoundReview = Nothing
-            Answer(Sub() review = Pick(Pick(Menu, "Inventory"), "Not Found Commit"))
-            Assert.Equal("Part reviews remaining : " & (others.Count + 1), Find(review, "lblProgress").Text)
-            Scan(review, "txtScan", "Z-99")
-            Assert.Equal("Incorrect bin!", Find(review, "lblMessage").Text)
-            Do While review.Visible
-                If Find(review, "pnlBin").Enabled Then Scan(review, "txtScan", Find(review, "lblBin2").Text)
-                Dim line As String = Find(review, "lblBin2").Text & " " & Find(review, "lblPart2").Text
-                shown.AddRange(Answer(Sub() Click(review, If(line = "A-01-01 TAPE-20", "btnNo_Click", "btnYes_Click"))))
-            Loop
-        Finally
-            CloseAll()
-        End Try
+        Dim review As frmNotFoundReview = Nothing
+        Answer(Sub() review = Pick(Pick(Menu, "Inventory"), "Not Found Commit"))
+        Assert.Equal("Part reviews remaining : " & (others.Count + 1), Find(review, "lblProgress").Text)
+        Scan(review, "txtScan", "Z-99")
+        Assert.Equal("Incorrect bin!", Find(review, "lblMessage").Text)
+        Do While review.Visible
+            If Find(review, "pnlBin").Enabled Then Scan(review, "txtScan", Find(review, "lblBin2").Text)
+            Dim line As String = Find(review, "lblBin2").Text & " " & Find(review, "lblPart2").Text
+            shown.AddRange(Answer(Sub() Click(review, If(line = "A-01-01 TAPE-20", "btnNo_Click", "btnYes_Click"))))
+        Loop
         Assert.Equal({"Not found review completed"}, shown.ToArray())
         Assert.Empty(Rows("NotFound"))
         Assert.Equal(tape - reported, OnHand(1, 4))
@@ -238,16 +233,12 @@ Public Class CountTests
     <Fact>
     Public Sub AddClientInventory_AQuantityOfAnItemGoesIntoTheBinWithTheReasonGiven()
         Dim before As Decimal = OnHand(3, 1)
-        Try
-            Dim add As frmInventory = Pick(Pick(Menu, "Inventory"), "Add Client Inventory")
-            CObj(Find(add, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
-            Assert.Equal("Nitrile gloves box", Find(add, "lblDescription").Text)
-            Scan(add, "txtWHLoc", "B-02-01")
-            Assert.Equal({"Reason"}, Answer(Sub() Scan(add, "txtSerialNumber", "5"), Reason("Client delivery", "pallet 12")).ToArray())
-            Assert.Equal("Saved...", Find(add, "lblMessage").Text)
-        Finally
-            CloseAll()
-        End Try
+        Dim add As frmInventory = Pick(Pick(Menu, "Inventory"), "Add Client Inventory")
+        CObj(Find(add, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
+        Assert.Equal("Nitrile gloves box", Find(add, "lblDescription").Text)
+        Scan(add, "txtWHLoc", "B-02-01")
+        Assert.Equal({"Reason"}, Answer(Sub() Scan(add, "txtSerialNumber", "5"), Reason("Client delivery", "pallet 12")).ToArray())
+        Assert.Equal("Saved...", Find(add, "lblMessage").Text)
         Assert.Equal(before + 5, OnHand(3, 1))
         Dim audit As XElement = Rows("InventoryAudit").Last()
         Assert.Equal({"Add Client Inventory", "2", "pallet 12"}, {audit.Element("Action").Value, audit.Element("ReasonCodeID").Value, audit.Element("Notes").Value})
@@ -257,19 +248,167 @@ Public Class CountTests
     <Fact>
     Public Sub RemoveClientInventory_AfterTheWarningAQuantityLeavesTheBinWithTheReasonGiven()
         Dim before As Decimal = OnHand(1, 1)
-        Try
-            Dim remove As frmRemoveQty = Pick(Pick(Menu, "Inventory"), "Remove Client Inventory")
-            Assert.Equal({"Inventory removed using this page is not tied to a transaction.  Are you sure you wish to continue?"},
-                         Answer(Sub() Click(remove, "tmrVerifyContinueToRemove_Tick"), "Yes").ToArray())
-            CObj(Find(remove, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
-            Scan(remove, "txtBin", "A-01-01")
-            Answer(Sub() Scan(remove, "txtQty", "4", "txtQtySerialNumber_KeyPress"), Reason("Damaged"))
-            Assert.Equal("The Items have been removed!", Find(remove, "lblMessage").Text)
-            Assert.True(remove.Visible)
-        Finally
-            CloseAll()
-        End Try
+        Dim remove As frmRemoveQty = Pick(Pick(Menu, "Inventory"), "Remove Client Inventory")
+        Assert.Equal({"Inventory removed using this page is not tied to a transaction.  Are you sure you wish to continue?"},
+                     Answer(Sub() Click(remove, "tmrVerifyContinueToRemove_Tick"), "Yes").ToArray())
+        CObj(Find(remove, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
+        Scan(remove, "txtBin", "A-01-01")
+        Answer(Sub() Scan(remove, "txtQty", "4", "txtQtySerialNumber_KeyPress"), Reason("Damaged"))
+        Assert.Equal("The Items have been removed!", Find(remove, "lblMessage").Text)
+        Assert.True(remove.Visible)
         Assert.Equal(before - 4, OnHand(1, 1))
         Assert.Equal({"Remove Client Inventory", "4"}, {Rows("InventoryAudit").Last().Element("Action").Value, Rows("InventoryAudit").Last().Element("ReasonCodeID").Value})
+    End Sub
+
+    <Fact>
+    Public Sub BlindCount_RefusesAnUnknownBinPartAndQuantityAndAnUnsignedCountStaysOpen()
+        Dim blind As frmBlindCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Blind Count")
+        Assert.Equal({"Bin 'Z-99' does not exist."}, Answer(Sub() Scan(blind, "txtBin", "Z-99")).ToArray())
+        Scan(blind, "txtBin", "SHIP-DOCK")
+        Find(blind, "txtPN").Text = "NOPE-1"
+        Assert.Equal({"Invalid part number 'NOPE-1'."}, Answer(Sub() Scan(blind, "txtQty", "2")).ToArray())
+        Find(blind, "txtPN").Text = "GLV-100"
+        Assert.Equal({"Invalid Qty"}, Answer(Sub() Scan(blind, "txtQty", "two")).ToArray())
+        Assert.Empty(CType(Find(blind, "lvDetail"), ListView).Items)
+        Assert.Equal({"Would you like to save the current part count first?", "Count Confirmation"}, Answer(Sub() CType(Find(blind, "cmdDone"), Button).PerformClick(), "No", "Cancel").ToArray())
+        Assert.True(Find(blind, "pnlDetail").Enabled)
+        Assert.Equal("Open", Rows("CycleCounts").Single(Function(c) CInt(c.Element("CycleCountID")) = Field(blind, "CycleCountID")).Element("Status").Value)
+    End Sub
+
+    <Fact>
+    Public Sub BlindCount_OffersToContinueTheOpenCountOfTheBin()
+        Dim first As Integer
+        Dim blind As frmBlindCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Blind Count")
+        Scan(blind, "txtBin", "RECV-DOCK")
+        first = Field(blind, "CycleCountID")
+        Answer(AddressOf CloseAll)
+        blind = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Blind Count")
+        Dim shown As List(Of String) = Answer(Sub() Scan(blind, "txtBin", "RECV-DOCK"), "Yes")
+        Assert.StartsWith("Would you like to continue the previous cycle count started on ", shown.Single())
+        Assert.Equal(first, Field(blind, "CycleCountID"))
+    End Sub
+
+    <Fact>
+    Public Sub TechnicalCount_AnUnexpectedPartIsCountedOnlyWithConsent()
+        Dim tape As Decimal = OnHand(2, 4)
+        Dim tech As frmTechCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Technical Count")
+        Scan(tech, "txtBin", "A-01-02")
+        Assert.Equal({"TAPE-20 is unexpected in this bin.  Would you like to continue?"}, Answer(Sub() Scan(tech, "partName", "tape-20"), "No").ToArray())
+        Assert.False(Find(tech, "pnlPNCtrls").Visible)
+        Answer(Sub() Scan(tech, "partName", "TAPE-20"), "Yes")
+        Assert.Equal("0", Find(tech, "txtExpQty").Text)
+        Scan(tech, "txtActQty", "3")
+        Assert.True(CType(Find(tech, "txtActQty"), TextBox).ReadOnly)
+        Answer(Sub() Click(tech, "btnNext2_Click"), Sign)
+        Assert.Equal(tape + 3, OnHand(2, 4))
+    End Sub
+
+    <Fact>
+    Public Sub TechnicalCount_LotsAreCountedOneByOneAndANewLotComesIntoTheBin()
+        Dim l2401 As Decimal = OnHand(2, 2, 1), l2402 As Decimal = OnHand(2, 2, 2)
+        Dim tech As frmTechCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Technical Count")
+        Scan(tech, "txtBin", "A-01-02")
+        Scan(tech, "partName", "SYR-250")
+        Dim needed As ListView = Find(tech, "lvScanNeeded")
+        Assert.Equal({l2401 & " L2401 0", l2402 & " L2402 0"}, needed.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join(" ", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).ToArray())
+        Scan(tech, "txtLotNumber", "L2401")
+        Scan(tech, "txtSNScan", (l2401 + 4).ToString())
+        Assert.Equal({"LN 'L2499' Unexpected in this bin." & vbNewLine & "Save record to this bin?"}, Answer(Sub() Scan(tech, "txtLotNumber", "L2499"), "Yes").ToArray())
+        Scan(tech, "txtSNScan", "2")
+        Assert.Equal((l2401 + 4).ToString(), needed.Items(0).SubItems(2).Text)
+        Answer(Sub() Click(tech, "btnNext2_Click"), Sign)
+        Assert.Equal(l2401 + 4, OnHand(2, 2, 1))
+        Assert.Equal(l2402, NotFound(2, 2, "L2402"))
+        Dim lot As XElement = Rows("Lots").Single(Function(l) l.Element("LotNumber").Value = "L2499")
+        Assert.Equal(2D, OnHand(2, 2, CInt(lot.Element("LotID"))))
+    End Sub
+
+    <Fact>
+    Public Sub GuidedCount_RefusesABlankOrUnknownCountNumberAndABinOutsideTheCount()
+        Dim guided As frmGuidedCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Guided Count")
+        Assert.Equal({"Cycle Count # cannot be blank!"}, Answer(Sub() EnterUp(guided, "countNumberText", " ")).ToArray())
+        Assert.Equal({"Cycle Count # 9999 was not found!"}, Answer(Sub() EnterUp(guided, "countNumberText", "9999")).ToArray())
+        Click(guided, "lb_Click")
+        CType(Find(guided, "lb"), ListBoxEx).SelectedIndex = 1
+        Click(guided, "lb_Click")
+        Assert.Contains("Count #: 1001", CType(Find(guided, "lbSearch"), ListBoxEx).Items.Cast(Of ListItem)().Select(Function(i) i.Text))
+        Click(guided, "cancelSearchBtn_Click")
+        EnterUp(guided, "countNumberText", "1001")
+        Assert.Equal("Count #: 1001", Find(guided, "countNumberLabel").Text)
+        Assert.Equal({"Please scan a bin that is in this guided count!"}, Answer(Sub() EnterUp(guided, "binTextBox", "A-01-01")).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub AddClientInventory_RefusesAnUnknownBinBeforeAskingForAReason()
+        Dim audits As Integer = Rows("InventoryAudit").Count
+        Dim add As frmInventory = Pick(Pick(Menu, "Inventory"), "Add Client Inventory")
+        CObj(Find(add, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
+        Scan(add, "txtWHLoc", "Z-99")
+        Assert.Empty(Answer(Sub() Scan(add, "txtSerialNumber", "5")))
+        Assert.Equal("Bin does not exist.", Find(add, "lblMessage").Text)
+        Assert.Equal(audits, Rows("InventoryAudit").Count)
+    End Sub
+
+    <Fact>
+    Public Sub AddClientInventory_ALotPartAddsItsQuantityUnderANewLot()
+        Dim add As frmInventory = Pick(Pick(Menu, "Inventory"), "Add Client Inventory")
+        CObj(Find(add, "cmbPartNumber")).SetPartLookupBoxValue("SYR-250")
+        Assert.Equal("Lot#", Find(add, "lblSN").Text)
+        Scan(add, "txtWHLoc", "B-02-01")
+        Dim shown As List(Of String) = Answer(Sub() Scan(add, "txtSerialNumber", "L2450"), Reason("Found in warehouse"),
+                                              CType(Sub(f As Form)
+                                                        Find(f, "txtQty").Text = "8"
+                                                        Click(f, "btnOk_Click")
+                                                    End Sub, Action(Of Form)))
+        Assert.Equal("Saved...", Find(add, "lblMessage").Text)
+        Assert.Equal({"Reason", "Enter Lot Info"}, shown.ToArray())
+        Dim lot As XElement = Rows("Lots").Single(Function(l) l.Element("LotNumber").Value = "L2450")
+        Assert.Equal(8D, OnHand(3, 2, CInt(lot.Element("LotID"))))
+    End Sub
+
+    <Fact>
+    Public Sub AddClientInventory_ASerialPartAddsOneAssetAndNotTheSameSerialTwice()
+        Dim add As frmInventory = Pick(Pick(Menu, "Inventory"), "Add Client Inventory")
+        CObj(Find(add, "cmbPartNumber")).SetPartLookupBoxValue("PMP-900")
+        Scan(add, "txtWHLoc", "A-01-01")
+        Answer(Sub() Scan(add, "txtSerialNumber", "PMP0500"), Reason("Client delivery"))
+        Assert.Equal("Saved...", Find(add, "lblMessage").Text)
+        Assert.Equal("", Find(add, "txtSerialNumber").Text)
+        Answer(Sub() Scan(add, "txtSerialNumber", "PMP0500"), Reason("Client delivery"))
+        Assert.Equal("PMP0500", Find(add, "txtSerialNumber").Text)
+        Assert.Equal(1, CInt(Rows("Assets").Single(Function(a) a.Element("SerialNumber").Value = "PMP0500").Element("WarehouseLocationID")))
+    End Sub
+
+    <Fact>
+    Public Sub RemoveClientInventory_RefusesAPartNotInTheBinTooMuchALotPartAndACancelledReason()
+        Dim glv As Decimal = OnHand(1, 1)
+        Dim remove As frmRemoveQty = Pick(Pick(Menu, "Inventory"), "Remove Client Inventory")
+        Answer(Sub() Click(remove, "tmrVerifyContinueToRemove_Tick"), "Yes")
+        Dim message As Label = Find(remove, "lblMessage")
+        CObj(Find(remove, "cmbPartNumber")).SetPartLookupBoxValue("SYR-250")
+        Assert.StartsWith("The selected part is set to Requires Lot.", message.Text)
+        CObj(Find(remove, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
+        Scan(remove, "txtBin", "SHIP-DOCK")
+        Assert.Equal("The part is not found in the bin!", message.Text)
+        Scan(remove, "txtBin", "A-01-01")
+        Answer(Sub() Scan(remove, "txtQty", (glv + 1).ToString(), "txtQtySerialNumber_KeyPress"), Reason("Damaged"))
+        Assert.Equal("Only " & glv & " of GLV-100 in bin A-01-01.", message.Text)
+        Answer(Sub() Scan(remove, "txtQty", "1", "txtQtySerialNumber_KeyPress"), "Cancel")
+        Assert.Equal("User Aborted", message.Text)
+        Assert.Equal(glv, OnHand(1, 1))
+    End Sub
+
+    <Fact>
+    Public Sub RemoveClientInventory_AnAssetLeavesTheWarehouseBySerialOnce()
+        Dim sn As String = Rows("Assets").First(Function(a) a.Element("WarehouseLocationID") IsNot Nothing).Element("SerialNumber").Value
+        Dim remove As frmRemoveQty = Pick(Pick(Menu, "Inventory"), "Remove Client Inventory")
+        Answer(Sub() Click(remove, "tmrVerifyContinueToRemove_Tick"), "Yes")
+        CObj(Find(remove, "cmbPartNumber")).SetPartLookupBoxValue("PMP-900")
+        Assert.Equal(1, CType(Find(remove, "TabControl1"), TabControl).SelectedIndex)
+        Answer(Sub() Scan(remove, "txtSN", sn), Reason("Returned to client"))
+        Assert.Equal("Asset has been removed!", Find(remove, "lblMessage2").Text)
+        Answer(Sub() Scan(remove, "txtSN", sn), Reason("Returned to client"))
+        Assert.Equal("An error occured and the asset was not removed.", Find(remove, "lblMessage2").Text)
+        Assert.Null(Rows("Assets").Single(Function(a) a.Element("SerialNumber").Value = sn).Element("WarehouseLocationID"))
     End Sub
 End Class

@@ -87,8 +87,8 @@ Public Class support
     End Function
 
     ''' <summary>Puts an asset into a bin: a new serial becomes a new asset, one out of the warehouse is re-added;
-    ''' -1 when the serial is already in a bin.</summary>
-    <WebMethod()>
+    ''' -1 when the serial is already in a bin. The proxy sends this call's parameters bare (no wrapper element).</summary>
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
     Public Function AddReaddAssetAtLocation3(ByVal dblLocationID As Double, ByVal dblPartID As Double, ByVal strSerialNumber As String, ByVal strBarcode As String, ByVal strWarehouseLocation As String, ByVal ClientLocationID As Double, ByVal IntegrationOut As Boolean, ByVal AuditNotes As String, ByVal AuditReasonCodeID As Integer, ByVal WorkOrderID As Integer) As Double
         Dim b As DataRow = BinNamed(strWarehouseLocation)
         Dim p As DataRow = PartRow(dblPartID)
