@@ -17,6 +17,8 @@ Public Class CountTests
 
     Public Sub New(ByVal server As WarehouseServerFixture)
         Me.Server = server
+        WS.strHostOverride = server.Host     ' host.ini may have been read again since the fixture wrote it
+        UserBinFilter.Disable()              ' a login screen's user location is not these tests' subject
         dsACTIVE_USER = WS.Support().UserLogin("picker1", "pick1")
         activeUserPermissionList = Nothing
         SystemUtil.AfterLogin()
@@ -34,6 +36,11 @@ Public Class CountTests
         Return Field(menu, "frm")
     End Function
 
+    ''' <summary>A control of a form by its field (a bin box may have been replaced by a BinTextBox without a name).</summary>
+    Private Shared Function Ctl(ByVal f As Object, ByVal name As String) As Control
+        Return Field(f, name)
+    End Function
+
     ''' <summary>A member of a form: a WithEvents field (a property) or a plain field.</summary>
     Private Shared Function Field(ByVal obj As Object, ByVal name As String) As Object
         Dim p As PropertyInfo = obj.GetType().GetProperty(name, Flags)
@@ -42,7 +49,7 @@ Public Class CountTests
 
     ''' <summary>Types into a field of the form (or a control of it) and presses Enter, as a scan does.</summary>
     Private Shared Sub Scan(ByVal f As Form, ByVal box As String, ByVal text As String, Optional ByVal handler As String = Nothing)
-        Find(f, box).Text = text
+        Ctl(f, box).Text = text
         f.GetType().GetMethod(If(handler, box & "_KeyPress"), Flags).Invoke(f, New Object() {Nothing, New KeyPressEventArgs(ChrW(13))})
     End Sub
 
@@ -96,9 +103,9 @@ Public Class CountTests
     ''' <summary>Picks a reason code by its text and saves the reason dialog.</summary>
     Private Shared Function Reason(ByVal code As String, Optional ByVal notes As String = "") As Action(Of Form)
         Return Sub(f)
-                   Dim cmb As ComboBox = Find(f, "cmbReason")
+                   Dim cmb As ComboBox = Ctl(f, "cmbReason")
                    cmb.SelectedIndex = Enumerable.Range(0, cmb.Items.Count).First(Function(i) cmb.GetItemText(cmb.Items(i)) = code)
-                   Find(f, "txtReasonNotes").Text = notes
+                   Ctl(f, "txtReasonNotes").Text = notes
                    Click(f, "btnSave_Click")
                End Sub
     End Function
@@ -135,16 +142,16 @@ Public Class CountTests
         Dim glv As Decimal = OnHand(2, 1), syr As Decimal = OnHand(2, 2)
         Dim blind As frmBlindCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Blind Count")
         Assert.Empty(Answer(Sub() Scan(blind, "txtBin", "A-01-02")))
-        Assert.True(Find(blind, "pnlDetail").Enabled)
-        Find(blind, "txtPN").Text = "GLV-100"
+        Assert.True(Ctl(blind, "pnlDetail").Enabled)
+        Ctl(blind, "txtPN").Text = "GLV-100"
         Scan(blind, "txtQty", (glv + 3).ToString())
-        Find(blind, "txtPN").Text = "012345000024"          ' SYR-250 scanned by its UPC
+        Ctl(blind, "txtPN").Text = "012345000024"          ' SYR-250 scanned by its UPC
         Scan(blind, "txtQty", (syr - 2).ToString())
-        Dim lv As ListView = Find(blind, "lvDetail")
+        Dim lv As ListView = Ctl(blind, "lvDetail")
         Assert.Equal({"GLV-100", "SYR-250"}, lv.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
 
         Assert.Equal({"Count Confirmation"}, Answer(Sub() Click(blind, "cmdDone_Click"), Sign).ToArray())
-        Assert.True(Find(blind, "txtBin").Enabled)
+        Assert.True(Ctl(blind, "txtBin").Enabled)
         Assert.Equal(glv + 3, OnHand(2, 1))
         Assert.Equal(syr, OnHand(2, 2))
         Assert.Equal(2D, NotFound(2, 2))
@@ -158,7 +165,7 @@ Public Class CountTests
         Dim tech As frmTechCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Technical Count")
         Assert.Empty(Answer(Sub() Scan(tech, "txtBin", "B-02-01")))
         Scan(tech, "partName", "PMP-900")
-        Dim needed As ListView = Find(tech, "lvScanNeeded"), scanned As ListView = Find(tech, "lvScanned")
+        Dim needed As ListView = Ctl(tech, "lvScanNeeded"), scanned As ListView = Ctl(tech, "lvScanned")
         Assert.Equal(expected.OrderBy(Function(s) s).ToArray(), needed.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
         Scan(tech, "txtSNScan", expected(0).ToLower())
         Assert.Equal({"SN 'PMP0777' Unexpected in this bin." & vbNewLine & "Save record to this bin?"}, Answer(Sub() Scan(tech, "txtSNScan", "PMP0777"), "Yes").ToArray())
@@ -175,14 +182,14 @@ Public Class CountTests
 
     ''' <summary>Types into a box of the guided count and releases Enter there.</summary>
     Private Shared Sub EnterUp(ByVal f As Form, ByVal box As String, ByVal text As String)
-        Find(f, box).Text = text
+        Ctl(f, box).Text = text
         f.GetType().GetMethod(box & "_KeyUp", Flags).Invoke(f, New Object() {Nothing, New KeyEventArgs(Keys.Enter)})
     End Sub
 
     ''' <summary>Counts a part in the blind count a guided count opened and finishes the bin.</summary>
     Private Shared Function CountAndFinish(ByVal part As String, ByVal qty As Decimal) As Action(Of Form)
         Return Sub(f)
-                   Find(f, "txtPN").Text = part
+                   Ctl(f, "txtPN").Text = part
                    Scan(f, "txtQty", qty.ToString())
                    Click(f, "cmdDone_Click")
                End Sub
@@ -193,13 +200,13 @@ Public Class CountTests
         Dim bin1 As Decimal = OnHand(1, 1), bin2 As Decimal = OnHand(2, 1)
         Dim guided As frmGuidedCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Guided Count")
         EnterUp(guided, "countNumberText", "1002")
-        Dim bins As ListBoxEx = Find(guided, "binList")
+        Dim bins As ListBoxEx = Ctl(guided, "binList")
         Assert.Equal({"A-01-01 Not Started", "A-01-02 Not Started"}, bins.Items.Cast(Of ListItem)().Select(Function(i) i.Text & " " & i.SecondText).ToArray())
         Assert.Equal({"Blind Count"}, Answer(Sub() EnterUp(guided, "binTextBox", "A-01-01"), CountAndFinish("GLV-100", bin1)).ToArray())
         Assert.Equal("Complete", CType(bins.Items(0), ListItem).SecondText)
         Answer(Sub() EnterUp(guided, "binTextBox", "A-01-02"), CountAndFinish("GLV-100", bin2 - 1))
         Assert.Equal({"Count Confirmation"}, Answer(Sub() guided.GetType().GetMethod("menTop_Done", Flags).Invoke(guided, Nothing), Sign).ToArray())
-        Assert.True(Find(guided, "openGuidedOrderPick").Visible)
+        Assert.True(Ctl(guided, "openGuidedOrderPick").Visible)
         Assert.Equal(bin1, OnHand(1, 1))
         Assert.Equal(bin2, OnHand(2, 1))
         Assert.Equal(1D, NotFound(2, 1))
@@ -216,12 +223,12 @@ Public Class CountTests
         Dim shown As New List(Of String)
         Dim review As frmNotFoundReview = Nothing
         Answer(Sub() review = Pick(Pick(Menu, "Inventory"), "Not Found Commit"))
-        Assert.Equal("Part reviews remaining : " & (others.Count + 1), Find(review, "lblProgress").Text)
+        Assert.Equal("Part reviews remaining : " & (others.Count + 1), Ctl(review, "lblProgress").Text)
         Scan(review, "txtScan", "Z-99")
-        Assert.Equal("Incorrect bin!", Find(review, "lblMessage").Text)
+        Assert.Equal("Incorrect bin!", Ctl(review, "lblMessage").Text)
         Do While review.Visible
-            If Find(review, "pnlBin").Enabled Then Scan(review, "txtScan", Find(review, "lblBin2").Text)
-            Dim line As String = Find(review, "lblBin2").Text & " " & Find(review, "lblPart2").Text
+            If Ctl(review, "pnlBin").Enabled Then Scan(review, "txtScan", Ctl(review, "lblBin2").Text)
+            Dim line As String = Ctl(review, "lblBin2").Text & " " & Ctl(review, "lblPart2").Text
             shown.AddRange(Answer(Sub() Click(review, If(line = "A-01-01 TAPE-20", "btnNo_Click", "btnYes_Click"))))
         Loop
         Assert.Equal({"Not found review completed"}, shown.ToArray())
@@ -234,11 +241,11 @@ Public Class CountTests
     Public Sub AddClientInventory_AQuantityOfAnItemGoesIntoTheBinWithTheReasonGiven()
         Dim before As Decimal = OnHand(3, 1)
         Dim add As frmInventory = Pick(Pick(Menu, "Inventory"), "Add Client Inventory")
-        CObj(Find(add, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
-        Assert.Equal("Nitrile gloves box", Find(add, "lblDescription").Text)
+        CObj(Ctl(add, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
+        Assert.Equal("Nitrile gloves box", Ctl(add, "lblDescription").Text)
         Scan(add, "txtWHLoc", "B-02-01")
         Assert.Equal({"Reason"}, Answer(Sub() Scan(add, "txtSerialNumber", "5"), Reason("Client delivery", "pallet 12")).ToArray())
-        Assert.Equal("Saved...", Find(add, "lblMessage").Text)
+        Assert.Equal("Saved...", Ctl(add, "lblMessage").Text)
         Assert.Equal(before + 5, OnHand(3, 1))
         Dim audit As XElement = Rows("InventoryAudit").Last()
         Assert.Equal({"Add Client Inventory", "2", "pallet 12"}, {audit.Element("Action").Value, audit.Element("ReasonCodeID").Value, audit.Element("Notes").Value})
@@ -251,10 +258,10 @@ Public Class CountTests
         Dim remove As frmRemoveQty = Pick(Pick(Menu, "Inventory"), "Remove Client Inventory")
         Assert.Equal({"Inventory removed using this page is not tied to a transaction.  Are you sure you wish to continue?"},
                      Answer(Sub() Click(remove, "tmrVerifyContinueToRemove_Tick"), "Yes").ToArray())
-        CObj(Find(remove, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
+        CObj(Ctl(remove, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
         Scan(remove, "txtBin", "A-01-01")
         Answer(Sub() Scan(remove, "txtQty", "4", "txtQtySerialNumber_KeyPress"), Reason("Damaged"))
-        Assert.Equal("The Items have been removed!", Find(remove, "lblMessage").Text)
+        Assert.Equal("The Items have been removed!", Ctl(remove, "lblMessage").Text)
         Assert.True(remove.Visible)
         Assert.Equal(before - 4, OnHand(1, 1))
         Assert.Equal({"Remove Client Inventory", "4"}, {Rows("InventoryAudit").Last().Element("Action").Value, Rows("InventoryAudit").Last().Element("ReasonCodeID").Value})
@@ -265,13 +272,13 @@ Public Class CountTests
         Dim blind As frmBlindCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Blind Count")
         Assert.Equal({"Bin 'Z-99' does not exist."}, Answer(Sub() Scan(blind, "txtBin", "Z-99")).ToArray())
         Scan(blind, "txtBin", "SHIP-DOCK")
-        Find(blind, "txtPN").Text = "NOPE-1"
+        Ctl(blind, "txtPN").Text = "NOPE-1"
         Assert.Equal({"Invalid part number 'NOPE-1'."}, Answer(Sub() Scan(blind, "txtQty", "2")).ToArray())
-        Find(blind, "txtPN").Text = "GLV-100"
+        Ctl(blind, "txtPN").Text = "GLV-100"
         Assert.Equal({"Invalid Qty"}, Answer(Sub() Scan(blind, "txtQty", "two")).ToArray())
-        Assert.Empty(CType(Find(blind, "lvDetail"), ListView).Items)
-        Assert.Equal({"Would you like to save the current part count first?", "Count Confirmation"}, Answer(Sub() CType(Find(blind, "cmdDone"), Button).PerformClick(), "No", "Cancel").ToArray())
-        Assert.True(Find(blind, "pnlDetail").Enabled)
+        Assert.Empty(CType(Ctl(blind, "lvDetail"), ListView).Items)
+        Assert.Equal({"Would you like to save the current part count first?", "Count Confirmation"}, Answer(Sub() CType(Ctl(blind, "cmdDone"), Button).PerformClick(), "No", "Cancel").ToArray())
+        Assert.True(Ctl(blind, "pnlDetail").Enabled)
         Assert.Equal("Open", Rows("CycleCounts").Single(Function(c) CInt(c.Element("CycleCountID")) = Field(blind, "CycleCountID")).Element("Status").Value)
     End Sub
 
@@ -294,11 +301,11 @@ Public Class CountTests
         Dim tech As frmTechCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Technical Count")
         Scan(tech, "txtBin", "A-01-02")
         Assert.Equal({"TAPE-20 is unexpected in this bin.  Would you like to continue?"}, Answer(Sub() Scan(tech, "partName", "tape-20"), "No").ToArray())
-        Assert.False(Find(tech, "pnlPNCtrls").Visible)
+        Assert.False(Ctl(tech, "pnlPNCtrls").Visible)
         Answer(Sub() Scan(tech, "partName", "TAPE-20"), "Yes")
-        Assert.Equal("0", Find(tech, "txtExpQty").Text)
+        Assert.Equal("0", Ctl(tech, "txtExpQty").Text)
         Scan(tech, "txtActQty", "3")
-        Assert.True(CType(Find(tech, "txtActQty"), TextBox).ReadOnly)
+        Assert.True(CType(Ctl(tech, "txtActQty"), TextBox).ReadOnly)
         Answer(Sub() Click(tech, "btnNext2_Click"), Sign)
         Assert.Equal(tape + 3, OnHand(2, 4))
     End Sub
@@ -309,7 +316,7 @@ Public Class CountTests
         Dim tech As frmTechCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Technical Count")
         Scan(tech, "txtBin", "A-01-02")
         Scan(tech, "partName", "SYR-250")
-        Dim needed As ListView = Find(tech, "lvScanNeeded")
+        Dim needed As ListView = Ctl(tech, "lvScanNeeded")
         Assert.Equal({l2401 & " L2401 0", l2402 & " L2402 0"}, needed.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join(" ", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).ToArray())
         Scan(tech, "txtLotNumber", "L2401")
         Scan(tech, "txtSNScan", (l2401 + 4).ToString())
@@ -329,12 +336,12 @@ Public Class CountTests
         Assert.Equal({"Cycle Count # cannot be blank!"}, Answer(Sub() EnterUp(guided, "countNumberText", " ")).ToArray())
         Assert.Equal({"Cycle Count # 9999 was not found!"}, Answer(Sub() EnterUp(guided, "countNumberText", "9999")).ToArray())
         Click(guided, "lb_Click")
-        CType(Find(guided, "lb"), ListBoxEx).SelectedIndex = 1
+        CType(Ctl(guided, "lb"), ListBoxEx).SelectedIndex = 1
         Click(guided, "lb_Click")
-        Assert.Contains("Count #: 1001", CType(Find(guided, "lbSearch"), ListBoxEx).Items.Cast(Of ListItem)().Select(Function(i) i.Text))
+        Assert.Contains("Count #: 1001", CType(Ctl(guided, "lbSearch"), ListBoxEx).Items.Cast(Of ListItem)().Select(Function(i) i.Text))
         Click(guided, "cancelSearchBtn_Click")
         EnterUp(guided, "countNumberText", "1001")
-        Assert.Equal("Count #: 1001", Find(guided, "countNumberLabel").Text)
+        Assert.Equal("Count #: 1001", Ctl(guided, "countNumberLabel").Text)
         Assert.Equal({"Please scan a bin that is in this guided count!"}, Answer(Sub() EnterUp(guided, "binTextBox", "A-01-01")).ToArray())
     End Sub
 
@@ -342,25 +349,25 @@ Public Class CountTests
     Public Sub AddClientInventory_RefusesAnUnknownBinBeforeAskingForAReason()
         Dim audits As Integer = Rows("InventoryAudit").Count
         Dim add As frmInventory = Pick(Pick(Menu, "Inventory"), "Add Client Inventory")
-        CObj(Find(add, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
+        CObj(Ctl(add, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
         Scan(add, "txtWHLoc", "Z-99")
         Assert.Empty(Answer(Sub() Scan(add, "txtSerialNumber", "5")))
-        Assert.Equal("Bin does not exist.", Find(add, "lblMessage").Text)
+        Assert.Equal("Bin does not exist.", Ctl(add, "lblMessage").Text)
         Assert.Equal(audits, Rows("InventoryAudit").Count)
     End Sub
 
     <Fact>
     Public Sub AddClientInventory_ALotPartAddsItsQuantityUnderANewLot()
         Dim add As frmInventory = Pick(Pick(Menu, "Inventory"), "Add Client Inventory")
-        CObj(Find(add, "cmbPartNumber")).SetPartLookupBoxValue("SYR-250")
-        Assert.Equal("Lot#", Find(add, "lblSN").Text)
+        CObj(Ctl(add, "cmbPartNumber")).SetPartLookupBoxValue("SYR-250")
+        Assert.Equal("Lot#", Ctl(add, "lblSN").Text)
         Scan(add, "txtWHLoc", "B-02-01")
         Dim shown As List(Of String) = Answer(Sub() Scan(add, "txtSerialNumber", "L2450"), Reason("Found in warehouse"),
                                               CType(Sub(f As Form)
-                                                        Find(f, "txtQty").Text = "8"
+                                                        Ctl(f, "txtQty").Text = "8"
                                                         Click(f, "btnOk_Click")
                                                     End Sub, Action(Of Form)))
-        Assert.Equal("Saved...", Find(add, "lblMessage").Text)
+        Assert.Equal("Saved...", Ctl(add, "lblMessage").Text)
         Assert.Equal({"Reason", "Enter Lot Info"}, shown.ToArray())
         Dim lot As XElement = Rows("Lots").Single(Function(l) l.Element("LotNumber").Value = "L2450")
         Assert.Equal(8D, OnHand(3, 2, CInt(lot.Element("LotID"))))
@@ -369,13 +376,13 @@ Public Class CountTests
     <Fact>
     Public Sub AddClientInventory_ASerialPartAddsOneAssetAndNotTheSameSerialTwice()
         Dim add As frmInventory = Pick(Pick(Menu, "Inventory"), "Add Client Inventory")
-        CObj(Find(add, "cmbPartNumber")).SetPartLookupBoxValue("PMP-900")
+        CObj(Ctl(add, "cmbPartNumber")).SetPartLookupBoxValue("PMP-900")
         Scan(add, "txtWHLoc", "A-01-01")
         Answer(Sub() Scan(add, "txtSerialNumber", "PMP0500"), Reason("Client delivery"))
-        Assert.Equal("Saved...", Find(add, "lblMessage").Text)
-        Assert.Equal("", Find(add, "txtSerialNumber").Text)
+        Assert.Equal("Saved...", Ctl(add, "lblMessage").Text)
+        Assert.Equal("", Ctl(add, "txtSerialNumber").Text)
         Answer(Sub() Scan(add, "txtSerialNumber", "PMP0500"), Reason("Client delivery"))
-        Assert.Equal("PMP0500", Find(add, "txtSerialNumber").Text)
+        Assert.Equal("PMP0500", Ctl(add, "txtSerialNumber").Text)
         Assert.Equal(1, CInt(Rows("Assets").Single(Function(a) a.Element("SerialNumber").Value = "PMP0500").Element("WarehouseLocationID")))
     End Sub
 
@@ -384,10 +391,10 @@ Public Class CountTests
         Dim glv As Decimal = OnHand(1, 1)
         Dim remove As frmRemoveQty = Pick(Pick(Menu, "Inventory"), "Remove Client Inventory")
         Answer(Sub() Click(remove, "tmrVerifyContinueToRemove_Tick"), "Yes")
-        Dim message As Label = Find(remove, "lblMessage")
-        CObj(Find(remove, "cmbPartNumber")).SetPartLookupBoxValue("SYR-250")
+        Dim message As Label = Ctl(remove, "lblMessage")
+        CObj(Ctl(remove, "cmbPartNumber")).SetPartLookupBoxValue("SYR-250")
         Assert.StartsWith("The selected part is set to Requires Lot.", message.Text)
-        CObj(Find(remove, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
+        CObj(Ctl(remove, "cmbPartNumber")).SetPartLookupBoxValue("GLV-100")
         Scan(remove, "txtBin", "SHIP-DOCK")
         Assert.Equal("The part is not found in the bin!", message.Text)
         Scan(remove, "txtBin", "A-01-01")
@@ -403,12 +410,12 @@ Public Class CountTests
         Dim sn As String = Rows("Assets").First(Function(a) a.Element("WarehouseLocationID") IsNot Nothing).Element("SerialNumber").Value
         Dim remove As frmRemoveQty = Pick(Pick(Menu, "Inventory"), "Remove Client Inventory")
         Answer(Sub() Click(remove, "tmrVerifyContinueToRemove_Tick"), "Yes")
-        CObj(Find(remove, "cmbPartNumber")).SetPartLookupBoxValue("PMP-900")
-        Assert.Equal(1, CType(Find(remove, "TabControl1"), TabControl).SelectedIndex)
+        CObj(Ctl(remove, "cmbPartNumber")).SetPartLookupBoxValue("PMP-900")
+        Assert.Equal(1, CType(Ctl(remove, "TabControl1"), TabControl).SelectedIndex)
         Answer(Sub() Scan(remove, "txtSN", sn), Reason("Returned to client"))
-        Assert.Equal("Asset has been removed!", Find(remove, "lblMessage2").Text)
+        Assert.Equal("Asset has been removed!", Ctl(remove, "lblMessage2").Text)
         Answer(Sub() Scan(remove, "txtSN", sn), Reason("Returned to client"))
-        Assert.Equal("An error occured and the asset was not removed.", Find(remove, "lblMessage2").Text)
+        Assert.Equal("An error occured and the asset was not removed.", Ctl(remove, "lblMessage2").Text)
         Assert.Null(Rows("Assets").Single(Function(a) a.Element("SerialNumber").Value = sn).Element("WarehouseLocationID"))
     End Sub
 End Class

@@ -5,9 +5,10 @@ Public Class notification
     Inherits WebService
 
     ' --- Add Client Inventory ---
+    ''' <summary>Keeps the event (table Events) for whoever subscribes to it.</summary>
     <WebMethod()>
     Public Sub ETrackEvent(ByVal eventName As String, ByVal sendingType As String, ByVal field As String)
-        Data.Tables("Events").Rows.Add(Now, eventName, sendingType, field)
+        Data.Tables("Events").Rows.Add(eventName, sendingType, field, Now)
     End Sub
 
 End Class

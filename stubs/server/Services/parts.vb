@@ -5,17 +5,18 @@ Public Class parts
     Inherits WebService
 
     ' --- Blind, Technical and Guided Count, Add and Remove Client Inventory ---
-    ''' <summary>The ID of a part by name or UPC; -1 when none.</summary>
+    ''' <summary>The part's ID, -1 for an unknown name.</summary>
     <WebMethod()>
     Public Function PartID(ByVal partName As String) As Double
-        Dim p As DataRow = PartByText(partName)
+        Dim p As DataRow = FindOne("Parts", "PartName", partName)
         Return If(p Is Nothing, -1, CDbl(p("PartID")))
     End Function
 
     <WebMethod()>
     Public Function PartName(ByVal partId As Integer) As String
         Dim p As DataRow = FindOne("Parts", "PartID", partId)
-        Return If(p Is Nothing, "", CStr(p("PartName")))
+        If p Is Nothing Then Throw Refuse("Part " & partId & " does not exist.")
+        Return CStr(p("PartName"))
     End Function
 
     <WebMethod()>
@@ -25,7 +26,9 @@ Public Class parts
 
     <WebMethod()>
     Public Function PartRequires(ByVal PartID As Integer) As PartType
-        Return [Enum].Parse(GetType(PartType), Kind(PartRow(PartID)))
+        Dim p As DataRow = FindOne("Parts", "PartID", PartID)
+        If p Is Nothing Then Throw Refuse("Part " & PartID & " does not exist.")
+        Return If(p("IsSerialized").Equals(True), PartType.Asset, If(p("IsLot").Equals(True), PartType.Lot, PartType.Item))
     End Function
 
     ''' <summary>The part lookup box's list: up to numb parts whose name begins with the filter.</summary>
@@ -44,7 +47,7 @@ Public Class parts
     ''' <summary>A part by UPC or name; without one, message says so and the table is empty.</summary>
     <WebMethod()>
     Public Function PartLookup(ByVal ref As String, ByRef message As String) As DataSet
-        Dim p As DataRow = PartByText(ref)
+        Dim p As DataRow = If(FindOne("Parts", "UPC", ref), FindOne("Parts", "PartName", ref))
         message = If(p Is Nothing, "No part found for '" & ref & "'.", "")
         Return DataSetOf(Reply("Part", If(p Is Nothing, New DataRow() {}, {p}), "PartID", "PartName", "Description", "UPC"))
     End Function

@@ -141,10 +141,10 @@ Public Class support
         End Try
     End Function
 
-    ''' <summary>The asset of a serial number; -1 when none.</summary>
+    ''' <summary>The asset's ID, -1 for an unknown serial number.</summary>
     <WebMethod()>
     Public Function GetAssetIDBySerialNumber(ByVal strSerialNumber As String) As Double
-        Dim a As DataRow = FindOne("Assets", "SerialNumber", If(strSerialNumber, "").Trim())
+        Dim a As DataRow = FindOne("Assets", "SerialNumber", strSerialNumber)
         Return If(a Is Nothing, -1, CDbl(a("AssetID")))
     End Function
 

@@ -7,7 +7,30 @@ Public Class warehouse
     ' --- Blind, Technical and Guided Count, Not Found Commit, Add and Remove Client Inventory ---
     <WebMethod()>
     Public Function WarehouseLocationExists(ByVal strWarehouseLocation As String) As Boolean
-        Return Find("Bins", "WHName", If(strWarehouseLocation, "").Trim()).Count > 0
+        Return FindOne("Bins", "WHName", strWarehouseLocation) IsNot Nothing
+    End Function
+
+    <WebMethod()>
+    Public Function WarehouseLocationInLocationExists(ByVal strWarehouseLocation As String, ByVal LocationID As Integer) As Boolean
+        Return FindOne("Bins", "WHName", strWarehouseLocation, "LocationID", LocationID) IsNot Nothing
+    End Function
+
+    ''' <summary>The names of a depot's bins, sorted (the device searches them by halves).</summary>
+    <WebMethod()>
+    Public Function WarehouseByLocationArray(ByVal locationID As String) As String()
+        Dim names As String() = Find("Bins", "LocationID", If(IsNumeric(locationID), CInt(locationID), -1)).Select(Function(b) CStr(b("WHName"))).ToArray()
+        Array.Sort(names)
+        Return names
+    End Function
+
+    ''' <summary>A number that changes when the depot's bin list does, for the device's cached copy.</summary>
+    <WebMethod()>
+    Public Function WarehouseByLocationArrayHashcode(ByVal locationID As String) As Long
+        Dim h As Long = 17
+        For Each c As Char In String.Join(vbLf, WarehouseByLocationArray(locationID))
+            h = (h * 31 + AscW(c)) Mod 1000000007L
+        Next
+        Return h
     End Function
 
     <WebMethod()>
