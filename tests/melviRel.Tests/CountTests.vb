@@ -378,12 +378,17 @@ Public Class CountTests
         Dim add As frmInventory = Pick(Pick(Menu, "Inventory"), "Add Client Inventory")
         CObj(Ctl(add, "cmbPartNumber")).SetPartLookupBoxValue("PMP-900")
         Scan(add, "txtWHLoc", "A-01-01")
-        Answer(Sub() Scan(add, "txtSerialNumber", "PMP0500"), Reason("Client delivery"))
+        Dim firmware As Action(Of Form) = Sub(f)
+                                              Ctl(f, "txtCust1").Text = "2.1"
+                                              Click(f, "btnOk_Click")
+                                          End Sub
+        Assert.Equal({"Enter Asset Info", "Reason"}, Answer(Sub() Scan(add, "txtSerialNumber", "PMP0500"), firmware, Reason("Client delivery")).ToArray())
         Assert.Equal("Saved...", Ctl(add, "lblMessage").Text)
         Assert.Equal("", Ctl(add, "txtSerialNumber").Text)
-        Answer(Sub() Scan(add, "txtSerialNumber", "PMP0500"), Reason("Client delivery"))
+        Answer(Sub() Scan(add, "txtSerialNumber", "PMP0500"), firmware, Reason("Client delivery"))
         Assert.Equal("PMP0500", Ctl(add, "txtSerialNumber").Text)
-        Assert.Equal(1, CInt(Rows("Assets").Single(Function(a) a.Element("SerialNumber").Value = "PMP0500").Element("WarehouseLocationID")))
+        Dim asset As XElement = Rows("Assets").Single(Function(a) a.Element("SerialNumber").Value = "PMP0500")
+        Assert.Equal({"1", "2.1"}, {asset.Element("WarehouseLocationID").Value, asset.Element("Custom1").Value})
     End Sub
 
     <Fact>

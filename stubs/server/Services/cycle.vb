@@ -152,7 +152,7 @@ Public Class cycle
             If Kind(p) = "Item" OrElse (found.Count = 0 AndAlso Not IsDBNull(d("QTYFound"))) Then
                 ' a quantity only: of a lot or serial part (blind) the surplus has no lot or serial to be booked under
                 Dim diff As Decimal = counted - If(Kind(p) = "Asset", AssetsIn(bin, pid).Count, OnHand(bin, pid))
-                If diff > 0 AndAlso Kind(p) = "Item" Then AddStock(bin, pid, Nothing, diff)
+                If diff > 0 AndAlso Kind(p) = "Item" Then Inventory.AddStock(bin, pid, Nothing, diff)
                 If diff < 0 Then ReportNotFound(pid, bin, "", -diff, user)
             ElseIf Kind(p) = "Lot" Then
                 Dim lots As IEnumerable(Of String) = found.Select(Function(f) CStr(f("LotOrSN"))).Union(
@@ -162,7 +162,7 @@ Public Class cycle
                     Dim f As Decimal = found.Where(Function(x) String.Compare(CStr(x("LotOrSN")), ln, True) = 0).Sum(Function(x) CDec(x("QTY")))
                     Dim l As DataRow = LotRow(pid, ln)
                     Dim diff As Decimal = f - If(l Is Nothing, 0D, OnHand(bin, pid, l("LotID")))
-                    If diff > 0 Then AddStock(bin, pid, LotRow(pid, ln, True)("LotID"), diff)
+                    If diff > 0 Then Inventory.AddStock(bin, pid, LotRow(pid, ln, True)("LotID"), diff)
                     If diff < 0 Then ReportNotFound(pid, bin, l("LotNumber"), -diff, user)
                 Next
             Else

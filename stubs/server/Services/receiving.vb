@@ -5,22 +5,26 @@ Public Class receiving
     Inherits WebService
 
     ' --- Add Client Inventory ---
-    ''' <summary>What the lot screen asks before a lot is added to a bin: refusals of bin, part or lot, and an existing lot's values.</summary>
+    ''' <summary>Checks a lot scan before the quantity: the bin, the part of the line, the lot. A known lot offers
+    ''' its expiry read-only (and asks to confirm an expired one); a new lot asks for its expiry.</summary>
     <WebMethod()>
     Public Function ReceiveLotPrompt(ByVal DocumentDetailID As Integer, ByVal PartID As Integer, ByVal Bin As String, ByVal LotNumber As String) As LotReceivePrompt
-        Dim r As New LotReceivePrompt With {.ExpiresPrompt = "Expires"}
-        Dim bins As Integer = Find("Bins", "WHName", If(Bin, "").Trim()).Count
-        If bins <> 1 Then r.BinError = If(bins = 0, "Bin '" & Bin & "' does not exist.", "Duplicate bin name '" & Bin & "'.")
-        Dim p As DataRow = FindOne("Parts", "PartID", PartID)
-        If p Is Nothing OrElse Kind(p) <> "Lot" Then r.PartError = "Part " & PartID & " is not lot tracked."
-        If String.IsNullOrEmpty(If(LotNumber, "").Trim()) Then r.LotError = "Enter a lot number ('.' for a new one)."
-        Dim l As DataRow = If(p Is Nothing OrElse r.LotError IsNot Nothing, Nothing, LotRow(PartID, LotNumber))
-        If l IsNot Nothing Then
-            r.Info = "Lot " & l("LotNumber") & " exists."
-            r.ExpiresValue = If(IsDBNull(l("ExpirationDate")), Nothing, CDate(l("ExpirationDate")).ToShortDateString())
-            r.ExpiresReadonly = True
+        Dim p As New LotReceivePrompt With {.ExpiresPrompt = "Expires"}
+        Dim d As DataRow = FindOne("OrderLines", "DocumentDetailID", DocumentDetailID)
+        If FindOne("Bins", "WHName", Bin) Is Nothing Then p.BinError = "Bin " & Bin & " does not exist."
+        If d Is Nothing OrElse CInt(d("PartID")) <> PartID OrElse Not FindOne("Parts", "PartID", PartID)("IsLot").Equals(True) Then p.PartError = "This part is not received by lot on this line."
+        If String.IsNullOrEmpty(LotNumber) Then
+            p.LotError = "A lot number is required."
+        ElseIf LotNumber <> "." Then
+            Dim lot As DataRow = FindOne("Lots", "PartID", PartID, "LotNumber", LotNumber)
+            If lot IsNot Nothing AndAlso Not IsDBNull(lot("ExpirationDate")) Then
+                p.ExpiresValue = CDate(lot("ExpirationDate")).ToShortDateString()
+                p.ExpiresReadonly = True
+                p.Info = "Lot " & LotNumber & " exists."
+                If CDate(lot("ExpirationDate")) < Today Then p.ErrorPrompt1 = "Lot " & LotNumber & " expired on " & p.ExpiresValue & ". Receive anyway?"
+            End If
         End If
-        Return r
+        Return p
     End Function
 
     ''' <summary>Adds a quantity of a lot (a new lot for a new number, or '.') to a bin; refusals come back in OtherError.</summary>
@@ -43,7 +47,7 @@ Public Class receiving
                 l = LotRow(PartID, ln, True)
                 If IsDate(info.dtExpires) Then l("ExpirationDate") = CDate(info.dtExpires)
             End If
-            AddStock(b("WarehouseLocationID"), PartID, l("LotID"), CDec(info.QTY))
+            Inventory.AddStock(b("WarehouseLocationID"), PartID, l("LotID"), CDec(info.QTY))
             Audit("Add Client Inventory", PartID, b("WarehouseLocationID"), CDec(info.QTY), AuditReasonCodeID, AuditNotes)
             r.LotID = l("LotID")
             r.Info = "Lot " & ln & " now holds " & OnHand(b("WarehouseLocationID"), PartID, l("LotID")) & " in " & b("WHName") & "."
@@ -53,19 +57,42 @@ Public Class receiving
         Return r
     End Function
 
-    ''' <summary>The asset screen's prompts; no part of this warehouse has asset custom fields, so none is enabled.</summary>
     <WebMethod()>
     Public Function ReceiveAssetPrompt(ByVal PartID As Integer) As AssetReceivePrompt
-        Return New AssetReceivePrompt With {.Info = PartRow(PartID)("PartName")}
+        Dim p As New AssetReceivePrompt
+        For Each f As DataRow In Find("AssetFields", "PartID", PartID)
+            Dim n As String = "Custom" & f("Field")
+            For Each pair In {({"Prompt", f("Prompt")}), ({"Enabled", True}), ({"Required", f("Required")}), ({"Format", f("Format")})}
+                GetType(AssetReceivePrompt).GetField(n & pair(0)).SetValue(p, If(IsDBNull(pair(1)), Nothing, pair(1)))
+            Next
+        Next
+        Return p
     End Function
+
+    ''' <summary>Keeps the asset's custom field (Assets.Custom1, the one field the parts of this warehouse ask for).</summary>
+    <WebMethod()>
+    Public Sub SetAssetCustomFields(ByVal AssetID As Double, ByVal info As AssetReceiveInformation)
+        Dim a As DataRow = FindOne("Assets", "AssetID", CInt(AssetID))
+        If a Is Nothing Then Throw Refuse("Asset " & AssetID & " does not exist.")
+        If info IsNot Nothing Then a("Custom1") = If(info.Custom1, DBNull.Value)
+    End Sub
 
 End Class
 
+Public Class AssetReceivePrompt
+    Public Custom1Prompt, Custom2Prompt, Custom3Prompt, Custom4Prompt As String
+    Public Custom1Format, Custom2Format, Custom3Format, Custom4Format As String
+    Public Custom1Required, Custom2Required, Custom3Required, Custom4Required As Boolean
+    Public Custom1Enabled, Custom2Enabled, Custom3Enabled, Custom4Enabled As Boolean
+End Class
+
+Public Class AssetReceiveInformation
+    Public Custom1, Custom2, Custom3, Custom4 As String
+End Class
+
 Public Class LotReceivePrompt
-    Public BinError, PartError, LotError, Info, ErrorPrompt1, ErrorPrompt2, ErrorPrompt3, ExpiresPrompt As String
-    Public Custom1Prompt, Custom2Prompt, Custom3Prompt, Custom4Prompt, QTYValue, ExpiresValue As String
-    Public Custom1Value, Custom2Value, Custom3Value, Custom4Value As String
-    Public QTYReadonly, ExpiresReadonly, Custom1Readonly, Custom2Readonly, Custom3Readonly, Custom4Readonly As Boolean
+    Public BinError, PartError, LotError, Info, ErrorPrompt1, ExpiresPrompt, ExpiresValue As String
+    Public ExpiresReadonly As Boolean
 End Class
 
 Public Class LotReceiveInformation
@@ -74,12 +101,6 @@ Public Class LotReceiveInformation
 End Class
 
 Public Class LotReceiveResult
-    Public QTYError, ExpiresError, Custom1Error, Custom2Error, Custom3Error, Custom4Error, OtherError, Info As String
-    Public DocumentLineItemID As Integer
-    Public LotID As Integer
-End Class
-
-Public Class AssetReceivePrompt
-    Public Info As String
-    Public Custom1Enabled, Custom2Enabled, Custom3Enabled, Custom4Enabled As Boolean
+    Public QTYError, ExpiresError, OtherError, Info As String
+    Public DocumentLineItemID, LotID As Integer
 End Class

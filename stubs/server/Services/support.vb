@@ -81,7 +81,7 @@ Public Class support
         Dim p As DataRow = PartRow(dblPartID)
         If Kind(p) <> "Item" Then Throw Refuse(p("PartName") & " is tracked by " & Kind(p).ToLower() & ", not by quantity.")
         If dblQTY <= 0 Then Throw Refuse("The quantity must be greater than 0.")
-        AddStock(b("WarehouseLocationID"), p("PartID"), Nothing, CDec(dblQTY))
+        Inventory.AddStock(b("WarehouseLocationID"), p("PartID"), Nothing, CDec(dblQTY))
         Audit("Add Client Inventory", p("PartID"), b("WarehouseLocationID"), CDec(dblQTY), AuditReasonCodeID, AuditNotes)
         Return True
     End Function
