@@ -315,7 +315,12 @@ Public Class CountTests
         Dim l2401 As Decimal = OnHand(2, 2, 1), l2402 As Decimal = OnHand(2, 2, 2)
         Dim tech As frmTechCount = Pick(Pick(Pick(Menu, "Inventory"), "Cycle Count"), "Technical Count")
         Scan(tech, "txtBin", "A-01-02")
-        Scan(tech, "partName", "SYR-250")
+        Click(tech, "partLookup_Click")          ' the parts the bin is counted for, picked from a list
+        Dim lookup As frmPartLookupInBin = Application.OpenForms.OfType(Of frmPartLookupInBin)().Single()
+        Dim parts As ComboBox = Ctl(lookup, "pnCombo")
+        parts.SelectedIndex = Enumerable.Range(0, parts.Items.Count).First(Function(k) parts.GetItemText(parts.Items(k)) = "SYR-250")
+        Click(lookup, "OkButton_Click")
+        Assert.Equal("SYR-250", Ctl(tech, "partName").Text)
         Dim needed As ListView = Ctl(tech, "lvScanNeeded")
         Assert.Equal({l2401 & " L2401 0", l2402 & " L2402 0"}, needed.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join(" ", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).ToArray())
         Scan(tech, "txtLotNumber", "L2401")
