@@ -70,9 +70,7 @@ Public Class CountTests
                                    seen.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
                                    Dim reply As Object = If(queue.Count > 0, queue.Dequeue(), Nothing)
                                    If TypeOf reply Is String Then
-                                       Dim bt As Button = Buttons(f).FirstOrDefault(Function(b) b.Text.Replace("&", "") = CStr(reply))
-                                       If bt Is Nothing Then Throw New Exception(seen.Last() & " has no " & CStr(reply) & ": " & String.Join("|", Buttons(f).Select(Function(b) b.Text)))
-                                       bt.PerformClick()
+                                       Buttons(f).First(Function(b) b.Text.Replace("&", "") = CStr(reply)).PerformClick()
                                    ElseIf reply IsNot Nothing Then
                                        CType(reply, Action(Of Form)).Invoke(f)
                                    Else
