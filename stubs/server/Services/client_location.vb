@@ -33,4 +33,11 @@ Public Class client_location
         Dim ids As New HashSet(Of Object)(OpenDocuments(isReceiving, Nothing).Select(Function(o) o("ClientID")))
         Return DataSetOf(Reply("Table", Data.Tables("Clients").Rows.Cast(Of DataRow)().Where(Function(c) ids.Contains(c("ClientID"))), "ClientID", "ClientName"))
     End Function
+
+    ' --- Add Client Inventory ---
+    <WebMethod()>
+    Public Function GetLocationIdByBinName(ByVal binName As String) As Integer
+        Dim b As DataRow = FindOne("Bins", "WHName", If(binName, "").Trim())
+        Return If(b Is Nothing OrElse IsDBNull(b("LocationID")), -1, CInt(b("LocationID")))
+    End Function
 End Class

@@ -110,6 +110,23 @@ Public Class parts
         Next
         Return DataSetOf(t)
     End Function
+
+    <WebMethod()>
+    Public Function PartDescription(ByVal partId As Integer) As String
+        Return Convert.ToString(PartRow(partId)("Description"))
+    End Function
+
+    <WebMethod()>
+    Public Function PartExistsAtWarehouseLocation(ByVal partID As String, ByVal Bin As String) As Boolean
+        Dim b As DataRow = FindOne("Bins", "WHName", If(Bin, "").Trim())
+        Return b IsNot Nothing AndAlso IsNumeric(partID) AndAlso PartsIn(b("WarehouseLocationID")).Contains(CInt(partID))
+    End Function
+
+    <WebMethod()>
+    Public Function LotNumberByLotID(ByVal LotID As Integer) As String
+        Dim l As DataRow = FindOne("Lots", "LotID", LotID)
+        Return If(l Is Nothing, "", CStr(l("LotNumber")))
+    End Function
 End Class
 
 Public Enum PartType

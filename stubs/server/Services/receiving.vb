@@ -144,6 +144,44 @@ Public Class receiving
         Return ReceiveLot(DocumentDetailID, PartID, Bin, CInt(ClientLocationID), LotNumber, info, PreDocumentLineItemID)
     End Function
 
+
+    ''' <summary>Adds a quantity of a lot (a new lot for a new number, or '.') to a bin; refusals come back in OtherError.</summary>
+    <WebMethod()>
+    Public Function CreateLotNumberAndInventory3(ByVal PartID As Integer, ByVal LotNumber As String, ByVal BinName As String, ByVal info As LotReceiveInformation, ByVal AuditNotes As String, ByVal AuditReasonCodeID As Integer, ByVal WorkOrderID As Integer) As LotReceiveResult
+        Dim r As New LotReceiveResult
+        Try
+            Dim b As DataRow = BinNamed(BinName)
+            Dim p As DataRow = PartRow(PartID)
+            If Kind(p) <> "Lot" Then Throw Refuse(p("PartName") & " is not lot tracked.")
+            If info Is Nothing OrElse info.QTY <= 0 Then
+                r.QTYError = "The quantity must be greater than 0."
+                Throw Refuse(r.QTYError)
+            End If
+            Dim ln As String = If(LotNumber, "").Trim()
+            If ln = "" Then Throw Refuse("A lot number is needed.")
+            If ln = "." Then ln = "LOT" & NextID("Lots", "LotID").ToString("00000")
+            Dim l As DataRow = LotRow(PartID, ln)
+            If l Is Nothing Then
+                l = LotRow(PartID, ln, True)
+                If IsDate(info.dtExpires) Then l("ExpirationDate") = CDate(info.dtExpires)
+            End If
+            Inventory.AddStock(b("WarehouseLocationID"), PartID, l("LotID"), CDec(info.QTY))
+            Audit("Add Client Inventory", PartID, b("WarehouseLocationID"), CDec(info.QTY), AuditReasonCodeID, AuditNotes)
+            r.LotID = l("LotID")
+            r.Info = "Lot " & ln & " now holds " & OnHand(b("WarehouseLocationID"), PartID, l("LotID")) & " in " & b("WHName") & "."
+        Catch ex As SoapException
+            r.OtherError = ex.Message
+        End Try
+        Return r
+    End Function
+
+    ''' <summary>Keeps the asset's custom field (Assets.Custom1, the one field the parts of this warehouse ask for).</summary>
+    <WebMethod()>
+    Public Sub SetAssetCustomFields(ByVal AssetID As Double, ByVal info As AssetReceiveInformation)
+        Dim a As DataRow = FindOne("Assets", "AssetID", CInt(AssetID))
+        If a Is Nothing Then Throw Refuse("Asset " & AssetID & " does not exist.")
+        If info IsNot Nothing Then a("Custom1") = If(info.Custom1, DBNull.Value)
+    End Sub
 End Class
 
 ''' <summary>What the receiving, transactions, parts and support stand-ins share about purchase orders and receipts.</summary>
