@@ -55,6 +55,7 @@ End Class
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class BarkTests
+    Implements IClassFixture(Of WarehouseServerFixture)
     Implements IClassFixture(Of ChatServerFixture)
 
     Private ReadOnly Server As WarehouseServerFixture

@@ -11,6 +11,7 @@ Imports Xunit
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class BinMoveTests
+    Implements IClassFixture(Of WarehouseServerFixture)
     Implements IDisposable
     Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
     Private ReadOnly Server As WarehouseServerFixture

@@ -9,6 +9,7 @@ Imports Xunit
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class CheckInOutTests
+    Implements IClassFixture(Of WarehouseServerFixture)
     Implements IDisposable
     Private ReadOnly Saved As DeviceSettings
 

@@ -10,6 +10,7 @@ Imports Xunit
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class CountTests
+    Implements IClassFixture(Of WarehouseServerFixture)
     Implements IDisposable
     Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
     Private ReadOnly Server As WarehouseServerFixture

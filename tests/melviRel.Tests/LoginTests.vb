@@ -10,6 +10,7 @@ Imports Xunit
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class LoginTests
+    Implements IClassFixture(Of WarehouseServerFixture)
     Private ReadOnly Server As WarehouseServerFixture
 
     Public Sub New(ByVal server As WarehouseServerFixture)

@@ -7,6 +7,7 @@ Imports Xunit
 ''' the records a task is about.</summary>
 <Collection("WarehouseServer")>
 Public Class MyTasksTests
+    Implements IClassFixture(Of WarehouseServerFixture)
     Implements IDisposable
     Private ReadOnly Server As WarehouseServerFixture
 

@@ -11,6 +11,7 @@ Imports melviRel
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class ReceivingTests
+    Implements IClassFixture(Of WarehouseServerFixture)
     Implements IDisposable
     Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
     Private ReadOnly Server As WarehouseServerFixture

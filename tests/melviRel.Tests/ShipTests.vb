@@ -12,6 +12,7 @@ Imports melviRel
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class ShipTests
+    Implements IClassFixture(Of WarehouseServerFixture)
     Private ReadOnly Server As WarehouseServerFixture
     Private Const Pat As String = "pat.picker@warehouse.example"
 

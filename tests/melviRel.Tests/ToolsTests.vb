@@ -9,6 +9,7 @@ Imports melviRel
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class ToolsTests
+    Implements IClassFixture(Of WarehouseServerFixture)
     Private ReadOnly Server As WarehouseServerFixture
 
     Public Sub New(ByVal server As WarehouseServerFixture)

@@ -10,7 +10,8 @@ Imports Xunit
 ''' <summary>
 ''' Starts the warehouse server stand-in (stubs/server, built first) on a free loopback port and
 ''' points the program at it through host.ini, as a device set up with frmSetupHost does. Test
-''' classes that talk to the server join the collection "WarehouseServer".
+''' classes that talk to the server join the collection "WarehouseServer" (one at a time) and each takes its own
+''' server (IClassFixture), so that no class sees the data another changed.
 ''' </summary>
 Public Class WarehouseServerFixture
     Implements IDisposable
@@ -79,7 +80,6 @@ End Class
 
 <CollectionDefinition("WarehouseServer")>
 Public Class WarehouseServerCollection
-    Implements ICollectionFixture(Of WarehouseServerFixture)
 End Class
 
 ''' <summary>Runs code that may open modal dialogs (MsgBox, ShowDialog): closes each and gives their texts.</summary>
