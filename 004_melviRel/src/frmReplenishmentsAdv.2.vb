@@ -169,7 +169,7 @@ Partial Public Class frmReplenishmentsAdv
         End If
     End Sub
 
-    Private Sub CancelLeaveReplenishment_Clicked() Handles CancelLeaveReplenishment.Click
+    Private Sub CancelLeaveReplenishment_Clicked()
 
         ' In guided mode the user returns to the guided step. Otherwise the user returns to the
         ' from-bin list.
@@ -182,13 +182,13 @@ Partial Public Class frmReplenishmentsAdv
 
     End Sub
 
-    Private Sub LeaveReplenishmentInProgress_Clicked() Handles LeaveReplenishmentInProgress.Click
+    Private Sub LeaveReplenishmentInProgress_Clicked()
         ListReplenishments()
 
 
     End Sub
 
-    Private Sub LeaveReplenishmentComplete_Clicked() Handles LeaveReplenishmentAsComplete.Click
+    Private Sub LeaveReplenishmentComplete_Clicked()
         ' The transfer is marked complete on the server before the list is reloaded, so the reload
         ' no longer shows it as open.
         WS.Replenishments().LeaveReplenishmentAsComplete(Session.WarehouseTransferID)
@@ -197,24 +197,24 @@ Partial Public Class frmReplenishmentsAdv
     End Sub
 
 
-    Private Sub ContinueReplenishmentBtn_Clicked() Handles ContinueReplenishmentBtn.Click
+    Private Sub ContinueReplenishmentBtn_Clicked()
         LoadPanel(Panels.ContinuePanel)
 
 
 
     End Sub
 
-    Private Sub SaveReplenishmentBtn_Clicked() Handles SaveBtn.Click
+    Private Sub SaveReplenishmentBtn_Clicked()
 
 
     End Sub
 
-    Private Sub NextReplenishmentBtn_Clicked() Handles NextBtn.Click
+    Private Sub NextReplenishmentBtn_Clicked()
 
 
     End Sub
 
-    Private Sub ReturnToReplenishmentMenuBtn_Clicked() Handles ReturnToReplenishmentMenuBtn.Click
+    Private Sub ReturnToReplenishmentMenuBtn_Clicked()
         If Setting_IsGuided Then
             DoGuided(Nothing)
         Else
@@ -223,7 +223,7 @@ Partial Public Class frmReplenishmentsAdv
 
     End Sub
 
-    Private Sub ContinueToPutAway_Clicked() Handles ContinueReplenishmentMenuBtn.Click
+    Private Sub ContinueToPutAway_Clicked()
         ContinuePutAwayReplenishment()
     End Sub
 

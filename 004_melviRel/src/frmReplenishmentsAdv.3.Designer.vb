@@ -76,6 +76,6 @@ Partial Class frmReplenishmentsAdv
     Friend WithEvents notAvailableReplenishmentOkayBtn As CustomControls.SButton
     Friend WithEvents Label24 As System.Windows.Forms.Label
 
-    Friend WithEvents menTop As melviRel.TopMenu
+    Friend WithEvents menTop As melviRel.TopMenu = New melviRel.TopMenu(melviRel.TopMenu.Buttons.Done)
     Friend WithEvents InProgressTabButton As CustomControls.SegmentedButtonItem
 End Class

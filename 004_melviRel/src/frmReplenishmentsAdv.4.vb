@@ -410,7 +410,7 @@ Partial Public Class frmReplenishmentsAdv
                                     ElseIf Me.Setting_IsGuided Then
                                         DoGuidedPutAway(Nothing)
                                     Else
-                                        ListCarts()
+                                        ListFromCarts()
                                     End If
                                 Else
                                     Me.putAwayItemQTYTextBox.Text = ""
@@ -436,7 +436,7 @@ Partial Public Class frmReplenishmentsAdv
                                 If Me.Setting_IsGuided Then
                                     DoGuidedPutAway(Nothing)
                                 Else
-                                    ListCarts()
+                                    ListFromCarts()
                                 End If
                             End If
                         End If
@@ -546,7 +546,7 @@ Partial Public Class frmReplenishmentsAdv
                                         ElseIf Me.Setting_IsGuided Then
                                             DoGuidedPutAway(Nothing)
                                         Else
-                                            ListCarts()
+                                            ListFromCarts()
                                         End If
                                     Else
                                         Me.putAwaySerialNumberTextBox.Text = ""
@@ -570,7 +570,7 @@ Partial Public Class frmReplenishmentsAdv
                                     If Me.Setting_IsGuided Then
                                         DoGuidedPutAway(Nothing)
                                     Else
-                                        ListCarts()
+                                        ListFromCarts()
                                     End If
                                 End If
                             End If

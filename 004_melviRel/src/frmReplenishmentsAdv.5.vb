@@ -266,7 +266,7 @@ Partial Public Class frmReplenishmentsAdv
                     If Setting_IsGuided Then
                         DoGuidedPutAway(Nothing)
                     Else
-                        ListCarts()
+                        ListFromCarts()
                     End If
                 End If
             Else

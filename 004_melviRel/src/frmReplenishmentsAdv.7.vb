@@ -277,17 +277,17 @@ Partial Public Class frmReplenishmentsAdv
             cartPlaceholderPanel.BackColor = Color.FromArgb(237, 237, 237)
             ' With no cart there is nothing to scan. With one cart it is used without a scan. With
             ' two or more carts the worker must scan one.
-            If CartSession.Count = 0 Then
+            If CartsScanned.Count = 0 Then
                 cartPlaceholderPanel.Controls.Clear()
                 cartPlaceholderPanel.Controls.Add(cartNoPanel)
                 cartNoPanel.Dock = DockStyle.Fill
                 cartNoPanel.Visible = True
-            ElseIf CartSession.Count = 1 Then
+            ElseIf CartsScanned.Count = 1 Then
                 cartPlaceholderPanel.Controls.Clear()
                 cartPlaceholderPanel.Controls.Add(cartMessagePanel)
                 cartMessagePanel.Dock = DockStyle.Fill
                 cartMessagePanel.Visible = True
-                cartMessageLabel.Text = String.Format("This part will be put in cart: {0}", CartSession(0))
+                cartFromLabel.Text = String.Format("This part will be put in cart: {0}", CartsScanned(0))
             Else
                 cartPlaceholderPanel.Controls.Clear()
                 cartPlaceholderPanel.Controls.Add(cartScanPanel)

@@ -58,46 +58,69 @@ Partial Public Class frmReplenishmentsAdv
     Private SelectedPartList As List(Of String)
     Private PartFromString As String
 
-    ''' <summary>
-    ''' CartSession starts as Nothing. A session without a cart can leave it that way, so readers
-    ''' must check before enumerating it.
-    ''' </summary>
-    Private CartSession As List(Of String)
 
 #Region " Form Initialization and Form Close "
 
 #Region " Properties "
 
     Friend WithEvents NotStartedTabButton As SegmentedButtonItem
-    Friend WithEvents YesCartButton As SegmentedButtonItem
-    Friend WithEvents NoCartButton As SegmentedButtonItem
-    Friend WithEvents CancelCartButton As SegmentedButtonItem
-    Friend WithEvents ContinueCartButton As SegmentedButtonItem
-    Friend WithEvents CancelCartLookup As SegmentedButtonItem
-    Friend WithEvents RefreshCartLookup As SegmentedButtonItem
-    Friend WithEvents SeeInProgressButton As SegmentedButtonItem
-    Friend WithEvents SeeBinBasedButton As SegmentedButtonItem
-    Friend WithEvents SeeTagBasedButton As SegmentedButtonItem
-    Friend WithEvents ContinueReplenishmentBtn As SegmentedButtonItem
-    Friend WithEvents SaveBtn As SegmentedButtonItem
-    Friend WithEvents NextBtn As SegmentedButtonItem
-    Friend WithEvents LeaveReplenishmentInProgress As SegmentedButtonItem
-    Friend WithEvents LeaveReplenishmentAsComplete As SegmentedButtonItem
-    Friend WithEvents CancelLeaveReplenishment As SegmentedButtonItem
-    Friend WithEvents ContinueReplenishmentMenuBtn As SegmentedButtonItem
-    Friend WithEvents ReturnToReplenishmentMenuBtn As SegmentedButtonItem
-    Friend WithEvents ContinueReplenishmentRetrieveMenuBtn As SegmentedButtonItem
-    Friend WithEvents LeaveInProgressRetrieveMenuBtn As SegmentedButtonItem
+    Friend WithEvents YesCartButton As New SegmentedButtonItem With {.Text = "Yes"}
+    Friend WithEvents NoCartButton As New SegmentedButtonItem With {.Text = "No"}
+    Friend WithEvents CancelCartButton As New SegmentedButtonItem With {.Text = "Cancel"}
+    Friend WithEvents ContinueCartButton As New SegmentedButtonItem With {.Text = "Continue"}
+    Friend WithEvents CancelCartLookup As New SegmentedButtonItem With {.Text = "Cancel"}
+    Friend WithEvents RefreshCartLookup As New SegmentedButtonItem With {.Text = "Refresh"}
+    Friend WithEvents SeeInProgressButton As New SegmentedButtonItem
+    Friend WithEvents SeeBinBasedButton As New SegmentedButtonItem
+    Friend WithEvents SeeTagBasedButton As New SegmentedButtonItem
+    Friend WithEvents ContinueReplenishmentBtn As New SegmentedButtonItem With {.Text = "Continue"}
+    Friend WithEvents SaveBtn As New SegmentedButtonItem With {.Text = "Save"}
+    Friend WithEvents NextBtn As New SegmentedButtonItem With {.Text = "Next"}
+    Friend WithEvents LeaveReplenishmentInProgress As New SegmentedButtonItem With {.Text = "Leave In Progress"}
+    Friend WithEvents LeaveReplenishmentAsComplete As New SegmentedButtonItem With {.Text = "Leave As Complete"}
+    Friend WithEvents CancelLeaveReplenishment As New SegmentedButtonItem With {.Text = "Cancel"}
+    Friend WithEvents ContinueReplenishmentMenuBtn As New SegmentedButtonItem With {.Text = "Continue"}
+    Friend WithEvents ReturnToReplenishmentMenuBtn As New SegmentedButtonItem With {.Text = "Go Back"}
+    Friend WithEvents ContinueReplenishmentRetrieveMenuBtn As New SegmentedButtonItem With {.Text = "Continue"}
+    Friend WithEvents LeaveInProgressRetrieveMenuBtn As New SegmentedButtonItem With {.Text = "Leave In Progress"}
 
-    ''' <summary>
-    ''' SavePutAwayBtn and the two NoInventory items follow the same rule. A handler that names them
-    ''' in a Handles clause stays silent while the field is Nothing.
-    ''' </summary>
-    Friend WithEvents SavePutAwayBtn As SegmentedButtonItem
-    Friend WithEvents NoInventoryContinueBtn As SegmentedButtonItem
-    Friend WithEvents NoInventoryLeaveBtn As SegmentedButtonItem
+    Friend WithEvents SavePutAwayBtn As New SegmentedButtonItem With {.Text = "Save"}
+    Friend WithEvents NoInventoryContinueBtn As New SegmentedButtonItem With {.Text = "Continue"}
+    Friend WithEvents NoInventoryLeaveBtn As New SegmentedButtonItem With {.Text = "Leave In Progress"}
 
 #End Region
+
+    Private Sub frmReplenishmentsAdv_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        PreFormatWindow(Me, menTop)
+        FormatWindow(Me)
+        PanelPoint = New System.Drawing.Point(0, menTop.Height)
+
+        PartList = New List(Of PartListItem)
+        ProgressList = New List(Of ProgressListItem)
+        SelectedPartList = New List(Of String)
+        CartsScanned = New List(Of String)
+
+        Setting_IsGuided = (Settings("REPLENISHMENT_GUIDED").ToLower = "true")
+        ' RequiresCart, Prompt or NoPrompt (name or number); anything else leaves RequiresCart.
+        [Enum].TryParse(Settings("REPLENISHMENT_CART_MODE"), True, Setting_CartMode)
+
+        ' Each SegmentedButton of the designer gets its items, left to right or top to bottom.
+        cartYesNoBtn.Add(YesCartButton) : cartYesNoBtn.Add(NoCartButton)
+        cartCancelContinueBtn.Add(CancelCartButton) : cartCancelContinueBtn.Add(ContinueCartButton)
+        cartLookupCancelRefresh.Add(CancelCartLookup) : cartLookupCancelRefresh.Add(RefreshCartLookup)
+        pickSaveReplenishBtn.Add(NextBtn) : pickSaveReplenishBtn.Add(SaveBtn) : pickSaveReplenishBtn.Add(ContinueReplenishmentBtn)
+        putAwaySegmentedBtn.Add(SavePutAwayBtn)
+        replenishmentMenuBtn.Add(SeeInProgressButton) : replenishmentMenuBtn.Add(SeeBinBasedButton) : replenishmentMenuBtn.Add(SeeTagBasedButton)
+        doneMenu.Add(LeaveReplenishmentInProgress) : doneMenu.Add(LeaveReplenishmentAsComplete) : doneMenu.Add(CancelLeaveReplenishment)
+        continueMenu.Add(ContinueReplenishmentMenuBtn) : continueMenu.Add(ReturnToReplenishmentMenuBtn)
+        retrieveCompleteMenu.Add(ContinueReplenishmentRetrieveMenuBtn) : retrieveCompleteMenu.Add(LeaveInProgressRetrieveMenuBtn)
+        noInventoryFromMenu.Add(NoInventoryContinueBtn) : noInventoryFromMenu.Add(NoInventoryLeaveBtn)
+        For Each menu As SegmentedButton In New SegmentedButton() {replenishmentMenuBtn, doneMenu, continueMenu, retrieveCompleteMenu, noInventoryFromMenu}
+            menu.Orientation = SegmentedOrientation.Vertical
+        Next
+
+        ListReplenishments()
+    End Sub
 
 #End Region
 
