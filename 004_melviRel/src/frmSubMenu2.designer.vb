@@ -59,6 +59,7 @@ Partial Class frmSubMenu2
         Me.lb.Items.Add(Me.ListItem4)
         Me.lb.Items.Add(Me.ListItem5)
         Me.lb.Items.Add(Me.ListItem6)
+        Me.lb.Items.Add(Me.ListItem7)
         Me.lb.LineColor = System.Drawing.Color.White
         Me.lb.Location = New System.Drawing.Point(8, 6)
         Me.lb.SelectedIndex = -1

@@ -4,4 +4,14 @@
 Public Class warehouse
     Inherits WebService
 
+    ' --- Replenishments ---
+
+    ''' <summary>The common locations (carts), of one location when locationID is given.</summary>
+    <WebMethod()>
+    Public Function CommonWarehouseListByLocationID(ByVal locationID As String) As DataSet
+        Dim bins As List(Of DataRow) = Find("Bins", "bCommonLocation", True)
+        If Not String.IsNullOrEmpty(locationID) Then bins = bins.Where(Function(b) b("LocationID").ToString() = locationID).ToList()
+        Return DataSetOf(Reply("Bins", bins, "WarehouseLocationID", "WHName", "LocationID"))
+    End Function
+
 End Class
