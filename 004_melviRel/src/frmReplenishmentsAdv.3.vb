@@ -267,9 +267,9 @@ Partial Public Class frmReplenishmentsAdv
                                 TransferPartFrom(fromBinTextBox.Text, PartFromString, 1, Nothing, qty, Nothing)
                                 If Session.Parts(PartFromString.ToUpper).QTYPicked < Session.Parts(PartFromString.ToUpper).QTYNeeded AndAlso Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory.ContainsKey(PartFromString.ToUpper) AndAlso Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY > 0 Then
                                     qtyNeededLabel.Text = String.Format("QTY Needed: {0}", Session.Parts(PartFromString.ToUpper).QTYNeeded - Session.Parts(PartFromString.ToUpper).QTYPicked)
-                                    qtyInBinLabel1.Text = String.Format("QTY In Bin: {0}", Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY)
-                                    itemQTYFromTextBox.Text = ""
-                                    itemQTYFromTextBox.Focus()
+                                    qtyInBinLabel2.Text = String.Format("QTY In Bin: {0}", Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY)
+                                    assetFromTextBox.Text = ""
+                                    assetFromTextBox.Focus()
 
                                 Else
                                     DoGuided(Nothing)
@@ -277,8 +277,8 @@ Partial Public Class frmReplenishmentsAdv
 
                             Catch ex As Exception
                                 modCommonVariables.MsgBox(ex.Message)
-                                itemQTYFromTextBox.SelectAll()
-                                itemQTYFromTextBox.Focus()
+                                assetFromTextBox.SelectAll()
+                                assetFromTextBox.Focus()
                             End Try
 
                         ElseIf CartsScanned.Count = 1 Then
@@ -286,17 +286,17 @@ Partial Public Class frmReplenishmentsAdv
                                 TransferPartFrom(fromBinTextBox.Text, PartFromString, 1, Nothing, qty, CartsScanned(0))
                                 If Session.Parts(PartFromString.ToUpper).QTYPicked < Session.Parts(PartFromString.ToUpper).QTYNeeded AndAlso Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory.ContainsKey(PartFromString.ToUpper) AndAlso Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY > 0 Then
                                     qtyNeededLabel.Text = String.Format("QTY Needed: {0}", Session.Parts(PartFromString.ToUpper).QTYNeeded - Session.Parts(PartFromString.ToUpper).QTYPicked)
-                                    qtyInBinLabel1.Text = String.Format("QTY In Bin: {0}", Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY)
-                                    itemQTYFromTextBox.Text = ""
-                                    itemQTYFromTextBox.Focus()
+                                    qtyInBinLabel2.Text = String.Format("QTY In Bin: {0}", Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY)
+                                    assetFromTextBox.Text = ""
+                                    assetFromTextBox.Focus()
 
                                 Else
                                     DoGuided(Nothing)
                                 End If
                             Catch ex As Exception
                                 modCommonVariables.MsgBox(ex.Message)
-                                itemQTYFromTextBox.SelectAll()
-                                itemQTYFromTextBox.Focus()
+                                assetFromTextBox.SelectAll()
+                                assetFromTextBox.Focus()
                             End Try
 
                         Else
@@ -406,7 +406,7 @@ Partial Public Class frmReplenishmentsAdv
                                         TransferPartFrom(fromBinTextBox.Text, PartFromString, qty, lotInput, Nothing, cartScanned)
                                         If Session.Parts(PartFromString.ToUpper).QTYPicked < Session.Parts(PartFromString.ToUpper).QTYNeeded AndAlso Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory.ContainsKey(PartFromString.ToUpper) AndAlso Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY > 0 Then
                                             qtyNeededLabel.Text = String.Format("QTY Needed: {0}", Session.Parts(PartFromString.ToUpper).QTYNeeded - Session.Parts(PartFromString.ToUpper).QTYPicked)
-                                            qtyInBinLabel1.Text = String.Format("QTY In Bin: {0}", Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY)
+                                            qtyInBinLabel3.Text = String.Format("QTY In Bin: {0}", Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY)
                                             ' Both lot fields are cleared so the next lot can be
                                             ' scanned against the same part.
                                             lotNumberFromTextBox.Text = ""
@@ -417,8 +417,8 @@ Partial Public Class frmReplenishmentsAdv
                                         End If
                                     Catch ex As Exception
                                         modCommonVariables.MsgBox(ex.Message)
-                                        itemQTYFromTextBox.SelectAll()
-                                        itemQTYFromTextBox.Focus()
+                                        lotQTYFromTextBox.SelectAll()
+                                        lotQTYFromTextBox.Focus()
                                     End Try
                                 Else
                                     cartPlaceholderPanel.Controls.Clear()

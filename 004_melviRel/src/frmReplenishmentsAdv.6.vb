@@ -155,8 +155,8 @@ Partial Public Class frmReplenishmentsAdv
             dsReplenishment = WS.Replenishments.GetReplenishment(dtWarehouseTransferID)
             'Parse the ds into a useable Session object
             Dim s As ReplenishmentSession = ParseReplenishment(dsReplenishment)
-            ' The session is assigned before the guided or list step runs and before the panel
-            ' loads.
+            ' The session is assigned before the guided or list step runs; that step loads its
+            ' panel.
             Session = s
 
             If Setting_IsGuided Then
@@ -170,15 +170,6 @@ Partial Public Class frmReplenishmentsAdv
             Call ListReplenishments()
             Exit Sub
         End Try
-
-
-        If Setting_IsGuided Then
-            'Load the guided setup
-            LoadPanel(Panels.GuidedFromBin)
-        Else
-            'Pick from bin lists
-            LoadPanel(Panels.FromBinList)
-        End If
 
         SetDefaultCursor()
 

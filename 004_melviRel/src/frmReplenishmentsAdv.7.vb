@@ -395,6 +395,19 @@ Partial Public Class frmReplenishmentsAdv
 
     End Sub
 
+    Private Sub fromCartListTextBox_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fromCartListTextBox.KeyUp
+        ' A cart of the session opens its put-away; any other scan is refused.
+        If e.KeyCode = Keys.Enter Then
+            If Session.Carts.ContainsKey(fromCartListTextBox.Text.ToUpper) Then
+                DoGuidedPutAway(fromCartListTextBox.Text)
+            Else
+                PlayBadSound()
+                fromCartListTextBox.SelectAll()
+                fromCartListTextBox.Focus()
+            End If
+        End If
+    End Sub
+
     Private Sub DoGuidedPutAway(Optional ByVal FromCart As String = Nothing)
         ' Both branches below restore the default cursor after loading their panel.
         SetWaitCursor()

@@ -1,7 +1,8 @@
 ' Stand-in for the Replenishments web service (proxy: 004_melviRel/src/WELMETEC_Replenishments). How to add a web method: see support.vb.
 ' A bin of ReplenishmentNeeds holding less than MinQTY of its part needs MaxQTY less what it holds. A replenishment is
 ' a WarehouseTransfer with one line per part and destination bin. A pick takes stock out of its bin (onto the cart's
-' stock when a cart is named) and keeps it in WarehouseTransferPicked until a put-away places it in a line's bin.
+' stock when a cart is named) and keeps it in WarehouseTransferPicked until a put-away places it in a line's bin; what a
+' cart held stays listed with 0 once put away.
 <ServicePath("/WELMETEC_eTrack_ws/Replenishments.asmx")>
 <WebService(Namespace:="http://tempuri.org/WELMETEC_eTrack_ws/Replenishments")>
 Public Class Replenishments
@@ -66,7 +67,7 @@ Public Class Replenishments
     Public Function LeaveReplenishmentAsComplete(ByVal WarehouseTransferID As Integer) As Boolean
         Dim t As DataRow = FindOne("WarehouseTransfers", "WarehouseTransferID", WarehouseTransferID)
         If t Is Nothing Then Throw Refuse("No replenishment " & WarehouseTransferID & ".")
-        If Find("WarehouseTransferPicked", "WarehouseTransferID", WarehouseTransferID).Count > 0 Then Throw Refuse("Parts picked for this replenishment are not put away yet.")
+        If Find("WarehouseTransferPicked", "WarehouseTransferID", WarehouseTransferID).Sum(Function(k) CDec(k("QTY"))) > 0 Then Throw Refuse("Parts picked for this replenishment are not put away yet.")
         t("Complete") = True
         Return True
     End Function
@@ -128,7 +129,7 @@ Public Class Replenishments
             Dim take As Decimal = Math.Min(rest, CDec(k("QTY")))
             k("QTY") = CDec(k("QTY")) - take
             rest -= take
-            If CDec(k("QTY")) = 0 Then k.Delete()
+            If CDec(k("QTY")) = 0 AndAlso IsDBNull(k("CartID")) Then k.Delete()
         Next
         Data.Tables("WarehouseTransferPicked").AcceptChanges()
         line("QtyTransferredTo") = CDec(line("QtyTransferredTo")) + q
@@ -174,7 +175,7 @@ Public Class Replenishments
                 Next
             End If
             sources.RemoveAll(Function(s) targets.Contains(s(0)) OrElse FindOne("Bins", "WarehouseLocationID", s(0))("bCommonLocation").Equals(True))
-            If sources.Count = 0 AndAlso Find("WarehouseTransferPicked", "WarehouseTransferID", id, "PartID", p("PartID")).Count > 0 Then sources.Add({0, 0D, ""})
+            If sources.Count = 0 AndAlso Find("WarehouseTransferPicked", "WarehouseTransferID", id, "PartID", p("PartID")).Sum(Function(k) CDec(k("QTY"))) > 0 Then sources.Add({0, 0D, ""})
             For Each s As Object() In sources
                 Dim fromBin As DataRow = FindOne("Bins", "WarehouseLocationID", s(0))
                 t.Rows.Add(p("PartName"), toBin("WarehouseLocationID"), toBin("WHName"), Held(toBin("WarehouseLocationID"), p), s(0), If(fromBin Is Nothing, "", fromBin("WHName")), s(1),
@@ -198,7 +199,7 @@ Public Class Replenishments
     ''' <summary>The lots and serial numbers picked and not yet placed, each once with its quantity.</summary>
     Private Function AvailableOf(ByVal id As Integer) As DataTable
         Dim t As DataTable = NewTable("Available", "PartName", "Type", "Number", "QTY:d")
-        For Each g In Find("WarehouseTransferPicked", "WarehouseTransferID", id).GroupBy(Function(k) Tuple.Create(k("PartID"), k("LotID"), k("SerialNumber").ToString()))
+        For Each g In Find("WarehouseTransferPicked", "WarehouseTransferID", id).Where(Function(k) CDec(k("QTY")) > 0).GroupBy(Function(k) Tuple.Create(k("PartID"), k("LotID"), k("SerialNumber").ToString()))
             Dim p As DataRow = FindOne("Parts", "PartID", g.Key.Item1)
             If Not IsDBNull(g.Key.Item2) Then
                 t.Rows.Add(p("PartName"), "Lot", FindOne("Lots", "LotID", g.Key.Item2)("LotNumber"), g.Sum(Function(k) CDec(k("QTY"))))
