@@ -45,15 +45,11 @@ Partial Public Class frmReplenishmentsAdv
 
     'Keep track of which part you've selected and picked up too
     Private PartList As List(Of PartListItem)
-    ''' <summary>
-    ''' PartList and ProgressList are declared without New, so each is Nothing until assigned. Code
-    ''' that reads or adds to them first must create the list.
-    ''' </summary>
     Private ProgressList As List(Of ProgressListItem)
 
     ''' <summary>
-    ''' SelectedPartList is also Nothing until assigned. PartFromString starts as Nothing, not as an
-    ''' empty string, so comparisons against it must allow for Nothing.
+    ''' PartFromString starts as Nothing, not as an empty string, so comparisons against it must
+    ''' allow for Nothing.
     ''' </summary>
     Private SelectedPartList As List(Of String)
     Private PartFromString As String
@@ -144,8 +140,7 @@ Partial Public Class frmReplenishmentsAdv
     Private LastSetToWait As Boolean
 
     ''' <summary>
-    ''' CartsScanned is Nothing until assigned. Checking whether a cart was already scanned requires
-    ''' the list to exist first.
+    ''' The carts of this replenishment, upper-cased: scanned at the start or found on the session.
     ''' </summary>
     Private CartsScanned As List(Of String)
 
