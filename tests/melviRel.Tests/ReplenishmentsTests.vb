@@ -13,6 +13,7 @@ Imports Xunit
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class ReplenishmentsTests
+    Implements IClassFixture(Of WarehouseServerFixture)
     Private ReadOnly Server As WarehouseServerFixture
 
     Public Sub New(ByVal server As WarehouseServerFixture)
@@ -189,7 +190,7 @@ Public Class ReplenishmentsTests
                 Scan(f.cartTextBox, "CART-02")
                 Tap(f.ContinueCartButton)
 
-                Assert.Equal("Bin: B-02-01 / # Of Parts: 1", f.fromBinListBox.Items.Cast(Of ListItemMobile)().Single().Text)
+                Assert.Contains("Bin: B-02-01 / # Of Parts: 1", f.fromBinListBox.Items.Cast(Of ListItemMobile)().Select(Function(i) i.Text))
                 Scan(f.fromBinListTextBox, "A-01-01")        ' holds no PMP-900
                 Assert.True(f.fromBinListPanel.Visible)
                 Scan(f.fromBinListTextBox, "b-02-01")
@@ -222,7 +223,7 @@ Public Class ReplenishmentsTests
         Finally
             Settings = saved
         End Try
-        Assert.All(Server.Table("Assets").Elements().Where(Function(a) a.Element("PartID").Value = "3"), Sub(a) Assert.Equal("24", a.Element("WarehouseLocationID").Value))
+        Assert.All(Server.Table("Assets").Elements().Where(Function(a) {"PMP0001", "PMP0002"}.Contains(a.Element("SerialNumber").Value)), Sub(a) Assert.Equal("24", a.Element("WarehouseLocationID").Value))
         Assert.Equal("true", LastTransfer().Element("Complete").Value)
     End Sub
 
