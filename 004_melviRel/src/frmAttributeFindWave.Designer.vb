@@ -48,6 +48,7 @@ Partial Class frmAttributeFindWave
         Me.dgSearch_Waves.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer))
         Me.dgSearch_Waves.Location = New System.Drawing.Point(6, 69)
         Me.dgSearch_Waves.Name = "dgSearch_Waves"
+        Me.dgSearch_Waves.ReadOnly = True
         Me.dgSearch_Waves.Size = New System.Drawing.Size(224, 195)
         Me.dgSearch_Waves.TabIndex = 3
         '

@@ -55,6 +55,7 @@ Partial Class frmAttributeViewer
         Me.dgAttributes.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer))
         Me.dgAttributes.Location = New System.Drawing.Point(3, 75)
         Me.dgAttributes.Name = "dgAttributes"
+        Me.dgAttributes.ReadOnly = True
         Me.dgAttributes.Size = New System.Drawing.Size(228, 197)
         Me.dgAttributes.TabIndex = 3
         '

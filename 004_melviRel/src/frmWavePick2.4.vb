@@ -58,7 +58,7 @@ Partial Public Class frmWavePick2
     End Function
 #End Region
 
-    Private Sub frmWavePick2_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmWavePick2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Get form controls original text to restore later if neccessary
         OriginalText_lblSelectPickCart_TotesCountQuestion = lblSelectPickCart_TotesCountQuestion.Text
 

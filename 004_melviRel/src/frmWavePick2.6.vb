@@ -171,9 +171,9 @@ Partial Public Class frmWavePick2
     Public Function WavePickSave_Item(ByVal drTotal As DataRow) As WELMETEC_Support.WavePickSaveResult
         Dim saveResult As WELMETEC_Support.WavePickSaveResult = New melviRel.WELMETEC_Support.WavePickSaveResult
         Try
-            ' The entered count is sent here without the UoM factor. A non-numeric value throws
-            ' and becomes the result message.
-            Dim ItemPickingQty As Decimal = CDec(txtWavePick_Qty.Text)
+            ' The entered count times the UoM factor, as checked in WavePickSave. A non-numeric
+            ' value throws and becomes the result message.
+            Dim ItemPickingQty As Decimal = CDec(txtWavePick_Qty.Text) * CDec(cbWavePick_UoM.SelectedValue)
             Dim bPICK_ITEM_ACROSS_TOTES As Boolean = (Me.drTask_AcrossTotes_WavePickingSplitMethodID > 0)
             Dim rowTotal As New melviRel.WELMETEC_Support.WavePickRowTotal
             rowTotal.WarehouseLocationID = CInt(drTotal("WarehouseLocationID"))

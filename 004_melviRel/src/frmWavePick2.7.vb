@@ -111,7 +111,7 @@ Partial Public Class frmWavePick2
     End Sub
 
     Public Sub LoadBinButtons()
-
+        btnWavePickGuided_BinButtons_Choose.Visible = True
     End Sub
     ''' <summary>
     ''' The button loaders build on each other: the tote loader includes the part loader, which
@@ -214,6 +214,8 @@ Partial Public Class frmWavePick2
     End Sub
 
     Public Sub WavePickGuided_ClearCurrentExpectedValues()
+        ' Back to the first row of the pick list: a row chosen before may be past its end now.
+        WavePickGuided_ExpectedIndex = 0
         WavePickGuided_ExpectedBin = String.Empty
         WavePickGuided_ExpectedPartName = String.Empty
         WavePickGuided_ExpectedToteBinName = String.Empty

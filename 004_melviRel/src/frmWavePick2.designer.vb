@@ -178,6 +178,7 @@ Partial Class frmWavePick2
         Me.dgSelectWave_Waves.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer))
         Me.dgSelectWave_Waves.Location = New System.Drawing.Point(3, 38)
         Me.dgSelectWave_Waves.Name = "dgSelectWave_Waves"
+        Me.dgSelectWave_Waves.ReadOnly = True
         Me.dgSelectWave_Waves.Size = New System.Drawing.Size(222, 222)
         Me.dgSelectWave_Waves.TabIndex = 1
         '

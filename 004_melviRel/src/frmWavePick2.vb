@@ -136,6 +136,21 @@ Partial Public Class frmWavePick2 : Inherits System.Windows.Forms.Form : Impleme
     Friend WithEvents btnAttributeViewer_Find As System.Windows.Forms.Button
 #End Region
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        oSupport = WS.Support
+        oWarehouse = WS.Warehouse
+        oShipping = WS.Shipping
+        menTop = New TopMenu(New TopMenu.Buttons() {TopMenu.Buttons.Done})
+        SystemUtil.PreFormatWindow(Me, menTop)
+        ' Every panel is shown where the load panel sits, in its size.
+        PanelPoint = pnlLoadWave.Location
+        PanelSize = pnlLoadWave.Size
+        LabelDefaultFont = lblWavePickGuided_Instruction1.Font
+        LabelBoldFont = New Font(LabelDefaultFont, FontStyle.Bold)
+    End Sub
+
     Public oSupport As WELMETEC_Support.support
     Public oWarehouse As WELMETEC_Warehouse.warehouse
     Public oShipping As WELMETEC_Shipping.shipping

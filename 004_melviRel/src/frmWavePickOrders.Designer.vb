@@ -109,6 +109,7 @@ Partial Class frmWavePickOrders
         Me.dgSalesDetail.Name = "dgSalesDetail"
         Me.dgSalesDetail.Size = New System.Drawing.Size(240, 113)
         Me.dgSalesDetail.TabIndex = 2
+        Me.dgSalesDetail.ReadOnly = True
         Me.dgSalesDetail.TableStyles.Add(Me.DataGridTableStyle1)
         '
         'DataGridTableStyle1

@@ -41,6 +41,7 @@ Partial Class frmWavePickProducts
         Me.dgPickList.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer))
         Me.dgPickList.Location = New System.Drawing.Point(0, 1)
         Me.dgPickList.Name = "dgPickList"
+        Me.dgPickList.ReadOnly = True
         Me.dgPickList.Size = New System.Drawing.Size(239, 176)
         Me.dgPickList.TabIndex = 11
         '

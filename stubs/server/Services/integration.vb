@@ -77,4 +77,94 @@ Public Class integration
         Data.Tables("OrderLines").Rows.Add(NextID("OrderLines", "DocumentDetailID"), doc("DocumentID"), p("PartID"), CDec(QTY), 0D)
         Return ""
     End Function
+
+    ' --- Wave Pick ---
+    ''' <summary>The bin types stock is picked from. The ID goes as text: the program selects its own row by the text
+    ''' "-1", which Mono's list controls match only against a text column.</summary>
+    <WebMethod()>
+    Public Function GetAvailibleBinTypes() As DataSet
+        Return DataSetOf(Waves.Rows("Table", "BinTypeID,BinTypeName", Find("BinTypes", "Pickable", True).Select(Function(t) New Object() {CStr(t("BinTypeID")), t("BinTypeName")})))
+    End Function
+
+    ''' <summary>The wave pick list of orders for a pick bin: per order line, what to take from which bin (never the pick
+    ''' bin itself), sorted by bin and part or by the column asked.</summary>
+    Private Shared Function NeededProducts(ByVal pickBin As String, ByVal orders As IEnumerable(Of DataRow), ByVal sort As String, ByVal binTypeID As String) As DataSet
+        Dim pb As DataRow = Waves.Bin(pickBin)
+        If pb Is Nothing Then Throw Refuse(String.Format("Bin {0} does not exist.", pickBin))
+        Dim rows = Allocate(orders, "", 0, binTypeID).Where(Function(p) p.Src.Bin IsNot pb).GroupBy(Function(p) Tuple.Create(p.Src.Bin, p.Line)).
+            Select(Function(g) New Object() {g.Key.Item1("WHName"), g.Key.Item2("DocumentDetailID"), g.First().Order("DocNumber"), g.First().Src.Part("PartName"), g.First().Src.Part("Description"),
+                                             g.Sum(Function(p) p.Qty), g.First().Src.Part("IsSerialized"), g.First().Src.Part("IsLot"), g.First().Src.Part("UPC"), Nothing, Nothing})
+        Dim t As DataTable = Waves.Rows("Table", "Bin,DocumentDetailID:int,DocNumber,PartName,PartDescription,QTYRequired:decimal,RequiresSerialNumber:bool,RequiresLot:bool,Custom2,Custom3,Custom4", rows)
+        Try
+            t.DefaultView.Sort = If(String.IsNullOrEmpty(sort), "Bin, PartName", sort)
+        Catch ex As Exception
+            Throw Refuse("Cannot sort by " & sort & ".")
+        End Try
+        Return DataSetOf(t.DefaultView.ToTable("Table"))
+    End Function
+
+    Private Shared Function OrdersNamed(ByVal docNumbers As String()) As List(Of DataRow)
+        Return If(docNumbers, New String() {}).Select(Function(d) FindOne("Orders", "DocNumber", d)).Where(Function(o) o IsNot Nothing).ToList()
+    End Function
+
+    Private Shared Function OrdersOfTask(ByVal taskGUID As String) As List(Of DataRow)
+        Dim g As Guid
+        If Not Guid.TryParse(taskGUID, g) OrElse Wave(g) Is Nothing Then Throw Refuse("No wave " & taskGUID & ".")
+        Return Find("Orders", "TaskGUID", g)
+    End Function
+
+    <WebMethod()>
+    Public Function GetNeededWavePickProducts2(ByVal sPickBinWHName As String, ByVal sDocNumbers As String(), ByVal sBinTypeIDFilter As String, ByVal bSeparateOrdersForTotes As Boolean) As DataSet
+        Return NeededProducts(sPickBinWHName, OrdersNamed(sDocNumbers), Nothing, sBinTypeIDFilter)
+    End Function
+
+    <WebMethod()>
+    Public Function GetNeededWavePickProductsSort2(ByVal sPickBinWHName As String, ByVal sDocNumbers As String(), ByVal sSort As String, ByVal sBinTypeIDFilter As String, ByVal bSeparateOrdersForTotes As Boolean) As DataSet
+        Return NeededProducts(sPickBinWHName, OrdersNamed(sDocNumbers), sSort, sBinTypeIDFilter)
+    End Function
+
+    <WebMethod()>
+    Public Function GetNeededWavePickFromTask(ByVal sPickBinWHName As String, ByVal TaskGUID As String, ByVal sBinTypeIDFilter As String, ByVal bSeparateOrdersForTotes As Boolean) As DataSet
+        Return NeededProducts(sPickBinWHName, OrdersOfTask(TaskGUID), Nothing, sBinTypeIDFilter)
+    End Function
+
+    <WebMethod()>
+    Public Function GetNeededWavePickFromTaskSort(ByVal sPickBinWHName As String, ByVal TaskGUID As String, ByVal sSort As String, ByVal sBinTypeIDFilter As String, ByVal bSeparateOrdersForTotes As Boolean) As DataSet
+        Return NeededProducts(sPickBinWHName, OrdersOfTask(TaskGUID), sSort, sBinTypeIDFilter)
+    End Function
+
+    Private Shared Function SetPickBin(ByVal pickBin As String, ByVal orders As IEnumerable(Of DataRow)) As Boolean
+        If Waves.Bin(pickBin) Is Nothing Then Return False
+        For Each l As DataRow In orders.SelectMany(Function(o) Find("OrderLines", "DocumentID", o("DocumentID")))
+            l("PickBin") = pickBin
+        Next
+        Return True
+    End Function
+
+    <WebMethod()>
+    Public Function SetDetailLinePickBin(ByVal sPickBinWHName As String, ByVal sDocNumbers As String()) As Boolean
+        Return SetPickBin(sPickBinWHName, OrdersNamed(sDocNumbers))
+    End Function
+
+    <WebMethod()>
+    Public Function SetDetailLinePickBinByTask(ByVal sPickBinWHName As String, ByVal TaskGUID As String) As Boolean
+        Return SetPickBin(sPickBinWHName, OrdersOfTask(TaskGUID))
+    End Function
+
+    ''' <summary>Counts an amount as moved to the wave pick bin for an order line; empty when done, else why not.</summary>
+    <WebMethod()>
+    Public Function IncrementDetailLineWavePickedQty(ByVal iDetailLineID As Integer, ByVal dAddQty As Double) As String
+        Dim l As DataRow = FindOne("OrderLines", "DocumentDetailID", iDetailLineID)
+        If l Is Nothing Then Return "No order line " & iDetailLineID & "."
+        If dAddQty <= 0 OrElse CDec(dAddQty) > Open(l) Then Return String.Format("Only {0} left to pick on line {1}.", Open(l), iDetailLineID)
+        l("QTYWavePicked") = Num(l("QTYWavePicked")) + CDec(dAddQty)
+        Return ""
+    End Function
+
+    ''' <summary>Moves everything in a bin to another bin; empty when done, else why not.</summary>
+    <WebMethod()>
+    Public Function ItemMassBinMove(ByVal sBinNameSource As String, ByVal sBinNameDestination As String) As String
+        Return MassMove(sBinNameSource, sBinNameDestination, -1)
+    End Function
+
 End Class

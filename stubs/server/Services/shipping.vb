@@ -535,6 +535,23 @@ Public Class shipping
         o(what & "By") = username
         o(what & "On") = Now
     End Sub
+    ' --- Wave Pick ---
+    ''' <summary>The open order a process bin is reserved for, or empty.</summary>
+    <WebMethod()>
+    Public Function ValidateOrderBin(ByVal BinName As String) As String
+        Dim o As DataRow = Find("Orders", "ReservedBin", BinName).FirstOrDefault(Function(x) OpenLines(x).Count > 0)
+        Return If(o Is Nothing, "", CStr(o("DocNumber")))
+    End Function
+
+    <WebMethod()>
+    Public Function ReserveBinToOrder(ByVal DocNumber As String, ByVal BinName As String) As String
+        Dim o As DataRow = FindOne("Orders", "DocNumber", DocNumber)
+        If o Is Nothing Then Throw Refuse(String.Format("Order {0} not found.", DocNumber))
+        If Waves.Bin(BinName) Is Nothing Then Throw Refuse(String.Format("Bin {0} does not exist.", BinName))
+        o("ReservedBin") = BinName
+        Return ""
+    End Function
+
 End Class
 
 ''' <summary>Who verified and who delivered an order (GetDocumentIndicatorInfo).</summary>

@@ -338,6 +338,441 @@ Public Class support
         a("WarehouseLocationID") = DBNull.Value
         Return True
     End Function
+
+    ' --- Wave Pick ---
+    ''' <summary>The user of a call that names none: the program puts the active user into its User-Agent.</summary>
+    Private Function CallUser() As String
+        Dim m = Text.RegularExpressions.Regex.Match(If(Context.Request.UserAgent, ""), "username=([^;)]*)")
+        Return If(m.Success, m.Groups(1).Value, "")
+    End Function
+
+    Private Shared Function Result(ByVal message As String, ByVal isError As Boolean, ByVal ParamArray tables() As DataTable) As DataResult
+        Return New DataResult With {.message = message, .bIsError = isError, .ds = DataSetOf(tables)}
+    End Function
+
+    Private Shared Function SplitID(ByVal w As DataRow, ByVal column As String) As Integer
+        Return If(IsDBNull(w(column)), -1, CInt(w(column)))
+    End Function
+
+    Private Shared Function AtLocationCount(ByVal w As DataRow, ByVal locationID As Integer) As Integer
+        If locationID <= 0 Then Return OpenOrders(w).Count
+        Return Allocate(OpenOrders(w), "", locationID).Select(Function(p) p.Order).Distinct().Count()
+    End Function
+
+    ''' <summary>The waves the caller started and did not finish (table WaveCurrent), with the zones and the pick cart.</summary>
+    Private Function Current(ByVal guid As Guid?, ByVal locationID As Integer) As DataResult
+        Dim rows As New List(Of Object())
+        For Each c As DataRow In Find("WaveCurrent", "UserName", CallUser())
+            Dim w As DataRow = Wave(CType(c("TaskGUID"), Guid))
+            If w Is Nothing OrElse Done(w) OrElse (guid.HasValue AndAlso Not guid.Value.Equals(c("TaskGUID"))) Then Continue For
+            If locationID > 0 AndAlso AtLocationCount(w, locationID) = 0 Then Continue For
+            Dim cart As DataRow = FindOne("Bins", "WarehouseLocationID", c("PickCart_WarehouseLocationID"))
+            rows.Add({w("GUID"), w("TaskName"), OpenOrders(w).Count, AtLocationCount(w, locationID), c("BinZoneIDs"), c("PickCart_WarehouseLocationID"), If(cart Is Nothing, Nothing, cart("WHName"))})
+        Next
+        Return Result(Nothing, False, Waves.Rows("Table", "GUID:guid,TaskName,UnfinishedOrderCount:int,UnfinishedOrderCountAtLocation:int,BinZoneIDs,PickCart_WarehouseLocationID:int,PickCart_WHName", rows))
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_Current() As DataResult
+        Return Current(Nothing, 0)
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_CurrentAtLocation(ByVal LocationID As Integer) As DataResult
+        Return Current(Nothing, LocationID)
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_Current3(ByVal TaskGUID As Guid) As DataResult
+        Return Current(TaskGUID, 0)
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_CurrentAtLocation3(ByVal LocationID As Integer, ByVal TaskGUID As Guid) As DataResult
+        Return Current(TaskGUID, LocationID)
+    End Function
+
+    ''' <summary>A wave by its name; a name that is no wave is refused.</summary>
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function WavePick_GetByName(ByVal WavePickName As String) As DataResult
+        Dim w As DataRow = FindOne("Tasks", "TaskName", If(WavePickName, "").Trim(), "TaskType", "Wave Pick")
+        If w Is Nothing Then Return Result(String.Format("Wave ""{0}"" not found.", WavePickName), True)
+        Return Result(Nothing, False, Reply("Table", {w}, "GUID", "TaskName", "AcrossUsers_WavePickingSplitMethodID", "AcrossUsers_WavePickingSplitMethodName", "AcrossTotes_WavePickingSplitMethodID"))
+    End Function
+
+    Private Function OpenWaves(ByVal locationID As Integer) As DataSet
+        Dim rows = Find("Tasks", "TaskType", "Wave Pick").Where(Function(w) Not Done(w) AndAlso AtLocationCount(w, locationID) > 0).OrderBy(Function(w) CDate(w("CreatedDate")))
+        Return DataSetOf(Waves.Rows("Table", "TaskName,UnfinishedOrderCount:int,UnfinishedOrderCountAtLocation:int", rows.Select(Function(w) New Object() {w("TaskName"), OpenOrders(w).Count, AtLocationCount(w, locationID)})))
+    End Function
+
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function WavePick_FindWaves() As DataSet
+        Return OpenWaves(0)
+    End Function
+
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function WavePick_FindWavesAtLocation(ByVal LocationID As Integer) As DataSet
+        Return OpenWaves(LocationID)
+    End Function
+
+    Private Function CompletedWaves(ByVal locationID As Integer) As DataSet
+        Dim rows = Find("Tasks", "TaskType", "Wave Pick", "Status", "Completed").Where(Function(w) locationID <= 0 OrElse w("LocationID").Equals(locationID)).OrderByDescending(Function(w) CDate(w("CompletedDate")))
+        Return DataSetOf(Waves.Rows("Table", "WaveNumber,OrderCount:int,WaveCompletedDate:date", rows.Select(Function(w) New Object() {w("TaskName"), Find("Orders", "TaskGUID", w("GUID")).Count, w("CompletedDate")})))
+    End Function
+
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function WavePick_FindCompletedWaves() As DataSet
+        Return CompletedWaves(0)
+    End Function
+
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function WavePick_FindCompletedWavesAtLocation(ByVal LocationID As Integer) As DataSet
+        Return CompletedWaves(LocationID)
+    End Function
+
+    Private Function AllWaves(ByVal locationID As Integer) As DataSet
+        Dim rows = Find("Tasks", "TaskType", "Wave Pick").Where(Function(w) locationID <= 0 OrElse w("LocationID").Equals(locationID))
+        Return DataSetOf(Reply("Table", rows, "TaskName", "ModifiedDate", "CreatedDate"))
+    End Function
+
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function WavePick_FindAll() As DataSet
+        Return AllWaves(0)
+    End Function
+
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function WavePick_FindAllAtLocation(ByVal LocationID As Integer) As DataSet
+        Return AllWaves(LocationID)
+    End Function
+
+    ''' <summary>Zones the other pickers of the wave have taken (their WaveCurrent rows).</summary>
+    Private Function TakenZones(ByVal guid As Guid) As List(Of Integer)
+        Return Find("WaveCurrent", "TaskGUID", guid).Where(Function(c) Not String.Equals(CStr(c("UserName")), CallUser(), StringComparison.OrdinalIgnoreCase)).
+            SelectMany(Function(c) Convert.ToString(c("BinZoneIDs")).Split(","c)).Where(Function(z) z.Trim() <> "").Select(Function(z) CInt(z)).ToList()
+    End Function
+
+    ''' <summary>The zones whose bins hold stock for the wave's open lines and that no other picker has taken.</summary>
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function WavePick_FindAvailableZones(ByVal TaskGUID As Guid) As DataSet
+        Dim w As DataRow = Wave(TaskGUID)
+        If w Is Nothing Then Throw Refuse("Wave not found.")
+        Dim taken As List(Of Integer) = TakenZones(TaskGUID)
+        Dim ids = OpenOrders(w).SelectMany(Function(o) OpenLines(o)).Select(Function(l) CInt(l("PartID"))).Distinct().SelectMany(Function(p) SourcesOf(p, New List(Of Integer), 0, Nothing)).
+            Where(Function(s) Not IsDBNull(s.Bin("BinZoneID"))).Select(Function(s) CInt(s.Bin("BinZoneID"))).Distinct().Where(Function(z) Not taken.Contains(z)).OrderBy(Function(z) z)
+        Return DataSetOf(Reply("Table", ids.Select(Function(z) FindOne("BinZones", "BinZoneID", z)), "BinZoneID", "Name"))
+    End Function
+
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function WavePick_CheckZones(ByVal TaskGUID As Guid, ByVal BinZoneIDs As String) As DataSet
+        Dim taken As List(Of Integer) = TakenZones(TaskGUID)
+        Dim ids = If(BinZoneIDs, "").Split(","c).Where(Function(z) z.Trim() <> "").Select(Function(z) CInt(z)).Where(Function(z) taken.Contains(z))
+        Return DataSetOf(Reply("Table", ids.Select(Function(z) FindOne("BinZones", "BinZoneID", z)), "BinZoneID", "Name"))
+    End Function
+
+    Private Function BinsOfType(ByVal type As String, ByVal locationID As Integer) As IEnumerable(Of DataRow)
+        Return Find("Bins").Where(Function(b) IsType(b, type) AndAlso (locationID <= 0 OrElse b("LocationID").Equals(locationID)))
+    End Function
+
+    ''' <summary>Pick carts that no other picker has on a wave.</summary>
+    Private Function Carts(ByVal locationID As Integer) As DataResult
+        Dim inUse = Find("WaveCurrent").Where(Function(c) Not String.Equals(CStr(c("UserName")), CallUser(), StringComparison.OrdinalIgnoreCase)).Select(Function(c) c("PickCart_WarehouseLocationID")).ToList()
+        Return Result(Nothing, False, Reply("Table", BinsOfType("Pick Cart", locationID).Where(Function(b) Not inUse.Contains(b("WarehouseLocationID"))), "WarehouseLocationID", "WHName"))
+    End Function
+
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function WavePick_Carts() As DataResult
+        Return Carts(0)
+    End Function
+
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function WavePick_Carts2(ByVal LocationID As Integer) As DataResult
+        Return Carts(LocationID)
+    End Function
+
+    ''' <summary>Totes on no pick cart.</summary>
+    Private Function FreeTotes(ByVal locationID As Integer) As DataResult
+        Return Result(Nothing, False, Reply("Table", BinsOfType("Tote", locationID).Where(Function(b) FindOne("CartTotes", "Tote_WarehouseLocationID", b("WarehouseLocationID")) Is Nothing), "WarehouseLocationID", "WHName"))
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_Totes() As DataResult
+        Return FreeTotes(0)
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_Totes2(ByVal LocationID As Integer) As DataResult
+        Return FreeTotes(LocationID)
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_TotesCount(ByVal PickCartWarehouseLocationID As Integer) As Integer
+        Return Find("CartTotes", "PickCart_WarehouseLocationID", PickCartWarehouseLocationID).Count
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_PickCartClearTotes(ByVal PickCartWarehouseLocationID As Integer) As DataResult
+        For Each t As DataRow In Find("CartTotes", "PickCart_WarehouseLocationID", PickCartWarehouseLocationID)
+            Data.Tables("CartTotes").Rows.Remove(t)
+        Next
+        Return Result(Nothing, False)
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_PickCartAddTote(ByVal PickCart_WarehouseLocationID As Integer, ByVal Tote_WarehouseLocationID As Integer) As DataResult
+        Dim tote As DataRow = FindOne("Bins", "WarehouseLocationID", Tote_WarehouseLocationID)
+        If tote Is Nothing OrElse Not IsType(tote, "Tote") Then Return Result("That bin is not a tote.", True)
+        If FindOne("CartTotes", "Tote_WarehouseLocationID", Tote_WarehouseLocationID) IsNot Nothing Then Return Result(String.Format("Tote {0} is already on a pick cart.", tote("WHName")), True)
+        Data.Tables("CartTotes").Rows.Add(PickCart_WarehouseLocationID, Tote_WarehouseLocationID)
+        Return Result(Nothing, False)
+    End Function
+
+    ''' <summary>What the caller picks of the wave: the open orders (across totes: those with a tote on the cart, each
+    ''' open order without one getting a free tote of the cart) served from the stock in the zones and at the location.</summary>
+    Private Function PicksOf(ByVal w As DataRow, ByVal zones As String, ByVal cart As Integer, ByVal locationID As Integer, ByRef message As String, ByRef isError As Boolean) As List(Of Pick)
+        Dim orders As List(Of DataRow) = OpenOrders(w)
+        If orders.Count = 0 Then
+            message = String.Format("No orders left to pick in wave {0}.", w("TaskName"))
+            Return New List(Of Pick)
+        End If
+        If SplitID(w, "AcrossTotes_WavePickingSplitMethodID") > 0 Then
+            Dim onCart As List(Of String) = Find("CartTotes", "PickCart_WarehouseLocationID", cart).Select(Function(t) CStr(FindOne("Bins", "WarehouseLocationID", t("Tote_WarehouseLocationID"))("WHName"))).ToList()
+            Dim busy = Function(t As String) Find("Orders", "ToteBinName", t).Any(Function(o) OpenLines(o).Count > 0)
+            For Each o As DataRow In orders.Where(Function(x) Not onCart.Contains(Convert.ToString(x("ToteBinName")))).ToList()
+                Dim free As String = onCart.FirstOrDefault(Function(t) Not busy(t))
+                If free IsNot Nothing Then o("ToteBinName") = free
+            Next
+            orders = orders.Where(Function(o) onCart.Contains(Convert.ToString(o("ToteBinName")))).ToList()
+            If orders.Count = 0 Then
+                message = String.Format("No free totes on this pick cart for wave {0}. Please add totes.", w("TaskName"))
+                isError = True
+                Return New List(Of Pick)
+            End If
+        End If
+        Dim picks As List(Of Pick) = Allocate(orders, zones, locationID)
+        If picks.Count = 0 Then message = String.Format("No inventory left to pick{0} for wave {1}.", If(String.IsNullOrEmpty(zones), "", " in your zones"), w("TaskName"))
+        Return picks
+    End Function
+
+    ''' <summary>The pick list of a wave for the caller: table 0 one row per stock (and tote) with what to pick there,
+    ''' table 1 the order lines behind each, table 2 (unless excluded) what has been picked. Saving records the caller's
+    ''' zones and pick cart as the wave's current pick.</summary>
+    Private Function Retrieve(ByVal guid As Guid, ByVal zones As String, ByVal cart As Integer, ByVal locationID As Integer, ByVal save As Boolean, ByVal withPicked As Boolean) As DataResult
+        Dim w As DataRow = Wave(guid)
+        If w Is Nothing Then Return Result("Wave not found.", True)
+        If save Then
+            Dim c As DataRow = FindOne("WaveCurrent", "TaskGUID", guid, "UserName", CallUser())
+            If c Is Nothing Then c = Data.Tables("WaveCurrent").Rows.Add(guid, CallUser())
+            c("BinZoneIDs") = If(CObj(zones), DBNull.Value)
+            c("PickCart_WarehouseLocationID") = cart
+            If Not Done(w) Then w("Status") = "In Progress"
+            w("ModifiedDate") = Now
+        End If
+        Dim message As String = Nothing, isError As Boolean
+        Dim picks As List(Of Pick) = PicksOf(w, zones, cart, locationID, message, isError)
+        Dim byTote As Boolean = SplitID(w, "AcrossTotes_WavePickingSplitMethodID") > 0
+        Dim totals = picks.GroupBy(Function(p) Tuple.Create(p.Src, If(byTote, p.Tote, ""))).
+            OrderBy(Function(g) CStr(g.Key.Item1.Bin("WHName"))).ThenBy(Function(g) CStr(g.Key.Item1.Part("PartName"))).
+            Select(Function(g) New Object() {g.Key.Item1.Bin("WHName"), g.Key.Item1.Bin("WarehouseLocationID"), g.Key.Item1.Part("PartID"), g.Key.Item1.Part("PartName"),
+                                             g.Key.Item1.Part("Description"), g.Sum(Function(p) p.Qty), g.Key.Item1.Available, g.Key.Item1.Part("IsSerialized"), g.Key.Item1.Part("IsLot"),
+                                             g.Key.Item1.Part("UPC"), Nothing, Nothing, If(g.Key.Item1.Lot Is Nothing, Nothing, g.Key.Item1.Lot("LotNumber")), g.Key.Item2})
+        Dim details = picks.GroupBy(Function(p) Tuple.Create(p.Src.Bin, p.Line, If(byTote, p.Tote, ""))).
+            Select(Function(g) New Object() {g.Key.Item1("WarehouseLocationID"), g.Key.Item2("PartID"), g.Key.Item3, g.Key.Item1("WHName"),
+                                             g.Sum(Function(p) p.Qty), g.Key.Item2("DocumentID"), g.Key.Item2("DocumentDetailID")})
+        Dim tables As New List(Of DataTable) From {
+            Waves.Rows("Table", "Bin,WarehouseLocationID:int,PartID:int,PartName,PartDescription,QTYRequired:decimal,QTYAvailable:decimal,RequiresSerialNumber:bool,RequiresLot:bool,Custom2,Custom3,Custom4,LotNumber,ToteBinName", totals),
+            Waves.Rows("Table1", "WarehouseLocationID:int,PartID:int,ToteBinName,Bin,QTYRequired:decimal,DocumentID:int,DocumentDetailID:int", details)}
+        If withPicked Then
+            Dim picked = Find("Orders", "TaskGUID", guid).SelectMany(Function(o) Find("OrderLines", "DocumentID", o("DocumentID")).SelectMany(Function(l) Find("OrderPicks", "DocumentDetailID", l("DocumentDetailID")).
+                Select(Function(pl) New Object() {o("DocNumber"), FindOne("Parts", "PartID", pl("PartID"))("PartName"), pl("QTY"),
+                                                  If(IsDBNull(pl("LotID")), Nothing, FindOne("Lots", "LotID", pl("LotID"))("LotNumber")), pl("SerialNumber"),
+                                                  If(IsDBNull(pl("AtWarehouseLocationID")), Nothing, FindOne("Bins", "WarehouseLocationID", pl("AtWarehouseLocationID"))("WHName")),
+                                                  pl("ToteBinName"), "Table2|DocNumber:Order:50,PartName:Part:60,QTY:Qty:30,LotNumber:Lot:45,SerialNumber:SN:50,Bin:Bin:50,ToteBinName:Tote:50"})))
+            tables.Add(Waves.Rows("Table2", "DocNumber,PartName,QTY:decimal,LotNumber,SerialNumber,Bin,ToteBinName,GridFormat", picked))
+        End If
+        Return Result(message, isError, tables.ToArray())
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_Retrieve(ByVal TaskGUID As Guid, ByVal BinZoneIDs As String, ByVal PickCartWarehouseLocationID As Integer, ByVal bReloadCurrent As Boolean, ByVal bSaveWavePickCurrent As Boolean) As DataResult
+        Return Retrieve(TaskGUID, BinZoneIDs, PickCartWarehouseLocationID, 0, bSaveWavePickCurrent, True)
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_Retrieve_AtLocation(ByVal TaskGUID As Guid, ByVal BinZoneIDs As String, ByVal PickCartWarehouseLocationID As Integer, ByVal bReloadCurrent As Boolean, ByVal LocationID As Integer, ByVal bSaveWavePickCurrent As Boolean) As DataResult
+        Return Retrieve(TaskGUID, BinZoneIDs, PickCartWarehouseLocationID, LocationID, bSaveWavePickCurrent, True)
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_Retrieve_ExcludeTable2(ByVal TaskGUID As Guid, ByVal BinZoneIDs As String, ByVal PickCartWarehouseLocationID As Integer, ByVal bReloadCurrent As Boolean, ByVal bSaveWavePickCurrent As Boolean) As DataResult
+        Return Retrieve(TaskGUID, BinZoneIDs, PickCartWarehouseLocationID, 0, bSaveWavePickCurrent, False)
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_Retrieve_AtLocation_ExcludeTable2(ByVal TaskGUID As Guid, ByVal BinZoneIDs As String, ByVal PickCartWarehouseLocationID As Integer, ByVal bReloadCurrent As Boolean, ByVal LocationID As Integer, ByVal bSaveWavePickCurrent As Boolean) As DataResult
+        Return Retrieve(TaskGUID, BinZoneIDs, PickCartWarehouseLocationID, LocationID, bSaveWavePickCurrent, False)
+    End Function
+
+    ''' <summary>The picks of one row of the pick list (bin, part, and tote when picking across totes).</summary>
+    Private Function RowPicks(ByVal rowTotal As WavePickRowTotal, ByVal bUsingTotes As Boolean, ByVal input As WavePickRetrieveInput) As List(Of Pick)
+        Dim w As DataRow = Wave(input.TaskGUID)
+        If w Is Nothing Then Throw Refuse("Wave not found.")
+        Return PicksOf(w, input.BinZoneIds, input.PickCartWarehouseLocationID, input.LocationID, Nothing, False).
+            Where(Function(p) p.Src.Bin("WarehouseLocationID").Equals(rowTotal.WarehouseLocationID) AndAlso p.Line("PartID").Equals(rowTotal.PartID) AndAlso
+                      (Not bUsingTotes OrElse p.Tote = rowTotal.ToteBinName)).ToList()
+    End Function
+
+    Private Function SaveResult(ByVal r As ItemLotPickResult, ByVal input As WavePickRetrieveInput) As WavePickSaveResult
+        Return New WavePickSaveResult With {.pickResult = r, .retrieveWaveDataResult = Retrieve(input.TaskGUID, input.BinZoneIds, input.PickCartWarehouseLocationID, input.LocationID, input.bSaveWavePickCurrent, False)}
+    End Function
+
+    ''' <summary>Picks an amount of a part from a bin onto the wave's order lines in turn; more than the row asks is refused.</summary>
+    <WebMethod()>
+    Public Function WavePick_SaveItems(ByVal rowTotal As WavePickRowTotal, ByVal bUsingTotes As Boolean, ByVal totalQtyPicking As Decimal, ByVal bRequireLocationID As Boolean, ByVal LocationID As Integer, ByVal UserName As String, ByVal PickCartWarehouseLocationID As Integer, ByVal retrieveInput As WavePickRetrieveInput) As WavePickSaveResult
+        Dim picks As List(Of Pick) = RowPicks(rowTotal, bUsingTotes, retrieveInput).Where(Function(p) Not bRequireLocationID OrElse p.Src.Bin("LocationID").Equals(LocationID)).ToList()
+        Dim need As Decimal = picks.Sum(Function(p) p.Qty)
+        Dim r As New ItemLotPickResult
+        If totalQtyPicking <= 0 OrElse totalQtyPicking > need Then
+            r.Message = String.Format("Only {0} to pick of this part in this bin.", need)
+        Else
+            Dim left As Decimal = totalQtyPicking
+            For Each p As Pick In picks
+                Dim q As Decimal = Math.Min(left, p.Qty)
+                If q > 0 Then Take(p, q, Nothing, UserName, PickCartWarehouseLocationID, If(bUsingTotes, p.Tote, Nothing))
+                left -= q
+            Next
+            r.QTYPicked = totalQtyPicking
+        End If
+        Return SaveResult(r, retrieveInput)
+    End Function
+
+    ''' <summary>Picks one asset by its serial number; it must be of the row's part and in the row's bin.</summary>
+    <WebMethod()>
+    Public Function WavePick_SaveAsset(ByVal rowTotal As WavePickRowTotal, ByVal bUsingTotes As Boolean, ByVal SerialNumber As String, ByVal UserName As String, ByVal PickCartWarehouseLocationID As Integer, ByVal retrieveInput As WavePickRetrieveInput) As WavePickSaveResult
+        Dim a As DataRow = FindOne("Assets", "SerialNumber", If(SerialNumber, "").Trim())
+        Dim picks As List(Of Pick) = RowPicks(rowTotal, bUsingTotes, retrieveInput)
+        Dim r As New ItemLotPickResult
+        If a Is Nothing Then
+            r.Message = String.Format("Serial number {0} not found", SerialNumber)
+        ElseIf Not a("PartID").Equals(rowTotal.PartID) OrElse Not a("WarehouseLocationID").Equals(rowTotal.WarehouseLocationID) Then
+            r.Message = String.Format("Serial number {0} is not this part in this bin", SerialNumber)
+        ElseIf picks.Count = 0 Then
+            r.Message = "Nothing left to pick of this part in this bin"
+        Else
+            Take(picks(0), 1, a, UserName, PickCartWarehouseLocationID, If(bUsingTotes, picks(0).Tote, Nothing))
+            r.QTYPicked = 1
+        End If
+        Return SaveResult(r, retrieveInput)
+    End Function
+
+    ''' <summary>Puts a pick (a lot picked on an order line) on the pick cart, in a tote.</summary>
+    <WebMethod()>
+    Public Sub WavePick_SetBinOnPickLine(ByVal DocumentLineItemID As Integer, ByVal PickCart_WarehouseLocationID As Integer, ByVal ToteBinName As String)
+        Dim pl As DataRow = FindOne("OrderPicks", "PickID", DocumentLineItemID)
+        If pl Is Nothing Then Throw Refuse("No pick " & DocumentLineItemID & ".")
+        pl("AtWarehouseLocationID") = PickCart_WarehouseLocationID
+        pl("ToteBinName") = If(CObj(ToteBinName), DBNull.Value)
+    End Sub
+
+    ''' <summary>Ends the caller's pick of a wave; a wave with nothing left to pick is complete.</summary>
+    Private Function Finish(ByVal guid As Guid) As DataResult
+        Dim w As DataRow = Wave(guid)
+        If w Is Nothing Then Return Result("Wave not found.", True)
+        For Each c As DataRow In Find("WaveCurrent", "TaskGUID", guid, "UserName", CallUser())
+            Data.Tables("WaveCurrent").Rows.Remove(c)
+        Next
+        If OpenOrders(w).Count > 0 Then Return Result(Nothing, False)
+        w("Status") = "Completed"
+        w("CompletedDate") = Now
+        Return Result(String.Format("Wave {0} is complete.", w("TaskName")), False)
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_Finish(ByVal TaskGUID As Guid) As DataResult
+        Return Finish(TaskGUID)
+    End Function
+
+    <WebMethod()>
+    Public Function WavePick_FinishAtLocation(ByVal TaskGUID As Guid, ByVal LocationID As Integer) As DataResult
+        Return Finish(TaskGUID)
+    End Function
+
+    ''' <summary>Moves what is picked onto a pick cart to a bin and takes the totes off the cart.</summary>
+    Private Sub MoveTotes(ByVal cart As Integer, ByVal binTo As String, ByVal locationID As Integer)
+        Dim b As DataRow = Waves.Bin(binTo)
+        If b Is Nothing OrElse (locationID > 0 AndAlso Not b("LocationID").Equals(locationID)) Then Throw Refuse(String.Format("Bin {0} does not exist.", binTo))
+        For Each pl As DataRow In Find("OrderPicks", "AtWarehouseLocationID", cart)
+            pl("AtWarehouseLocationID") = b("WarehouseLocationID")
+        Next
+        WavePick_PickCartClearTotes(cart)
+    End Sub
+
+    <WebMethod()>
+    Public Sub WavePick_MoveTotes(ByVal PickCartWarehouseLocationID As Integer, ByVal BinTo As String)
+        MoveTotes(PickCartWarehouseLocationID, BinTo, 0)
+    End Sub
+
+    <WebMethod()>
+    Public Sub WavePick_MoveTotesAtLocation(ByVal PickCartWarehouseLocationID As Integer, ByVal BinTo As String, ByVal LocationID As Integer)
+        MoveTotes(PickCartWarehouseLocationID, BinTo, LocationID)
+    End Sub
+
+    <WebMethod()>
+    Public Function WavePick_GetOrderCount(ByVal TaskGUID As Guid) As Integer
+        Dim w As DataRow = Wave(TaskGUID)
+        If w Is Nothing Then Throw Refuse("Wave not found.")
+        Return OpenOrders(w).Count
+    End Function
+
+    <WebMethod()>
+    Public Function GetTaskNameByGUID(ByVal TaskGUID As Guid) As String
+        Dim t As DataRow = FindOne("Tasks", "GUID", TaskGUID)
+        If t Is Nothing Then Throw Refuse("Task not found.")
+        Return CStr(t("TaskName"))
+    End Function
+
+    ''' <summary>The queues a user may join (table QueueUsers); the ID as text, as GetAvailibleBinTypes gives its IDs.</summary>
+    <WebMethod()>
+    Public Function Queues_GetByCustomer(ByVal UserName As String) As DataSet
+        Return DataSetOf(Waves.Rows("Table", "TSGroupID,GroupName", Find("QueueUsers", "username", UserName).Select(Function(q) FindOne("Queues", "TSGroupID", q("TSGroupID"))).
+                                    Select(Function(q) New Object() {CStr(q("TSGroupID")), q("GroupName")})))
+    End Function
+
+    Private Function Membership(ByVal userName As String, ByVal queueName As String) As DataRow
+        Dim q As DataRow = FindOne("Queues", "GroupName", queueName)
+        Dim m As DataRow = If(q Is Nothing, Nothing, FindOne("QueueUsers", "username", userName, "TSGroupID", q("TSGroupID")))
+        If m Is Nothing Then Throw Refuse(String.Format("{0} is not a member of queue ""{1}"".", userName, queueName))
+        Return m
+    End Function
+
+    <WebMethod()>
+    Public Function Queues_SetQueue(ByVal UserName As String, ByVal QueueName As String) As Boolean
+        Dim m As DataRow = Membership(UserName, QueueName)
+        For Each o As DataRow In Find("QueueUsers", "username", UserName)
+            o("IsCurrent") = o Is m
+        Next
+        Return True
+    End Function
+
+    <WebMethod()>
+    Public Function Queues_RemoveFromQueue(ByVal UserName As String, ByVal QueueName As String) As Boolean
+        For Each o As DataRow In Find("QueueUsers", "username", UserName, "IsCurrent", True)
+            o("IsCurrent") = False
+        Next
+        Return True
+    End Function
+
+    ''' <summary>The name of the next wave of the user's queue that still has something to pick and that no other
+    ''' picker is on (empty when there is none); a queue the user is not in is refused.</summary>
+    <WebMethod()>
+    Public Function Queues_NewWaveOnly(ByVal UserName As String, ByVal QueueName As String) As String
+        Dim m As DataRow = Membership(UserName, QueueName)
+        If Not m("IsCurrent").Equals(True) Then Throw Refuse(String.Format("{0} is not in queue ""{1}"" now.", UserName, QueueName))
+        Dim w As DataRow = Find("Tasks", "TaskType", "Wave Pick", "QueueID", m("TSGroupID")).Where(Function(t) Not Done(t) AndAlso OpenOrders(t).Count > 0 AndAlso
+                              Find("WaveCurrent", "TaskGUID", t("GUID")).All(Function(c) String.Equals(CStr(c("UserName")), UserName, StringComparison.OrdinalIgnoreCase))).
+                              OrderBy(Function(t) CDate(t("CreatedDate"))).FirstOrDefault()
+        Return If(w Is Nothing, "", CStr(w("TaskName")))
+    End Function
+
 End Class
 
 Public Class ExtraClientInfo
@@ -368,4 +803,36 @@ Public Class DataResult
     Public message As String
     Public bIsError As Boolean
     Public ds As DataSet
+End Class
+' --- Wave Pick ---
+Public Class WavePickRetrieveInput
+    Public TaskGUID As Guid
+    Public BinZoneIds As String
+    Public PickCartWarehouseLocationID As Integer
+    Public bReloadCurrent As Boolean
+    Public LocationID As Integer
+    Public bSaveWavePickCurrent As Boolean
+End Class
+
+Public Class WavePickRowTotal
+    Public WarehouseLocationID As Integer
+    Public PartID As Integer
+    Public ToteBinName As String
+End Class
+
+Public Enum LotResultType
+    Success
+    ErrorNoRefresh
+    ErrorRefresh
+End Enum
+
+Public Class ItemLotPickResult
+    Public Message As String
+    Public QTYPicked As Decimal
+    Public lotResult As LotResultType
+End Class
+
+Public Class WavePickSaveResult
+    Public pickResult As ItemLotPickResult
+    Public retrieveWaveDataResult As DataResult
 End Class

@@ -418,6 +418,51 @@ Public Class warehouse
         Return DataSetOf(TableOf("PartsNotFound", "WHName,WarehouseLocationID:Int32,PartName,PartID:Int32,LotNumber,dtNotFound:DateTime,NotFoundBy,Custom2,Custom3,Custom4,PartDescription",
                                  lines.OrderBy(Function(l) CStr(l(0))).ThenBy(Function(l) CStr(l(2)))))
     End Function
+
+    ' --- Wave Pick ---
+    <WebMethod()>
+    Public Function ProcessWarehouseLocationExists(ByVal strWarehouseLocation As String) As Boolean
+        Dim b As DataRow = Waves.Bin(strWarehouseLocation)
+        Return b IsNot Nothing AndAlso KindOf(b) IsNot Nothing AndAlso KindOf(b)("IsProcess").Equals(True)
+    End Function
+
+    <WebMethod()>
+    Public Function WarehouseList() As DataSet
+        Return DataSetOf(Reply("Table", Find("Bins").OrderBy(Function(b) CStr(b("WHName"))), "WarehouseLocationID", "WHName"))
+    End Function
+
+    ''' <summary>Reports what a bin holds of a part (its items, a lot or its assets) as not found, for Not Found Commit to
+    ''' review (table NotFound); the wave pick then takes the part from other bins.</summary>
+    Private Shared Sub NotFound(ByVal partID As Integer, ByVal binID As Integer, ByVal lotNumber As String, ByVal userName As String)
+        Dim p As DataRow = FindOne("Parts", "PartID", partID)
+        If p Is Nothing OrElse FindOne("Bins", "WarehouseLocationID", binID) Is Nothing Then Throw Refuse("No such part or bin.")
+        Dim lot As DataRow = If(String.IsNullOrEmpty(lotNumber), Nothing, FindOne("Lots", "PartID", partID, "LotNumber", lotNumber))
+        Dim qty As Decimal = If(p("IsSerialized").Equals(True), Find("Assets", "PartID", partID, "WarehouseLocationID", binID).Count,
+                                Find("Stock", "WarehouseLocationID", binID, "PartID", partID).Where(Function(s) lot Is Nothing OrElse s("LotID").Equals(lot("LotID"))).Sum(Function(s) Num(s("QTY"))))
+        Data.Tables("NotFound").Rows.Add(NextID("NotFound", "NotFoundID"), partID, binID, If(lotNumber, ""), qty, Now, userName)
+    End Sub
+
+    <WebMethod()>
+    Public Sub PartInventoryNotFound(ByVal PartID As Integer, ByVal BinID As Integer, ByVal UserName As String)
+        NotFound(PartID, BinID, Nothing, UserName)
+    End Sub
+
+    <WebMethod()>
+    Public Sub LotInventoryNotFound(ByVal PartID As Integer, ByVal BinID As Integer, ByVal LotNumber As String, ByVal UserName As String)
+        NotFound(PartID, BinID, LotNumber, UserName)
+    End Sub
+
+    <WebMethod()>
+    Public Sub AssetsNotFound(ByVal PartID As Integer, ByVal BinID As Integer, ByVal UserName As String)
+        NotFound(PartID, BinID, Nothing, UserName)
+    End Sub
+
+    ''' <summary>The event of a report (table Events).</summary>
+    <WebMethod()>
+    Public Sub NotFoundEvent(ByVal PartID As Integer, ByVal BinID As Integer, ByVal Username As String, ByVal LotNumber As String)
+        Data.Tables("Events").Rows.Add("NotFound", Username, String.Format("PartID={0};BinID={1};LotNumber={2}", PartID, BinID, LotNumber), Now)
+    End Sub
+
 End Class
 
 Public Enum ResultType
