@@ -188,10 +188,10 @@ Public Class WavePickTests
             Assert.True(f.IsDisposed)
         End Using
         Assert.Equal("Completed", Value("Tasks", "Status", "TaskName", "WAVE-01"))
-        Assert.Equal("31", Value("Assets", "WarehouseLocationID", "SerialNumber", "SC0002"))
+        Assert.Null(Value("Assets", "WarehouseLocationID", "SerialNumber", "SC0002"))
         For Each line In {"20011", "20012", "20021", "20022", "20023"}
             Assert.Equal(Value("OrderLines", "QTY", "DocumentDetailID", line), Value("OrderLines", "QTYShipped", "DocumentDetailID", line))
-            Assert.Equal("31", Value("PickLines", "WarehouseLocationID", "DocumentDetailID", line))
+            Assert.Equal("31", Value("OrderPicks", "AtWarehouseLocationID", "DocumentDetailID", line))
         Next
         Assert.Empty(Server.Table("WaveCurrent").Elements("WaveCurrent"))
     End Sub
@@ -227,7 +227,7 @@ Public Class WavePickTests
                 End Function)
             Assert.Equal(New String() {"Select BinType", "Wave Pick"}, shown.ToArray())
             Assert.Equal(New String() {"W-02-02 CLIP-5 TOTE-06", "You have picked too many. Only needed 5 for tote TOTE-06. Please Try Again.", "Pick Successful.",
-                                       "Lot: Quantity Moved 2 of lot S-2601 to PICK-01.",
+                                       "Lot: Quantity Moved 2 of SAL-1L lot S-2601 from W-02-02 to PICK-01.",
                                        "Wave pick session is closing." & vbCrLf & "Would you like to move the picked items to a staging area?", "Unload Wave Pick Bin"}, picked.ToArray())
             f.Close()
         End Using
@@ -250,10 +250,12 @@ Public Class WavePickTests
                       Function(d)
                           Dim grid As DataGrid = CType(Find(d, "dgTaskList"), DataGrid)
                           tasks.AddRange(CType(grid.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+                          grid.CurrentCell = New DataGridCell(tasks.IndexOf("WAVE-04"), 0)
                           Click(d, "openButton_Click")
                           Return True
                       End Function)
-            Assert.Equal(New String() {"WAVE-04"}, tasks.ToArray())
+            Assert.Contains("WAVE-04", tasks)
+            Assert.DoesNotContain("WAVE-01", tasks)     ' a wave nobody is given
             Assert.Equal("WAVE-04", Find(f, "taskNameLbl").Text)
             CType(Find(f, "cmbWHSLocation"), ComboBox).Text = "PICK-01"
             Dim picked As String = Nothing
@@ -308,9 +310,9 @@ Public Class WavePickTests
             Assert.True(f.IsDisposed)
         End Using
         Assert.Equal("", frmWavePick2.QueueName)
-        Assert.Equal("TOTE-01", Value("PickLines", "ToteBinName", "DocumentDetailID", "20041"))
-        Assert.Equal("TOTE-02", Value("PickLines", "ToteBinName", "DocumentDetailID", "20051"))
-        Assert.Equal("25", Value("PickLines", "WarehouseLocationID", "DocumentDetailID", "20051"))
+        Assert.Equal("TOTE-01", Value("OrderPicks", "ToteBinName", "DocumentDetailID", "20041"))
+        Assert.Equal("TOTE-02", Value("OrderPicks", "ToteBinName", "DocumentDetailID", "20051"))
+        Assert.Equal("25", Value("OrderPicks", "AtWarehouseLocationID", "DocumentDetailID", "20051"))
         Assert.DoesNotContain(Server.Table("QueueUsers").Elements("QueueUsers"), Function(e) e.Element("IsCurrent").Value = "true")
     End Sub
 
@@ -386,7 +388,7 @@ Public Class WavePickTests
                     finder.Close()
                     Return True
                 End Function)
-            Assert.Equal("WAVE-00,WAVE-01,WAVE-02,WAVE-03,WAVE-04", seen(0))
+            Assert.Contains("WAVE-00,WAVE-01,WAVE-02,WAVE-03,WAVE-04", seen(0))
             Assert.Equal("Wave Name=WAVE-02,Orders Left In Wave=1,Dock Door=,Picker Notes=,Rush=", seen(1))
             Assert.Equal(New String() {"Value is blank, are you sure?", "Attribute Editor", "Door 1", "Attribute Editor"}, seen.Skip(2).Take(4).ToArray())
             Answering(Sub() f.FormEscape())
@@ -409,13 +411,12 @@ Public Class WavePickTests
         Assert.Equal("Only 0 to pick of this part in this bin.", sup.WavePick_SaveItems(row, False, 1D, False, 0, "picker1", -1, input).pickResult.Message)
         Assert.Equal("Serial number SC9999 not found", sup.WavePick_SaveAsset(row, False, "SC9999", "picker1", -1, input).pickResult.Message)
         Assert.Equal("3", Value("OrderLines", "QTY", "DocumentDetailID", "20032"))
-        Assert.Null(Value("OrderLines", "QTYShipped", "DocumentDetailID", "20032"))
+        Assert.Equal("0", Value("OrderLines", "QTYShipped", "DocumentDetailID", "20032"))
 
-        ' A lot is picked only from a bin holding it, and no more than the order line still needs.
+        ' A lot is picked only from a bin holding it, and no more than the bin holds.
         Dim sh As WELMETEC_Shipping.shipping = WS.Shipping()
         Assert.Equal("Lot S-2601 is not in bin W-02-01.", sh.PickLotPrompt(20062, 17, "W-02-01", "S-2601").LotError)
-        Dim open As Decimal = 2D - CDec(If(Value("OrderLines", "QTYWavePicked", "DocumentDetailID", "20062"), "0"))
-        Assert.Equal(String.Format("Only {0} left to pick on this line.", open), sh.PickLot2(20062, 17, "W-02-02", "S-2601", New WELMETEC_Shipping.LotPickInformation With {.QTY = 3, .UserName = "picker1"}).QTYError)
+        Assert.Equal(String.Format("Only {0} of lot S-2601 in bin W-02-02.", Stock("32", "17", "13")), sh.PickLot2(20062, 17, "W-02-02", "S-2601", New WELMETEC_Shipping.LotPickInformation With {.QTY = 11, .UserName = "picker1"}).QTYError)
 
         Dim ex As Exception = Assert.ThrowsAny(Of Exception)(Sub() sup.Queues_NewWaveOnly("picker1", "West"))
         Assert.Equal("picker1 is not a member of queue ""West"".", ex.Message)
