@@ -12,6 +12,7 @@ Imports Xunit
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class WavePickTests
+    Implements IClassFixture(Of WarehouseServerFixture)
     Private ReadOnly Server As WarehouseServerFixture
     Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
 
@@ -124,14 +125,14 @@ Public Class WavePickTests
     <Fact>
     Public Sub WavePick_GuidedPicksAWaveBinByBinAndMovesTheCartToStaging()
         Login("WavePickGuided=True")
-        Dim bolt1 As Decimal = Stock("21", "11"), bolt2 As Decimal = Stock("22", "11"), gel As Decimal = Stock("22", "12", "11")
+        Dim bolt1 As Decimal = Stock("51", "11"), bolt2 As Decimal = Stock("52", "11"), gel As Decimal = Stock("52", "12", "11")
         Using subMenu As New frmSubMenu1()
             Dim f As frmWavePick2 = Nothing
             Assert.Empty(Answering(Sub() f = CType(OpenWavePick(subMenu), frmWavePick2)))
             Assert.Equal("Wave ""WAVE-99"" not found.", Scan(f, "txtLoadWave_WaveNumber", "WAVE-99"))
             Assert.Equal("", Scan(f, "txtLoadWave_WaveNumber", "WAVE-01"))
-            Assert.Equal("Pick cart does not exist or is not available.", Scan(f, "txtSelectPickCart_PickCart", "CART-9"))
-            Scan(f, "txtSelectPickCart_PickCart", "CART-01")
+            Assert.Equal("Pick cart does not exist or is not available.", Scan(f, "txtSelectPickCart_PickCart", "PC-9"))
+            Scan(f, "txtSelectPickCart_PickCart", "PC-01")
             Assert.Equal("Go to and scan the following bin: W-01-01", Guide(f))
             Assert.Equal("Invalid bin!", Scan(f, "txtWavePick_Bin", "W-09-09"))
             Scan(f, "txtWavePick_Bin", "W-01-01")
@@ -140,7 +141,7 @@ Public Class WavePickTests
             Assert.Equal("Invalid Qty!", Scan(f, "txtWavePick_Qty", "31"))
             Scan(f, "txtWavePick_Qty", "30")
             Assert.Equal("Items picked", Find(f, "lblWavePick_Error").Text)
-            Assert.Equal(bolt1 - 30, Stock("21", "11"))
+            Assert.Equal(bolt1 - 30, Stock("51", "11"))
             Assert.Equal("12", Value("OrderLines", "QTYShipped", "DocumentDetailID", "20011"))
 
             ' Leaving without marking it complete keeps the wave the picker's current one.
@@ -153,7 +154,7 @@ Public Class WavePickTests
         Using subMenu As New frmSubMenu1()
             Dim f As frmWavePick2 = Nothing
             Assert.Equal(New String() {"The wave with name ""WAVE-01"" was not finished. Would you like to continue it?",
-                                       "You have already started picking this wave. Would you like to continue to use the pick cart ""CART-01""?"},
+                                       "You have already started picking this wave. Would you like to continue to use the pick cart ""PC-01""?"},
                          Answering(Sub() f = CType(OpenWavePick(subMenu), frmWavePick2), AddressOf Yes).ToArray())
             ' Another bin first: Change bin lists the wave's bins.
             Assert.Equal("Choose a different bin", Answering(Sub() Click(f, "btnWavePickGuided_BinButtons_Choose_Click"), Nothing,
@@ -176,11 +177,11 @@ Public Class WavePickTests
             Scan(f, "txtWavePick_Part", "BOLT-M6")
             CType(Find(f, "cbWavePick_UoM"), ComboBox).Text = "BOX6"
             Scan(f, "txtWavePick_Qty", "1")
-            Assert.Equal(bolt2 - 6, Stock("22", "11"))
+            Assert.Equal(bolt2 - 6, Stock("52", "11"))
             Scan(f, "txtWavePick_Part", "GEL-500")
             Assert.Equal("Scan any lot number (qty req 4): GEL-500", Guide(f))
             Assert.Equal("Lot Qty | Wave WAVE-01 is complete.", Scan(f, "txtWavePick_Qty", "G-2501", Entering("4")))
-            Assert.Equal(gel - 4, Stock("22", "12", "11"))
+            Assert.Equal(gel - 4, Stock("52", "12", "11"))
             Assert.Equal("This wave is completed. Would you like to pick another wave?", Find(f, "lblDonePicking_NextQuestion").Text)
             Assert.Equal("Bin To", Answering(Sub() Click(f, "btnDonePicking_MoveTotes_Click"), Nothing, Entering("STAGE-01")).Single())
             Assert.Equal("Totes moved", Find(f, "lblDonePicking_PickCartTotesMessage").Text)
@@ -191,7 +192,7 @@ Public Class WavePickTests
         Assert.Null(Value("Assets", "WarehouseLocationID", "SerialNumber", "SC0002"))
         For Each line In {"20011", "20012", "20021", "20022", "20023"}
             Assert.Equal(Value("OrderLines", "QTY", "DocumentDetailID", line), Value("OrderLines", "QTYShipped", "DocumentDetailID", line))
-            Assert.Equal("31", Value("OrderPicks", "AtWarehouseLocationID", "DocumentDetailID", line))
+            Assert.Equal("62", Value("OrderPicks", "AtWarehouseLocationID", "DocumentDetailID", line))
         Next
         Assert.Empty(Server.Table("WaveCurrent").Elements("WaveCurrent"))
     End Sub
@@ -199,7 +200,7 @@ Public Class WavePickTests
     <Fact>
     Public Sub WavePick_LegacyOrderListMovesStockIntoThePickBinAndThenToStaging()
         Login("USE_LEGACY_WAVE_PICK_FORM=true;PRINT_TOTE_DEFAULT_UNCHECKED=true")
-        Dim clip As Decimal = Stock("32", "16"), sal As Decimal = Stock("32", "17", "13")
+        Dim clip As Decimal = Stock("54", "16"), sal As Decimal = Stock("54", "17", "13")
         Using subMenu As New frmSubMenu1()
             Dim f As frmWavePickOrders = Nothing
             Answering(Sub() f = CType(OpenWavePick(subMenu), frmWavePickOrders))
@@ -231,10 +232,10 @@ Public Class WavePickTests
                                        "Wave pick session is closing." & vbCrLf & "Would you like to move the picked items to a staging area?", "Unload Wave Pick Bin"}, picked.ToArray())
             f.Close()
         End Using
-        Assert.Equal(clip - 5, Stock("32", "16"))
-        Assert.Equal(sal - 2, Stock("32", "17", "13"))
-        Assert.Equal(0D, Stock("29", "16"))
-        Assert.True(Stock("31", "17", "13") >= 2D)
+        Assert.Equal(clip - 5, Stock("54", "16"))
+        Assert.Equal(sal - 2, Stock("54", "17", "13"))
+        Assert.Equal(0D, Stock("60", "16"))
+        Assert.True(Stock("62", "17", "13") >= 2D)
         Assert.Equal("5", Value("OrderLines", "QTYWavePicked", "DocumentDetailID", "20061"))
         Assert.Equal("STAGE-01", Value("OrderLines", "PickBin", "DocumentDetailID", "20071"))
     End Sub
@@ -288,7 +289,7 @@ Public Class WavePickTests
             Answering(Sub() Click(f, "btnLoadWave_Next_Click"))
             Assert.Equal("WAVE-03", Find(f, "txtLoadWave_WaveNumber").Text)
 
-            Scan(f, "txtSelectPickCart_PickCart", "CART-02")
+            Scan(f, "txtSelectPickCart_PickCart", "PC-02")
             Assert.Equal("No totes found. Please add one or more totes.", Find(f, "lblSelectPickCart_TotesCountQuestion").Text)
             Scan(f, "txtSelectPickCart_Tote", "TOTE-01")
             Assert.Equal("Tote TOTE-01 is already on a pick cart.", Scan(f, "txtSelectPickCart_Tote", "TOTE-01"))
@@ -312,7 +313,7 @@ Public Class WavePickTests
         Assert.Equal("", frmWavePick2.QueueName)
         Assert.Equal("TOTE-01", Value("OrderPicks", "ToteBinName", "DocumentDetailID", "20041"))
         Assert.Equal("TOTE-02", Value("OrderPicks", "ToteBinName", "DocumentDetailID", "20051"))
-        Assert.Equal("25", Value("OrderPicks", "AtWarehouseLocationID", "DocumentDetailID", "20051"))
+        Assert.Equal("56", Value("OrderPicks", "AtWarehouseLocationID", "DocumentDetailID", "20051"))
         Assert.DoesNotContain(Server.Table("QueueUsers").Elements("QueueUsers"), Function(e) e.Element("IsCurrent").Value = "true")
     End Sub
 
@@ -326,7 +327,7 @@ Public Class WavePickTests
             Dim f As frmWavePick2 = Nothing
             Answering(Sub() f = CType(OpenWavePick(subMenu), frmWavePick2))
             Scan(f, "txtLoadWave_WaveNumber", "WAVE-02")
-            Scan(f, "txtSelectPickCart_PickCart", "CART-01")
+            Scan(f, "txtSelectPickCart_PickCart", "PC-01")
             Dim zones As ComboBox = CType(Find(f, "cbZones_Zone"), ComboBox)
             Assert.Equal(New String() {"Zone W1", "Zone W2"}, zones.Items.Cast(Of Object).Select(Function(z) zones.GetItemText(z)).ToArray())
 
@@ -405,9 +406,9 @@ Public Class WavePickTests
         Dim wave As Guid = CType(sup.WavePick_GetByName("WAVE-02").ds.Tables(0).Rows(0)("GUID"), Guid)
         Dim input As New WELMETEC_Support.WavePickRetrieveInput With {.TaskGUID = wave, .BinZoneIds = "2", .PickCartWarehouseLocationID = -1}
         ' In zone W2 the wave asks 3 MASK-10 from W-02-01: more, or another bin, is not picked.
-        Dim row As New WELMETEC_Support.WavePickRowTotal With {.WarehouseLocationID = 23, .PartID = 15}
+        Dim row As New WELMETEC_Support.WavePickRowTotal With {.WarehouseLocationID = 53, .PartID = 15}
         Assert.Equal("Only 3 to pick of this part in this bin.", sup.WavePick_SaveItems(row, False, 4D, False, 0, "picker1", -1, input).pickResult.Message)
-        row.WarehouseLocationID = 21
+        row.WarehouseLocationID = 51
         Assert.Equal("Only 0 to pick of this part in this bin.", sup.WavePick_SaveItems(row, False, 1D, False, 0, "picker1", -1, input).pickResult.Message)
         Assert.Equal("Serial number SC9999 not found", sup.WavePick_SaveAsset(row, False, "SC9999", "picker1", -1, input).pickResult.Message)
         Assert.Equal("3", Value("OrderLines", "QTY", "DocumentDetailID", "20032"))
@@ -416,7 +417,7 @@ Public Class WavePickTests
         ' A lot is picked only from a bin holding it, and no more than the bin holds.
         Dim sh As WELMETEC_Shipping.shipping = WS.Shipping()
         Assert.Equal("Lot S-2601 is not in bin W-02-01.", sh.PickLotPrompt(20062, 17, "W-02-01", "S-2601").LotError)
-        Assert.Equal(String.Format("Only {0} of lot S-2601 in bin W-02-02.", Stock("32", "17", "13")), sh.PickLot2(20062, 17, "W-02-02", "S-2601", New WELMETEC_Shipping.LotPickInformation With {.QTY = 11, .UserName = "picker1"}).QTYError)
+        Assert.Equal(String.Format("Only {0} of lot S-2601 in bin W-02-02.", Stock("54", "17", "13")), sh.PickLot2(20062, 17, "W-02-02", "S-2601", New WELMETEC_Shipping.LotPickInformation With {.QTY = 11, .UserName = "picker1"}).QTYError)
 
         Dim ex As Exception = Assert.ThrowsAny(Of Exception)(Sub() sup.Queues_NewWaveOnly("picker1", "West"))
         Assert.Equal("picker1 is not a member of queue ""West"".", ex.Message)
