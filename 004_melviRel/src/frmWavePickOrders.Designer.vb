@@ -118,7 +118,6 @@ Partial Class frmWavePickOrders
         Me.DataGridTableStyle1.GridColumnStyles.Add(Me.DataGridTextBoxColumnPart)
         Me.DataGridTableStyle1.GridColumnStyles.Add(Me.DataGridTextBoxColumnQTY)
         Me.DataGridTableStyle1.GridColumnStyles.Add(Me.DataGridTextBoxColumnQTYShipped)
-        Me.DataGridTableStyle1.MappingName = "Result"
         '
         'DataGridTextBoxColumnIcon
         '
