@@ -133,17 +133,4 @@ Public Module Waves
         Return CInt(pick("PickID"))
     End Function
 
-    ''' <summary>A reply table of rows built from values in the order of its columns ("Name" or "Name:type").</summary>
-    Public Function Rows(ByVal name As String, ByVal columns As String, ByVal values As IEnumerable(Of Object())) As DataTable
-        Dim t As New DataTable(name)
-        For Each c As String In columns.Split(","c)
-            Dim p As String() = c.Split(":"c)
-            t.Columns.Add(p(0), If(p.Length = 1, GetType(String), If(p(1) = "int", GetType(Integer), If(p(1) = "bool", GetType(Boolean), If(p(1) = "date", GetType(Date), If(p(1) = "guid", GetType(Guid), GetType(Decimal)))))))
-        Next
-        For Each v As Object() In values
-            t.Rows.Add(v.Select(Function(x) If(x, DBNull.Value)).ToArray())
-        Next
-        Return t
-    End Function
-
 End Module

@@ -83,7 +83,7 @@ Public Class integration
     ''' "-1", which Mono's list controls match only against a text column.</summary>
     <WebMethod()>
     Public Function GetAvailibleBinTypes() As DataSet
-        Return DataSetOf(Waves.Rows("Table", "BinTypeID,BinTypeName", Find("BinTypes", "Pickable", True).Select(Function(t) New Object() {CStr(t("BinTypeID")), t("BinTypeName")})))
+        Return DataSetOf(TableOf("Table", "BinTypeID,BinTypeName", Find("BinTypes", "Pickable", True).Select(Function(t) New Object() {CStr(t("BinTypeID")), t("BinTypeName")})))
     End Function
 
     ''' <summary>The wave pick list of orders for a pick bin: per order line, what to take from which bin (never the pick
@@ -94,7 +94,7 @@ Public Class integration
         Dim rows = Allocate(orders, "", 0, binTypeID).Where(Function(p) p.Src.Bin IsNot pb).GroupBy(Function(p) Tuple.Create(p.Src.Bin, p.Line)).
             Select(Function(g) New Object() {g.Key.Item1("WHName"), g.Key.Item2("DocumentDetailID"), g.First().Order("DocNumber"), g.First().Src.Part("PartName"), g.First().Src.Part("Description"),
                                              g.Sum(Function(p) p.Qty), g.First().Src.Part("IsSerialized"), g.First().Src.Part("IsLot"), g.First().Src.Part("UPC"), Nothing, Nothing})
-        Dim t As DataTable = Waves.Rows("Table", "Bin,DocumentDetailID:int,DocNumber,PartName,PartDescription,QTYRequired:decimal,RequiresSerialNumber:bool,RequiresLot:bool,Custom2,Custom3,Custom4", rows)
+        Dim t As DataTable = TableOf("Table", "Bin,DocumentDetailID:Int32,DocNumber,PartName,PartDescription,QTYRequired:Decimal,RequiresSerialNumber:Boolean,RequiresLot:Boolean,Custom2,Custom3,Custom4", rows)
         Try
             t.DefaultView.Sort = If(String.IsNullOrEmpty(sort), "Bin, PartName", sort)
         Catch ex As Exception

@@ -369,7 +369,7 @@ Public Class support
             Dim cart As DataRow = FindOne("Bins", "WarehouseLocationID", c("PickCart_WarehouseLocationID"))
             rows.Add({w("GUID"), w("TaskName"), OpenOrders(w).Count, AtLocationCount(w, locationID), c("BinZoneIDs"), c("PickCart_WarehouseLocationID"), If(cart Is Nothing, Nothing, cart("WHName"))})
         Next
-        Return Result(Nothing, False, Waves.Rows("Table", "GUID:guid,TaskName,UnfinishedOrderCount:int,UnfinishedOrderCountAtLocation:int,BinZoneIDs,PickCart_WarehouseLocationID:int,PickCart_WHName", rows))
+        Return Result(Nothing, False, TableOf("Table", "GUID:Guid,TaskName,UnfinishedOrderCount:Int32,UnfinishedOrderCountAtLocation:Int32,BinZoneIDs,PickCart_WarehouseLocationID:Int32,PickCart_WHName", rows))
     End Function
 
     <WebMethod()>
@@ -402,7 +402,7 @@ Public Class support
 
     Private Function OpenWaves(ByVal locationID As Integer) As DataSet
         Dim rows = Find("Tasks", "TaskType", "Wave Pick").Where(Function(w) Not Done(w) AndAlso AtLocationCount(w, locationID) > 0).OrderBy(Function(w) CDate(w("CreatedDate")))
-        Return DataSetOf(Waves.Rows("Table", "TaskName,UnfinishedOrderCount:int,UnfinishedOrderCountAtLocation:int", rows.Select(Function(w) New Object() {w("TaskName"), OpenOrders(w).Count, AtLocationCount(w, locationID)})))
+        Return DataSetOf(TableOf("Table", "TaskName,UnfinishedOrderCount:Int32,UnfinishedOrderCountAtLocation:Int32", rows.Select(Function(w) New Object() {w("TaskName"), OpenOrders(w).Count, AtLocationCount(w, locationID)})))
     End Function
 
     <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
@@ -417,7 +417,7 @@ Public Class support
 
     Private Function CompletedWaves(ByVal locationID As Integer) As DataSet
         Dim rows = Find("Tasks", "TaskType", "Wave Pick", "Status", "Completed").Where(Function(w) locationID <= 0 OrElse w("LocationID").Equals(locationID)).OrderByDescending(Function(w) CDate(w("CompletedDate")))
-        Return DataSetOf(Waves.Rows("Table", "WaveNumber,OrderCount:int,WaveCompletedDate:date", rows.Select(Function(w) New Object() {w("TaskName"), Find("Orders", "TaskGUID", w("GUID")).Count, w("CompletedDate")})))
+        Return DataSetOf(TableOf("Table", "WaveNumber,OrderCount:Int32,WaveCompletedDate:DateTime", rows.Select(Function(w) New Object() {w("TaskName"), Find("Orders", "TaskGUID", w("GUID")).Count, w("CompletedDate")})))
     End Function
 
     <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
@@ -579,15 +579,15 @@ Public Class support
             Select(Function(g) New Object() {g.Key.Item1("WarehouseLocationID"), g.Key.Item2("PartID"), g.Key.Item3, g.Key.Item1("WHName"),
                                              g.Sum(Function(p) p.Qty), g.Key.Item2("DocumentID"), g.Key.Item2("DocumentDetailID")})
         Dim tables As New List(Of DataTable) From {
-            Waves.Rows("Table", "Bin,WarehouseLocationID:int,PartID:int,PartName,PartDescription,QTYRequired:decimal,QTYAvailable:decimal,RequiresSerialNumber:bool,RequiresLot:bool,Custom2,Custom3,Custom4,LotNumber,ToteBinName", totals),
-            Waves.Rows("Table1", "WarehouseLocationID:int,PartID:int,ToteBinName,Bin,QTYRequired:decimal,DocumentID:int,DocumentDetailID:int", details)}
+            TableOf("Table", "Bin,WarehouseLocationID:Int32,PartID:Int32,PartName,PartDescription,QTYRequired:Decimal,QTYAvailable:Decimal,RequiresSerialNumber:Boolean,RequiresLot:Boolean,Custom2,Custom3,Custom4,LotNumber,ToteBinName", totals),
+            TableOf("Table1", "WarehouseLocationID:Int32,PartID:Int32,ToteBinName,Bin,QTYRequired:Decimal,DocumentID:Int32,DocumentDetailID:Int32", details)}
         If withPicked Then
             Dim picked = Find("Orders", "TaskGUID", guid).SelectMany(Function(o) Find("OrderLines", "DocumentID", o("DocumentID")).SelectMany(Function(l) Find("OrderPicks", "DocumentDetailID", l("DocumentDetailID")).
                 Select(Function(pl) New Object() {o("DocNumber"), FindOne("Parts", "PartID", pl("PartID"))("PartName"), pl("QTY"),
                                                   If(IsDBNull(pl("LotID")), Nothing, FindOne("Lots", "LotID", pl("LotID"))("LotNumber")), pl("SerialNumber"),
                                                   If(IsDBNull(pl("AtWarehouseLocationID")), Nothing, FindOne("Bins", "WarehouseLocationID", pl("AtWarehouseLocationID"))("WHName")),
                                                   pl("ToteBinName"), "Table2|DocNumber:Order:50,PartName:Part:60,QTY:Qty:30,LotNumber:Lot:45,SerialNumber:SN:50,Bin:Bin:50,ToteBinName:Tote:50"})))
-            tables.Add(Waves.Rows("Table2", "DocNumber,PartName,QTY:decimal,LotNumber,SerialNumber,Bin,ToteBinName,GridFormat", picked))
+            tables.Add(TableOf("Table2", "DocNumber,PartName,QTY:Decimal,LotNumber,SerialNumber,Bin,ToteBinName,GridFormat", picked))
         End If
         Return Result(message, isError, tables.ToArray())
     End Function
@@ -733,7 +733,7 @@ Public Class support
     ''' <summary>The queues a user may join (table QueueUsers); the ID as text, as GetAvailibleBinTypes gives its IDs.</summary>
     <WebMethod()>
     Public Function Queues_GetByCustomer(ByVal UserName As String) As DataSet
-        Return DataSetOf(Waves.Rows("Table", "TSGroupID,GroupName", Find("QueueUsers", "username", UserName).Select(Function(q) FindOne("Queues", "TSGroupID", q("TSGroupID"))).
+        Return DataSetOf(TableOf("Table", "TSGroupID,GroupName", Find("QueueUsers", "username", UserName).Select(Function(q) FindOne("Queues", "TSGroupID", q("TSGroupID"))).
                                     Select(Function(q) New Object() {CStr(q("TSGroupID")), q("GroupName")})))
     End Function
 

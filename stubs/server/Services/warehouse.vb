@@ -439,7 +439,7 @@ Public Class warehouse
         Dim lot As DataRow = If(String.IsNullOrEmpty(lotNumber), Nothing, FindOne("Lots", "PartID", partID, "LotNumber", lotNumber))
         Dim qty As Decimal = If(p("IsSerialized").Equals(True), Find("Assets", "PartID", partID, "WarehouseLocationID", binID).Count,
                                 Find("Stock", "WarehouseLocationID", binID, "PartID", partID).Where(Function(s) lot Is Nothing OrElse s("LotID").Equals(lot("LotID"))).Sum(Function(s) Num(s("QTY"))))
-        Data.Tables("NotFound").Rows.Add(NextID("NotFound", "NotFoundID"), partID, binID, If(lotNumber, ""), qty, Now, userName)
+        ReportNotFound(partID, binID, lotNumber, qty, userName)
     End Sub
 
     <WebMethod()>
