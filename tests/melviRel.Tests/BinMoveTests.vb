@@ -13,14 +13,11 @@ Imports Xunit
 Public Class BinMoveTests
     Implements IClassFixture(Of WarehouseServerFixture)
     Implements IDisposable
-    Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
     Private ReadOnly Server As WarehouseServerFixture
 
     Public Sub New(ByVal server As WarehouseServerFixture)
         Me.Server = server
-        dsACTIVE_USER = WS.Support().UserLogin("picker1", "pick1")
-        activeUserPermissionList = Nothing
-        SystemUtil.AfterLogin()
+        Login("picker1", "pick1")
         Common.UpdateWS()
         ' As the login handler does for a user with a location: bin boxes check the user's location.
         UserBinFilter.Enable(1)
@@ -30,64 +27,27 @@ Public Class BinMoveTests
         UserBinFilter.Disable()
     End Sub
 
-    Private Shared Function Member(ByVal obj As Object, ByVal name As String) As Object
-        Return obj.GetType().GetProperty(name, Flags).GetValue(obj, Nothing)
-    End Function
-
-    ''' <summary>Calls a form's handler: (sender, EventArgs) or, with a key, (sender, KeyPressEventArgs).</summary>
-    Private Shared Sub Handle(ByVal obj As Object, ByVal name As String, Optional ByVal key As Char = Nothing)
-        Dim e As EventArgs = If(key = Nothing, EventArgs.Empty, New KeyPressEventArgs(key))
-        obj.GetType().GetMethod(name, Flags).Invoke(obj, New Object() {Nothing, e})
-    End Sub
-
     ''' <summary>Runs an action; each modal form that appears goes to answer (True: it dealt with it), else its
     ''' text is kept and it is closed.</summary>
     Private Shared Function Modal(ByVal action As Action, Optional ByVal answer As Func(Of Form, Boolean) = Nothing) As List(Of String)
         Dim seen As New List(Of String), answered As New HashSet(Of Form)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal OrElse Not f.Visible OrElse answered.Contains(f) Then Continue For
-                                   If answer IsNot Nothing AndAlso answer(f) Then
-                                       answered.Add(f)
-                                       Continue For
-                                   End If
-                                   Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                   seen.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
-                                   f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action.Invoke()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        EachModal(action, Sub(f)
+                              If Not f.Visible OrElse answered.Contains(f) Then Return
+                              If answer IsNot Nothing AndAlso answer(f) Then
+                                  answered.Add(f)
+                                  Return
+                              End If
+                              seen.Add(MessageText(f, f.Text))
+                              f.Close()
+                          End Sub)
         Return seen
-    End Function
-
-    ''' <summary>Presses the button of that text on a modal form.</summary>
-    Private Shared Function Press(ByVal c As Control, ByVal text As String) As Boolean
-        For Each x As Control In c.Controls
-            If (TypeOf x Is Button AndAlso x.Text.Replace("&", "") = text) Then
-                CType(x, Button).PerformClick()
-                Return True
-            End If
-            If Press(x, text) Then Return True
-        Next
-        Return False
     End Function
 
     ''' <summary>Bin Move / Put Away, then the item: the sub menu and the task form it opened.</summary>
     Private Shared Function Open(ByVal item As String, ByRef subMenu As frmSubMenu2) As Form
         subMenu = New frmSubMenu2()
         subMenu.Show()
-        Dim lb As Object = Member(subMenu, "lb")
-        For i As Integer = 0 To lb.Items.Count - 1
-            If lb.Items(i).Text = item Then lb.SelectedIndex = i
-        Next
-        Return CType(Member(subMenu, "frm"), Form)
+        Return Choose(subMenu, item)
     End Function
 
     Private Shared Sub Close(ByVal f As Form, ByVal subMenu As Form)
@@ -127,11 +87,11 @@ Public Class BinMoveTests
 
     ''' <summary>Scans a serial and a bin on the Asset Move screen.</summary>
     Private Shared Sub MoveAsset(ByVal f As frmWarehouseMove, ByVal serial As String, ByVal bin As String)
-        Handle(f, "txtSerialNumber_GotFocus")
+        Click(f, "txtSerialNumber_GotFocus")
         CType(Member(f, "txtSerialNumber"), TextBox).Text = serial
-        Handle(f, "txtSerialNumber_KeyPress", ChrW(13))
+        PressEnter(f, "txtSerialNumber_KeyPress")
         CType(Member(f, "txtWHSLocation"), TextBox).Text = bin
-        Handle(f, "btnSave_Click")
+        Click(f, "btnSave_Click")
     End Sub
 
     <Fact>
@@ -140,15 +100,15 @@ Public Class BinMoveTests
         Dim f As frmWarehouseMove = CType(Open("Asset Move", subMenu), frmWarehouseMove)
         Try
             Dim home As String = AssetBin("PMP0042")
-            Handle(f, "txtSerialNumber_GotFocus")
+            Click(f, "txtSerialNumber_GotFocus")
             CType(Member(f, "txtSerialNumber"), TextBox).Text = "PMP0042"
-            Handle(f, "txtSerialNumber_KeyPress", ChrW(13))
+            PressEnter(f, "txtSerialNumber_KeyPress")
             Assert.Equal(home, CType(Member(f, "lblFROMLocation"), Label).Text)
             ' The suggested bins are those holding the part's assets; another of them takes no override.
             Dim suggested As List(Of String) = CType(CType(Member(f, "lstWHOptions"), ListBox).DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("WHName"))).ToList()
             Dim target As String = suggested.First(Function(b) b <> home)
             CType(Member(f, "txtWHSLocation"), TextBox).Text = target
-            Assert.Empty(Modal(Sub() Handle(f, "btnSave_Click")))
+            Assert.Empty(Modal(Sub() Click(f, "btnSave_Click")))
             Assert.Equal(target, AssetBin("PMP0042"))
             Assert.Equal("'PMP0042'" & vbCrLf & "Moved FROM " & home & vbCrLf & "TO: " & target, CType(Member(f, "lblMessage"), Label).Text)
 
@@ -165,9 +125,9 @@ Public Class BinMoveTests
         Dim subMenu As frmSubMenu2 = Nothing
         Dim f As frmWarehouseMove = CType(Open("Asset Move", subMenu), frmWarehouseMove)
         Try
-            Handle(f, "txtSerialNumber_GotFocus")
+            Click(f, "txtSerialNumber_GotFocus")
             CType(Member(f, "txtSerialNumber"), TextBox).Text = "NO-SUCH-SN"
-            Handle(f, "txtSerialNumber_KeyPress", ChrW(13))
+            PressEnter(f, "txtSerialNumber_KeyPress")
             Assert.Equal("N/A", CType(Member(f, "lblFROMLocation"), Label).Text)
             Assert.Equal("Invalid Serial Number", CType(Member(f, "lblMessage"), Label).Text)
         Finally
@@ -187,7 +147,7 @@ Public Class BinMoveTests
             Assert.Equal(home, AssetBin("PMP0002"))
 
             ' Yes moves it there after all.
-            Modal(Sub() Handle(f, "btnSave_Click"), Function(d) Press(d, "Yes"))
+            Modal(Sub() Click(f, "btnSave_Click"), Function(d) Press(d, "Yes"))
             Assert.Equal("SHIP-DOCK", AssetBin("PMP0002"))
             Modal(Sub() MoveAsset(f, "PMP0002", home), Function(d) Press(d, "Yes"))
             Assert.Equal(home, AssetBin("PMP0002"))
@@ -214,12 +174,12 @@ Public Class BinMoveTests
     ''' <summary>Enters part, bins and quantity on the Item Move screen and saves.</summary>
     Private Shared Function MoveItem(ByVal f As frmPartMove, ByVal part As String, ByVal from As String, ByVal [to] As String, ByVal q As String) As List(Of String)
         Return Modal(Sub()
-                         Handle(f, "cmbPN_GotFocus")
+                         Click(f, "cmbPN_GotFocus")
                          Member(f, "cmbPN").SetPartLookupBoxValue(part)
                          CType(Member(f, "txtFrom"), TextBox).Text = from
                          CType(Member(f, "txtTO"), TextBox).Text = [to]
                          CType(Member(f, "txtQTY"), TextBox).Text = q
-                         Handle(f, "btnSave_Click")
+                         Click(f, "btnSave_Click")
                      End Sub)
     End Function
 
@@ -297,12 +257,12 @@ Public Class BinMoveTests
     ''' <summary>Enters part, lot, quantity and bins on the Lot Move screen and saves.</summary>
     Private Shared Sub MoveLot(ByVal f As frmBinMove, ByVal part As String, ByVal lot As String, ByVal q As String, ByVal from As String, ByVal [to] As String)
         CType(Member(f, "txtPN"), TextBox).Text = part
-        Handle(f, "txtPN_KeyPress", ChrW(13))
+        PressEnter(f, "txtPN_KeyPress")
         CType(Member(f, "txtLotNumber"), TextBox).Text = lot
         CType(Member(f, "txtQtySN"), TextBox).Text = q
         CType(Member(f, "txtFromBin"), TextBox).Text = from
         CType(Member(f, "txtToBin"), TextBox).Text = [to]
-        Handle(f, "btnSave_Click")
+        Click(f, "btnSave_Click")
     End Sub
 
     <Fact>
@@ -358,7 +318,7 @@ Public Class BinMoveTests
             Dim txtLot As TextBox = CType(Member(f, "txtLotNumber"), TextBox)
             txtLot.Focus()
             txtLot.Text = "L2402"
-            Handle(f, "txtLotNumber_KeyPress", ChrW(13))
+            PressEnter(f, "txtLotNumber_KeyPress")
             Assert.Equal("SYR-250", CType(Member(f, "txtPN"), TextBox).Text)
             Assert.Equal(Decimal.Parse(home.Element("QTY").Value, CultureInfo.InvariantCulture), Decimal.Parse(CType(Member(f, "txtQtySN"), TextBox).Text, CultureInfo.InvariantCulture))
             Assert.Equal(Rows("Bins").Single(Function(b) b.Element("WarehouseLocationID").Value = home.Element("WarehouseLocationID").Value).Element("WHName").Value, CType(Member(f, "txtFromBin"), TextBox).Text)
@@ -366,7 +326,7 @@ Public Class BinMoveTests
             ' An unknown lot says so.
             txtLot.Focus()
             txtLot.Text = "L0000"
-            Dim shown As List(Of String) = Modal(Sub() Handle(f, "txtLotNumber_KeyPress", ChrW(13)))
+            Dim shown As List(Of String) = Modal(Sub() PressEnter(f, "txtLotNumber_KeyPress"))
             Assert.Equal("Lot L0000 not found.", shown.Single())
         Finally
             Close(f, subMenu)
@@ -382,12 +342,12 @@ Public Class BinMoveTests
         Dim f As frmBinMove = CType(Open("Lot Move", subMenu), frmBinMove)
         Try
             CType(Member(f, "txtPN"), TextBox).Text = "SYR-250"
-            Handle(f, "txtPN_KeyPress", ChrW(13))
+            PressEnter(f, "txtPN_KeyPress")
             ' SYR-250 has one unit, PACK of 5: 3 packs are 15.
-            Modal(Sub() Handle(f, "btnUoM_Click"), Function(d)
+            Modal(Sub() Click(f, "btnUoM_Click"), Function(d)
                                                          If Not TypeOf d Is frmUoMCalc Then Return False
                                                          CType(Member(d, "txtQty"), TextBox).Text = "3"
-                                                         Handle(d, "btnCalc_Click")
+                                                         Click(d, "btnCalc_Click")
                                                          Return True
                                                      End Function)
             Assert.Equal("15", CType(Member(f, "txtQtySN"), TextBox).Text)
@@ -403,7 +363,7 @@ Public Class BinMoveTests
                    If Not TypeOf d Is frmCreateChildBin Then Return False
                    CType(Member(d, "txtParentBin"), TextBox).Text = parent
                    CType(Member(d, "txtChildBin"), TextBox).Text = child
-                   Handle(d, "btnSave_Click")
+                   Click(d, "btnSave_Click")
                    Return True
                End Function
     End Function
@@ -414,7 +374,7 @@ Public Class BinMoveTests
         Dim subMenu As frmSubMenu2 = Nothing
         Dim f As Form = Open("Asset Move", subMenu)
         Try
-            Assert.Empty(Modal(Sub() Handle(f, "btnNewBin_Click"), CreateChildBin("A-01-02", "A-01-02-CB1")))
+            Assert.Empty(Modal(Sub() Click(f, "btnNewBin_Click"), CreateChildBin("A-01-02", "A-01-02-CB1")))
             Assert.Equal("A-01-02-CB1", CType(Member(f, "txtWHSLocation"), TextBox).Text)
             Assert.Equal("A-01-02", ParentOf("A-01-02-CB1"))
             Assert.Equal("", sNewChildBinName)
@@ -423,7 +383,7 @@ Public Class BinMoveTests
             f = Open("Child Bin Move", subMenu)
             CType(Member(f, "txtChildBinName"), TextBox).Text = " A-01-02-CB1 "
             CType(Member(f, "txtNewParentBin"), TextBox).Text = "B-02-01"
-            Assert.Empty(Modal(Sub() Handle(f, "btnSave_Click")))
+            Assert.Empty(Modal(Sub() Click(f, "btnSave_Click")))
             Assert.Equal("A-01-02-CB1 Moved To B-02-01", CType(Member(f, "lblStatus"), Label).Text)
             Assert.Equal("B-02-01", ParentOf("A-01-02-CB1"))
         Finally
@@ -439,16 +399,16 @@ Public Class BinMoveTests
             Dim child As TextBox = CType(Member(f, "txtChildBinName"), TextBox), parent As TextBox = CType(Member(f, "txtNewParentBin"), TextBox)
             Dim status As Label = CType(Member(f, "lblStatus"), Label)
             child.Text = "A-01-02" : parent.Text = "B-02-01"
-            Handle(f, "btnSave_Click")
+            Click(f, "btnSave_Click")
             Assert.Equal("Child Bin Not found.", status.Text)
 
             child.Text = "A-01-01-T1" : parent.Text = "NO-SUCH-BIN"
-            Handle(f, "btnSave_Click")
+            Click(f, "btnSave_Click")
             Assert.Equal("Parent Bin Not found.", status.Text)
 
             WS.Warehouse().CreateChildWarehouseLocation("B-02-01-CB2", "", "B-02-01")
             parent.Text = "B-02-01-CB2"
-            Handle(f, "btnSave_Click")
+            Click(f, "btnSave_Click")
             Assert.Equal("Parent Bin is a Child Bin.", status.Text)
             Assert.Equal("A-01-01", ParentOf("A-01-01-T1"))
         Finally
@@ -467,10 +427,10 @@ Public Class BinMoveTests
         Try
             CType(Member(f, "txtFromBinName"), TextBox).Text = "A-01-02-MB"
             ' New Bin without a child name makes a pallet in B-02-01 and puts it in the To bin.
-            Assert.Empty(Modal(Sub() Handle(f, "btnNewBin_Click"), CreateChildBin("B-02-01", "")))
+            Assert.Empty(Modal(Sub() Click(f, "btnNewBin_Click"), CreateChildBin("B-02-01", "")))
             Dim pallet As String = CType(Member(f, "txtToBinName"), TextBox).Text
             Assert.StartsWith("B-02-01-P", pallet)
-            Assert.Empty(Modal(Sub() Handle(f, "btnSave_Click")))
+            Assert.Empty(Modal(Sub() Click(f, "btnSave_Click")))
             Assert.Equal("Parts From A-01-02-MB Moved To " & pallet, CType(Member(f, "lblStatus"), Label).Text)
             Assert.Equal(0D, Qty("A-01-02-MB", "GLV-100"))
             Assert.Equal(2D, Qty(pallet, "GLV-100"))
@@ -486,12 +446,12 @@ Public Class BinMoveTests
         Try
             Dim from As TextBox = CType(Member(f, "txtFromBinName"), TextBox), [to] As TextBox = CType(Member(f, "txtToBinName"), TextBox)
             from.Text = "NO-SUCH-BIN" : [to].Text = "A-01-01"
-            Assert.Empty(Modal(Sub() Handle(f, "btnSave_Click")))
+            Assert.Empty(Modal(Sub() Click(f, "btnSave_Click")))
             Assert.Equal("From Bin Not found.", CType(Member(f, "lblStatus"), Label).Text)
 
             WS.Warehouse().CreateChildWarehouseLocation("A-01-02-MT", "", "A-01-02")
             from.Text = "A-01-02-MT" : [to].Text = "RECV-DOCK"
-            Assert.Equal(New String() {"Error: Bin A-01-02-MT is empty."}, Modal(Sub() Handle(f, "btnSave_Click")).ToArray())
+            Assert.Equal(New String() {"Error: Bin A-01-02-MT is empty."}, Modal(Sub() Click(f, "btnSave_Click")).ToArray())
             Assert.Equal("A-01-02-MT", from.Text)
         Finally
             Close(f, subMenu)
@@ -511,18 +471,18 @@ Public Class BinMoveTests
                                                    If Not TypeOf d Is frmDynamicInput Then Return False
                                                    asked.Add(d.Text)
                                                    CType(Member(d, "cmbEntry"), ComboBox).SelectedValue = 2
-                                                   Handle(d, "btnOk_Click")
+                                                   Click(d, "btnOk_Click")
                                                    Return True
                                                End Function))
             Assert.Equal(New String() {"Client Select", "Location Select"}, asked.ToArray())
             Dim from As TextBox = CType(Member(f, "txtFromBinName"), TextBox), [to] As TextBox = CType(Member(f, "txtToBinName"), TextBox)
             from.Text = "A-01-01" : [to].Text = "C-01-02"
-            Handle(f, "btnSave_Click")
+            Click(f, "btnSave_Click")
             Assert.Equal("From Bin Not found.", CType(Member(f, "lblStatus"), Label).Text)
 
             Dim q As Decimal = Qty("C-01-01", "TAPE-20")
             from.Text = "C-01-01"
-            Assert.Empty(Modal(Sub() Handle(f, "btnSave_Click")))
+            Assert.Empty(Modal(Sub() Click(f, "btnSave_Click")))
             Assert.Equal(0D, Qty("C-01-01", "TAPE-20"))
             Assert.Equal(q, Qty("C-01-02", "TAPE-20"))
         Finally

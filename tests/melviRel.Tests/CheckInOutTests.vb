@@ -26,42 +26,25 @@ Public Class CheckInOutTests
         Next
     End Sub
 
-    Private Shared Sub Login(ByVal user As String, ByVal password As String)
-        dsACTIVE_USER = WS.Support().UserLogin(user, password)
-        activeUserPermissionList = Nothing
-        SystemUtil.AfterLogin()
-    End Sub
-
     ''' <summary>Runs an action; a modal form whose title is among the choices gets what follows it (a frmDynamicInput: the
     ''' value chosen and OK; else a handler, then it is closed); any other modal form (a message) is closed. Gives the
     ''' titles or texts seen.</summary>
     Friend Shared Function Answer(ByVal action As Action, ByVal ParamArray choices() As Object) As List(Of String)
         Dim seen As New List(Of String), handled As New HashSet(Of Form)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal OrElse Not f.Visible OrElse Not handled.Add(f) Then Continue For
-                                   Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                   seen.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
-                                   Dim i As Integer = Array.IndexOf(choices, f.Text)
-                                   If i >= 0 AndAlso TypeOf choices(i + 1) Is Action(Of Form) Then
-                                       CType(choices(i + 1), Action(Of Form)).Invoke(f)
-                                       f.Close()
-                                   ElseIf TypeOf f Is frmDynamicInput AndAlso i >= 0 Then
-                                       CType(f, frmDynamicInput).cmbEntry.SelectedValue = choices(i + 1)
-                                       CType(f, frmDynamicInput).btnOk_Click(Nothing, EventArgs.Empty)
-                                   Else
-                                       f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action.Invoke()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        EachModal(action, Sub(f)
+                              If Not f.Visible OrElse Not handled.Add(f) Then Return
+                              seen.Add(MessageText(f, f.Text))
+                              Dim i As Integer = Array.IndexOf(choices, f.Text)
+                              If i >= 0 AndAlso TypeOf choices(i + 1) Is Action(Of Form) Then
+                                  CType(choices(i + 1), Action(Of Form)).Invoke(f)
+                                  f.Close()
+                              ElseIf TypeOf f Is frmDynamicInput AndAlso i >= 0 Then
+                                  CType(f, frmDynamicInput).cmbEntry.SelectedValue = choices(i + 1)
+                                  CType(f, frmDynamicInput).btnOk_Click(Nothing, EventArgs.Empty)
+                              Else
+                                  f.Close()
+                              End If
+                          End Sub)
         Return seen
     End Function
 
@@ -69,11 +52,7 @@ Public Class CheckInOutTests
     Private Shared Function Open(ByVal ParamArray choices() As Object) As frmCheckInOut
         Dim menu As New frmMenu()
         menu.Show()
-        Answer(Sub()
-                   For i As Integer = 0 To menu.lb.Items.Count - 1
-                       If menu.lb.Items(i).Text = "Check In / Out" Then menu.lb.SelectedIndex = i
-                   Next
-               End Sub, choices)
+        Answer(Sub() Choose(menu, "Check In / Out"), choices)
         Return Application.OpenForms.OfType(Of frmCheckInOut)().SingleOrDefault()
     End Function
 
@@ -92,7 +71,7 @@ Public Class CheckInOutTests
 
     ''' <summary>Enter in the last field, as the scanner ends a scan.</summary>
     Private Shared Sub Enter(ByVal f As Form, ByVal handler As String)
-        f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {Nothing, New KeyEventArgs(Keys.Enter)})
+        Click(f, handler, New KeyEventArgs(Keys.Enter))
     End Sub
 
     ''' <summary>Check Out: from bin, into type and whom, part, then quantity / lot and quantity / serial, and Enter.</summary>
@@ -238,11 +217,7 @@ Public Class CheckInOutTests
         Login("clerk1", "clerk1")
         Dim menu As New frmMenu()
         menu.Show()
-        Dim shown As List(Of String) = Answer(Sub()
-                                                  For i As Integer = 0 To menu.lb.Items.Count - 1
-                                                      If menu.lb.Items(i).Text = "Check In / Out" Then menu.lb.SelectedIndex = i
-                                                  Next
-                                              End Sub)
+        Dim shown As List(Of String) = Answer(Sub() Choose(menu, "Check In / Out"))
         Assert.StartsWith("Check In/Out is an add on module.", shown.Single())
         Assert.Empty(Application.OpenForms.OfType(Of frmCheckInOut)())
     End Sub

@@ -60,9 +60,7 @@ Public Class LoginTests
 
     <Fact>
     Public Sub MenuGreysWhatThePermissionsDeny()
-        dsACTIVE_USER = WS.Support().UserLogin("clerk1", "clerk1")
-        activeUserPermissionList = Nothing
-        SystemUtil.AfterLogin()
+        Screens.Login("clerk1", "clerk1")
         Using menu As New frmMenu()
             menu.Show()
             Dim grey As New Dictionary(Of String, Boolean)

@@ -23,19 +23,11 @@ Public Class MyTasksTests
         Next
     End Sub
 
-    Private Shared Sub Login(ByVal user As String, ByVal password As String)
-        dsACTIVE_USER = WS.Support().UserLogin(user, password)
-        activeUserPermissionList = Nothing
-        SystemUtil.AfterLogin()
-    End Sub
-
     ''' <summary>Main menu > My Tasks.</summary>
     Private Shared Function Open() As frmUserTaskList
         Dim menu As New frmMenu()
         menu.Show()
-        For i As Integer = 0 To menu.lb.Items.Count - 1
-            If menu.lb.Items(i).Text = "My Tasks" Then menu.lb.SelectedIndex = i
-        Next
+        Choose(menu, "My Tasks")
         Return Application.OpenForms.OfType(Of frmUserTaskList)().Single()
     End Function
 

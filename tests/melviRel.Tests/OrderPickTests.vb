@@ -19,11 +19,6 @@ Public Class OrderPickTests
         Me.Server = server
     End Sub
 
-    Private Shared Function Field(ByVal obj As Object, ByVal name As String) As Object
-        Dim f As FieldInfo = obj.GetType().GetField(name, Flags)
-        Return If(f Is Nothing, obj.GetType().GetProperty(name, Flags).GetValue(obj, Nothing), f.GetValue(obj))
-    End Function
-
     ''' <summary>Types into a box and presses Enter, as a scanner does (the combo takes each key).</summary>
     Private Shared Sub Scan(ByVal box As Control, ByVal text As String)
         box.Focus()
@@ -41,23 +36,11 @@ Public Class OrderPickTests
     ''' <summary>Runs an action; each dialog it opens is handed to answer (True: it was handled) or else closed.</summary>
     Private Shared Function WithDialogs(ByVal action As Action, ByVal answer As Func(Of Form, Boolean)) As List(Of String)
         Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Modal AndAlso f.Visible Then
-                                       Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       seen.Add(If(msg Is Nothing, f.GetType().Name, CStr(msg.GetValue(f))))
-                                       If Not answer(f) Then f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action.Invoke()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        EachModal(action, Sub(f)
+                              If Not f.Visible Then Return
+                              seen.Add(MessageText(f, f.GetType().Name))
+                              If Not answer(f) Then f.Close()
+                          End Sub)
         Return seen
     End Function
 
@@ -72,24 +55,16 @@ Public Class OrderPickTests
 
     Private Shared Function Login() As frmMenu
         Dim splash As New frmSplash
-        CType(Field(splash, "txtUserName"), TextBox).Text = "picker1"
-        CType(Field(splash, "txtPassword"), TextBox).Text = "pick1"
+        CType(Member(splash, "txtUserName"), TextBox).Text = "picker1"
+        CType(Member(splash, "txtPassword"), TextBox).Text = "pick1"
         Click(splash, "picLogin_Click")
-        Return CType(Field(splash, "frm"), frmMenu)
+        Return CType(Member(splash, "frm"), frmMenu)
     End Function
 
     ''' <summary>Signs picker1 in through the login handler (settings, bin filter of the user's depot), no menu left open.</summary>
     Private Shared Sub SignIn()
         Login().Close()
     End Sub
-
-    Private Shared Function Choose(ByVal menu As Form, ByVal item As String) As Form
-        Dim lb As Object = Field(menu, "lb")
-        For i As Integer = 0 To lb.Items.Count - 1
-            If lb.Items(i).Text = item Then lb.SelectedIndex = i
-        Next
-        Return CType(Field(menu, "frm"), Form)
-    End Function
 
     <Fact>
     Public Sub OrderPick_PicksAPlainALotAndASerializedLineFromTheirBins()
@@ -98,32 +73,32 @@ Public Class OrderPickTests
         Dim shipping As Form = Choose(menu, "Shipping / Receiving")
         Try
             Dim pick As frmPickOrder = CType(Choose(shipping, "Order Pick"), frmPickOrder)
-            Scan(Field(pick, "txtORD"), "SO-1001")
-            Assert.Equal("Acme Medical", Field(pick, "lblClientName").Text)
-            Assert.Equal("Boston Clinic", Field(pick, "lblClientLoc").Text)
+            Scan(Member(pick, "txtORD"), "SO-1001")
+            Assert.Equal("Acme Medical", Member(pick, "lblClientName").Text)
+            Assert.Equal("Boston Clinic", Member(pick, "lblClientLoc").Text)
 
-            Dim part As Control = Field(pick, "cmbPartNumber"), bin As Control = Field(pick, "txtWHSLocation"), entry As Control = Field(pick, "txtSerialNumber")
+            Dim part As Control = Member(pick, "cmbPartNumber"), bin As Control = Member(pick, "txtWHSLocation"), entry As Control = Member(pick, "txtSerialNumber")
             Scan(part, "GLV-100")
             Scan(bin, "A-01-01")
             Scan(entry, "4")
-            Assert.Equal("Saved...", Field(pick, "lblMessage").Text)
+            Assert.Equal("Saved...", Member(pick, "lblMessage").Text)
 
             Scan(part, "SYR-250")
             Scan(bin, "A-01-02")
             Dim shown As List(Of String) = WithDialogs(Sub() Scan(entry, "L2401"),
                                                        Function(f)
                                                            If TypeOf f IsNot frmPickOrderLotInfo Then Return False
-                                                           Assert.Equal("8", Field(f, "txtQty").Text)
-                                                           Field(f, "txtQty").Text = "3"
+                                                           Assert.Equal("8", Member(f, "txtQty").Text)
+                                                           Member(f, "txtQty").Text = "3"
                                                            Click(f, "btnOk_Click")
                                                            Return True
                                                        End Function)
             Assert.Contains("frmPickOrderLotInfo", shown)
-            Assert.Equal("SAVED...", Field(pick, "lblMessage").Text)
+            Assert.Equal("SAVED...", Member(pick, "lblMessage").Text)
 
             Scan(part, "PMP-900")
             Scan(entry, "PMP0001")
-            Assert.Equal("Saved...", Field(pick, "lblMessage").Text)
+            Assert.Equal("Saved...", Member(pick, "lblMessage").Text)
             Dialogs.Run(Sub() pick.Close())
         Finally
             shipping.Close()
@@ -148,10 +123,10 @@ Public Class OrderPickTests
         Try
             orderPick = Choose(shipping, "Order Pick")
             Dim pick As frmPickPrePickedAssets = CType(Choose(orderPick, "Pick Pre Assets"), frmPickPrePickedAssets)
-            Scan(Field(pick, "txtORD"), "SO-1002")
-            Assert.False(Field(pick, "txtORD").Enabled)
-            Scan(Field(pick, "txtSN"), "PMP0003")
-            Assert.Equal("Saved...", Field(pick, "lblMessage").Text)
+            Scan(Member(pick, "txtORD"), "SO-1002")
+            Assert.False(Member(pick, "txtORD").Enabled)
+            Scan(Member(pick, "txtSN"), "PMP0003")
+            Assert.Equal("Saved...", Member(pick, "lblMessage").Text)
             pick.Close()
         Finally
             modCommonVariables.Settings = saved
@@ -170,15 +145,15 @@ Public Class OrderPickTests
         SignIn()
         Using pick As New frmPickPrePickedAssets
             pick.Show()
-            Dim order As Control = Field(pick, "txtORD"), msg As Control = Field(pick, "lblMessage")
+            Dim order As Control = Member(pick, "txtORD"), msg As Control = Member(pick, "lblMessage")
             Scan(order, "SO-1001")
             Assert.Equal("The order does not contain any PrePicked Assets", msg.Text)
             Scan(order, "SO-1003")
             Assert.Equal("The transaction needs to be fully Pre-Picked before it can be picked.", msg.Text)
             Scan(order, "SO-1002")
-            Scan(Field(pick, "txtSN"), "PMP0002")
+            Scan(Member(pick, "txtSN"), "PMP0002")
             Assert.Equal("The information given does not match any unfulfilled PrePicked assets!", msg.Text)
-            Scan(Field(pick, "txtSN"), "NO-SUCH-SN")
+            Scan(Member(pick, "txtSN"), "NO-SUCH-SN")
             Assert.Equal("This serial number does not exist.", msg.Text)
         End Using
         Assert.Equal("3", Row("Assets", "SerialNumber", "PMP0002").Element("WarehouseLocationID").Value)
@@ -189,11 +164,11 @@ Public Class OrderPickTests
         SignIn()
         Using pick As New frmPickOrder
             pick.Show()
-            Scan(Field(pick, "txtORD"), "SO-9999")
-            Assert.Equal("Bad Sales Order", Field(pick, "lblMessage").Text)
-            Scan(Field(pick, "txtORD"), "SO-1003")
-            Assert.Equal("The transaction needs to be fully Pre-Picked before it can be picked.", Field(pick, "lblMessage").Text)
-            Assert.True(Field(pick, "txtORD").Enabled)
+            Scan(Member(pick, "txtORD"), "SO-9999")
+            Assert.Equal("Bad Sales Order", Member(pick, "lblMessage").Text)
+            Scan(Member(pick, "txtORD"), "SO-1003")
+            Assert.Equal("The transaction needs to be fully Pre-Picked before it can be picked.", Member(pick, "lblMessage").Text)
+            Assert.True(Member(pick, "txtORD").Enabled)
         End Using
     End Sub
 
@@ -203,9 +178,9 @@ Public Class OrderPickTests
         SignIn()
         Using pick As New frmPickOrder
             pick.Show()
-            Scan(Field(pick, "txtORD"), "SO-1001")
-            Dim bin As Control = Field(pick, "txtWHSLocation"), entry As Control = Field(pick, "txtSerialNumber"), msg As Control = Field(pick, "lblMessage")
-            Scan(Field(pick, "cmbPartNumber"), "GLV-100")
+            Scan(Member(pick, "txtORD"), "SO-1001")
+            Dim bin As Control = Member(pick, "txtWHSLocation"), entry As Control = Member(pick, "txtSerialNumber"), msg As Control = Member(pick, "lblMessage")
+            Scan(Member(pick, "cmbPartNumber"), "GLV-100")
             Scan(bin, "Z-99-99")
             Scan(entry, "1")
             Assert.Equal("Error - Check Bin", msg.Text)
@@ -225,15 +200,15 @@ Public Class OrderPickTests
         SignIn()
         Using pick As New frmPickOrder
             pick.Show()
-            Scan(Field(pick, "txtORD"), "MO-2001")
-            Assert.Equal("SO-1002", Field(pick, "txtORD").Text)
-            Dim bin As Control = Field(pick, "txtWHSLocation"), entry As Control = Field(pick, "txtSerialNumber")
-            Scan(Field(pick, "cmbPartNumber"), "GLV-100")
+            Scan(Member(pick, "txtORD"), "MO-2001")
+            Assert.Equal("SO-1002", Member(pick, "txtORD").Text)
+            Dim bin As Control = Member(pick, "txtWHSLocation"), entry As Control = Member(pick, "txtSerialNumber")
+            Scan(Member(pick, "cmbPartNumber"), "GLV-100")
             Scan(bin, "A-01-02")
             Assert.Contains("The information given does not match any unfulfilled PrePicked items!", Dialogs.Run(Sub() Scan(entry, "5")))
             Scan(bin, "A-01-01")
             Scan(entry, "5")
-            Assert.Equal("Saved...", Field(pick, "lblMessage").Text)
+            Assert.Equal("Saved...", Member(pick, "lblMessage").Text)
             Dialogs.Run(Sub() pick.Close())
         End Using
         Assert.Equal("5", Row("PrePicks", "PreDocumentLineItemID", "2").Element("QTYPicked").Value)
@@ -246,28 +221,28 @@ Public Class OrderPickTests
         SignIn()
         Using pick As New frmPickOrder
             pick.Show()
-            Scan(Field(pick, "txtORD"), "SO-1001")
-            Scan(Field(pick, "cmbPartNumber"), "SYR-250")
-            Scan(Field(pick, "txtWHSLocation"), "A-01-02")
-            Dim entry As Control = Field(pick, "txtSerialNumber"), status As String = Nothing, yes As Boolean = False
+            Scan(Member(pick, "txtORD"), "SO-1001")
+            Scan(Member(pick, "cmbPartNumber"), "SYR-250")
+            Scan(Member(pick, "txtWHSLocation"), "A-01-02")
+            Dim entry As Control = Member(pick, "txtSerialNumber"), status As String = Nothing, yes As Boolean = False
             Dim answer As Func(Of Form, Boolean) = Function(f)
                                                        If TypeOf f IsNot frmPickOrderLotInfo Then
                                                            If yes Then f.DialogResult = DialogResult.Yes
                                                            Return yes
                                                        End If
                                                        If status IsNot Nothing OrElse Application.OpenForms.Cast(Of Form)().Any(Function(x) x.GetType().Name = "MessageBoxForm") Then Return True
-                                                       Field(f, "txtQty").Text = CStr(before + 1)
+                                                       Member(f, "txtQty").Text = CStr(before + 1)
                                                        Click(f, "btnOk_Click")
-                                                       status = Field(f, "lblStatus").Text
+                                                       status = Member(f, "lblStatus").Text
                                                        Return True
                                                    End Function
             Dim shown As List(Of String) = WithDialogs(Sub() Scan(entry, "L2402"), answer)
             Assert.Contains("Lot L2401 expires sooner (" & New Date(2027, 6, 30).ToShortDateString() & ")." & vbNewLine & vbNewLine & "Are you sure you want to pick this lot?", shown)
-            Assert.Equal("Select another lot?", Field(pick, "lblMessage").Text)
+            Assert.Equal("Select another lot?", Member(pick, "lblMessage").Text)
             yes = True
             WithDialogs(Sub() Scan(entry, "L2402"), answer)
             Assert.Equal("Only " & before & " of lot L2402 in bin A-01-02." & vbNewLine, status)
-            Assert.Equal("Canceled - not saved", Field(pick, "lblMessage").Text)
+            Assert.Equal("Canceled - not saved", Member(pick, "lblMessage").Text)
             Dialogs.Run(Sub() pick.Close())
         End Using
         Assert.Equal(before, StockOf("2", "2", "2"))
@@ -289,16 +264,16 @@ Public Class OrderPickTests
         Try
             Using pick As New frmPickOrder
                 pick.Show()
-                Scan(Field(pick, "txtORD"), "SO-1004")
-                Scan(Field(pick, "cmbPartNumber"), "TAPE-20")
-                Scan(Field(pick, "txtWHSLocation"), "A-01-01")
-                Scan(Field(pick, "txtSerialNumber"), "6")
+                Scan(Member(pick, "txtORD"), "SO-1004")
+                Scan(Member(pick, "cmbPartNumber"), "TAPE-20")
+                Scan(Member(pick, "txtWHSLocation"), "A-01-01")
+                Scan(Member(pick, "txtSerialNumber"), "6")
                 Dim result As String = Nothing
                 Dim shown As List(Of String) = WithDialogs(Sub() Click(pick, "btnNew_Click"),
                                                            Function(f)
                                                                If TypeOf f Is frmDynamicMassLabelPrint Then
                                                                    Click(f, "btnPrint_Click")
-                                                                   result = Field(f, "lblErrorSuccess").Text
+                                                                   result = Member(f, "lblErrorSuccess").Text
                                                                    Return False
                                                                End If
                                                                f.DialogResult = DialogResult.Yes
@@ -307,7 +282,7 @@ Public Class OrderPickTests
                 Assert.Contains(shown, Function(m) m.StartsWith("Would you like to create a back order?"))
                 Assert.Equal(New String() {"Back order created!", "frmDynamicMassLabelPrint"}, shown.Where(Function(m) m.StartsWith("Back") OrElse m.StartsWith("frm")).ToArray())
                 Assert.Equal("The label was sent to the printer", result)
-                Assert.True(Field(pick, "txtORD").Enabled)
+                Assert.True(Member(pick, "txtORD").Enabled)
             End Using
             Assert.True(printed.Wait(5000))
             Assert.Contains("^FDSO-1004^FS", printed.Result)

@@ -21,9 +21,7 @@ Public Class ReceivingTests
     Public Sub New(ByVal server As WarehouseServerFixture)
         Me.Server = server
         Common.UpdateWS()
-        dsACTIVE_USER = WS.Support().UserLogin("picker1", "pick1")
-        activeUserPermissionList = Nothing
-        SystemUtil.AfterLogin()
+        Login("picker1", "pick1")
         AddHandler Watchdog.Tick, Sub()
                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
                                           Console.WriteLine("Unanswered: " & If(f.GetType().GetField("msgbox_text", Flags)?.GetValue(f), f.Text))
@@ -44,30 +42,10 @@ Public Class ReceivingTests
         SystemUtil.AfterLogin()
     End Sub
 
-    Private Shared Function Field(ByVal obj As Object, ByVal name As String) As Object
-        Dim t As Type = obj.GetType()
-        Do
-            Dim f As FieldInfo = t.GetField(name, Flags)
-            If f IsNot Nothing Then Return f.GetValue(obj)
-            Dim p As PropertyInfo = t.GetProperty(name, Flags)
-            If p IsNot Nothing Then Return p.GetValue(obj, Nothing)
-            t = t.BaseType
-        Loop
-    End Function
-
     Private Shared Sub Enter(ByVal form As Object, ByVal box As String, ByVal text As String, ByVal handler As String)
-        CType(Field(form, box), TextBox).Text = text
-        form.GetType().GetMethod(handler, Flags).Invoke(form, New Object() {Nothing, New KeyPressEventArgs(ChrW(13))})
+        CType(Member(form, box), TextBox).Text = text
+        PressEnter(form, handler)
     End Sub
-
-    ''' <summary>Opens an entry of a menu form's list as a tap does; the form it opens.</summary>
-    Private Shared Function Choose(ByVal menu As Form, ByVal entry As String) As Form
-        Dim lb As Object = Field(menu, "lb")
-        For i As Integer = 0 To lb.Items.Count - 1
-            If lb.Items(i).Text = entry Then lb.SelectedIndex = i
-        Next
-        Return CType(Field(menu, "frm"), Form)
-    End Function
 
     ''' <summary>Runs code that opens modal forms: each new one in turn goes to the next answer (then is left to
     ''' close itself), one with no answer left is closed; gives the texts of all of them.</summary>
@@ -76,35 +54,23 @@ Public Class ReceivingTests
         Dim done As New Dictionary(Of Form, Date)
         Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
         Dim queue As New Queue(Of Action(Of Form))(answers)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal OrElse Not f.Visible OrElse before.Contains(f) Then Continue For
-                                   If done.ContainsKey(f) Then
-                                       If Now > done(f).AddSeconds(5) Then f.Close()
-                                       Continue For
-                                   End If
-                                   done(f) = Now
-                                   Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", Flags)
-                                   seen.Add(If(msg Is Nothing, f.GetType().Name, CStr(msg.GetValue(f))))
-                                   If queue.Count > 0 Then queue.Dequeue().Invoke(f) Else f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action.Invoke()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        EachModal(action, Sub(f)
+                              If Not f.Visible OrElse before.Contains(f) Then Return
+                              If done.ContainsKey(f) Then
+                                  If Now > done(f).AddSeconds(5) Then f.Close()
+                                  Return
+                              End If
+                              done(f) = Now
+                              seen.Add(MessageText(f, f.GetType().Name))
+                              If queue.Count > 0 Then queue.Dequeue().Invoke(f) Else f.Close()
+                          End Sub)
         Return seen
     End Function
 
     ''' <summary>Answers a message box with one of its buttons (closes another form).</summary>
     Private Shared Function Press(ByVal button As String) As Action(Of Form)
         Return Sub(f)
-                   Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = button)
-                   If b Is Nothing Then f.Close() Else b.PerformClick()
+                   If Not Dialogs.Press(f, button) Then f.Close()
                End Sub
     End Function
 
@@ -120,12 +86,8 @@ Public Class ReceivingTests
         Return Server.Table(table).Elements(table).FirstOrDefault(Function(r) Enumerable.Range(0, pairs.Length \ 2).All(Function(i) CStr(r.Element(pairs(2 * i))) = pairs(2 * i + 1)))
     End Function
 
-    Private Shared Sub Click(ByVal form As Object, ByVal handler As String)
-        form.GetType().GetMethod(handler, Flags).Invoke(form, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
     Private Shared Function Message(ByVal form As Object) As String
-        Return CType(Field(form, "lblMessage"), Control).Text
+        Return CType(Member(form, "lblMessage"), Control).Text
     End Function
 
     <Fact>
@@ -143,14 +105,14 @@ Public Class ReceivingTests
             Assert.Equal("Successfully received 20!", Message(rec))
             ' the part picked from the order's list; a new lot asks for its expiry (frmLotAdd), then for the quantity
             Drive(Sub() Click(rec, "btnPartList_Click"), Sub(f)
-                                                            CType(Field(f, "dgLookup"), DataGrid).CurrentRowIndex = 1
+                                                            CType(Member(f, "dgLookup"), DataGrid).CurrentRowIndex = 1
                                                             Click(f, "btnOpen_Click")
                                                         End Sub)
             Enter(rec, "txtInput", rec.txtInput.Text, "txtInput_KeyPress")
             Assert.Equal("SYR-250", rec.lblInstruction2.Text)
             Assert.Equal(New String() {"frmLotAdd"}, Drive(Sub() Enter(rec, "txtInput", "L2403", "txtInput_KeyPress"),
                                                            Sub(f)
-                                                               CType(Field(f, "dateTimeControl"), DateTimePicker).Value = New Date(2030, 12, 31)
+                                                               CType(Member(f, "dateTimeControl"), DateTimePicker).Value = New Date(2030, 12, 31)
                                                                Click(f, "btnOk_Click")
                                                            End Sub).ToArray())
             Enter(rec, "txtInput", "4", "txtInput_KeyPress")
@@ -159,7 +121,7 @@ Public Class ReceivingTests
             Enter(rec, "txtInput", "PMP-900", "txtInput_KeyPress")
             Assert.Equal(New String() {"frmAssetAdd"}, Drive(Sub() Enter(rec, "txtInput", "PMP2001", "txtInput_KeyPress"),
                                                              Sub(f)
-                                                                 CType(Field(f, "txtCust1"), TextBox).Text = "2.1"
+                                                                 CType(Member(f, "txtCust1"), TextBox).Text = "2.1"
                                                                  Click(f, "btnOk_Click")
                                                              End Sub).ToArray())
             Assert.Equal("Successfully received!", Message(rec))
@@ -173,7 +135,7 @@ Public Class ReceivingTests
             ' closing a short order: yes, close it, and give the reason of the first short line
             Dim shown As List(Of String) = Drive(Sub() rec.Close(), Press("Yes"),
                                                  Sub(f)
-                                                     CType(CType(Field(f, "alDiscrepancyRows"), ArrayList)(0), frmDiscrepancy2.DiscrepancyRow).cmbReason.SelectedIndex = 1
+                                                     CType(CType(Member(f, "alDiscrepancyRows"), ArrayList)(0), frmDiscrepancy2.DiscrepancyRow).cmbReason.SelectedIndex = 1
                                                      f.GetType().GetMethod("menTop_SaveAndClose", Flags).Invoke(f, Nothing)
                                                  End Sub)
             Assert.Equal(New String() {"This receive order is not complete.  Are you sure you would like to close it?", "frmDiscrepancy2"}, shown.ToArray())
@@ -206,14 +168,14 @@ Public Class ReceivingTests
             ' the header of the order
             Dim header As String = Nothing
             Drive(Sub() Click(rec, "picInfo_Click"), Sub(f)
-                                                          header = CType(Field(f, "txtResult"), TextBox).Text
+                                                          header = CType(Member(f, "txtResult"), TextBox).Text
                                                           f.Close()
                                                       End Sub)
             Assert.Contains("Vendor:" & vbCrLf & "    Northwind Tape", header)
             rec.txtWHSLocation.Text = "A-01-01"
             ' the quantity in cartons of 6 (frmUoMCalc)
             Assert.Equal(New String() {"frmUoMCalc"}, Drive(Sub() Click(rec, "btnUoM_Click"), Sub(f)
-                                                                                                 CType(Field(f, "txtQty"), TextBox).Text = "2"
+                                                                                                 CType(Member(f, "txtQty"), TextBox).Text = "2"
                                                                                                  Click(f, "btnCalc_Click")
                                                                                              End Sub).ToArray())
             Assert.Equal("12", rec.txtSerialNumber.Text)
@@ -316,7 +278,7 @@ Public Class ReceivingTests
         Dim second As String = Nothing
         Dim rec As New frmPOReceive2()
         Drive(Sub() rec.Show(), DocNumber("PO-9999"), Sub(f)
-                                                           second = CType(Field(f, "lblMessage"), Label).Text
+                                                           second = CType(Member(f, "lblMessage"), Label).Text
                                                            Click(f, "btnCancel_Click")
                                                        End Sub)
         Assert.Equal("This Purchase Order was not found or has already been received.", second)
@@ -332,10 +294,10 @@ Public Class ReceivingTests
         Dim formatError As String = Nothing
         Dim shown As List(Of String) = Drive(Sub() Enter(rec, "txtInput", "PMP0001", "txtInput_KeyPress"),
                                              Sub(f)
-                                                 CType(Field(f, "txtCust1"), TextBox).Text = "abc"
+                                                 CType(Member(f, "txtCust1"), TextBox).Text = "abc"
                                                  Click(f, "btnOk_Click")
                                                  formatError = Message(f)
-                                                 CType(Field(f, "txtCust1"), TextBox).Text = "3.0"
+                                                 CType(Member(f, "txtCust1"), TextBox).Text = "3.0"
                                                  Click(f, "btnOk_Click")
                                              End Sub)
         Assert.Equal("Invalid format for Firmware", formatError)
@@ -358,11 +320,11 @@ Public Class ReceivingTests
         Dim refused As String = Nothing
         Dim shown As List(Of String) = Drive(Sub() Click(rec, "btnSave_Click"),
                                              Sub(f)
-                                                 CType(Field(f, "txtQty"), TextBox).Text = "6"
-                                                 CType(Field(f, "dateTimeControl"), TextBox).Text = "01/01/2020"
+                                                 CType(Member(f, "txtQty"), TextBox).Text = "6"
+                                                 CType(Member(f, "dateTimeControl"), TextBox).Text = "01/01/2020"
                                                  Click(f, "btnOk_Click")
-                                                 refused = CType(Field(f, "lblStatus"), Label).Text
-                                                 CType(Field(f, "dateTimeControl"), TextBox).Text = "12/31/2030"
+                                                 refused = CType(Member(f, "lblStatus"), Label).Text
+                                                 CType(Member(f, "dateTimeControl"), TextBox).Text = "12/31/2030"
                                                  Click(f, "btnOk_Click")
                                              End Sub)
         Assert.Equal(New String() {"frmLotAdd"}, shown.ToArray())
@@ -443,9 +405,9 @@ Public Class ReceivingTests
         Dim refused As List(Of String) = Nothing
         Dim shown As List(Of String) = Drive(Sub() Click(pre, "btnNewBin_Click"),
                                              Sub(f)
-                                                 CType(Field(f, "txtParentBin"), TextBox).Text = "Q-00"
+                                                 CType(Member(f, "txtParentBin"), TextBox).Text = "Q-00"
                                                  refused = Drive(Sub() Click(f, "btnSave_Click"))
-                                                 CType(Field(f, "txtParentBin"), TextBox).Text = "B-02-01"
+                                                 CType(Member(f, "txtParentBin"), TextBox).Text = "B-02-01"
                                                  Click(f, "btnSave_Click")
                                              End Sub)
         Assert.Equal(New String() {"frmCreateChildBin"}, shown.ToArray())

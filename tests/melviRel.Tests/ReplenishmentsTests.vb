@@ -18,19 +18,14 @@ Public Class ReplenishmentsTests
 
     Public Sub New(ByVal server As WarehouseServerFixture)
         Me.Server = server
-        dsACTIVE_USER = WS.Support().UserLogin("picker1", "pick1")
-        activeUserPermissionList = Nothing
-        SystemUtil.AfterLogin()
+        Login("picker1", "pick1")
     End Sub
 
     ''' <summary>Bin Move / Put Away > Replenishments, as the sub menu opens it.</summary>
     Private Function Open() As frmReplenishmentsAdv
         Using menu As New frmSubMenu2()
             menu.Show()
-            Dim lb As Object = menu.lb
-            For i As Integer = 0 To lb.Items.Count - 1
-                If lb.Items(i).Text = "Replenishments" Then lb.SelectedIndex = i
-            Next
+            Choose(menu, "Replenishments")
         End Using
         Return Application.OpenForms.OfType(Of frmReplenishmentsAdv)().Single()
     End Function

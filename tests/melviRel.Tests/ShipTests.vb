@@ -18,9 +18,7 @@ Public Class ShipTests
 
     Public Sub New(ByVal server As WarehouseServerFixture)
         Me.Server = server
-        dsACTIVE_USER = WS.Support().UserLogin("picker1", "pick1")
-        activeUserPermissionList = Nothing
-        SystemUtil.AfterLogin()
+        Login("picker1", "pick1")
     End Sub
 
     ''' <summary>Settings of the server plus some set on the device.</summary>
@@ -37,36 +35,25 @@ Public Class ShipTests
     ''' any other (a message box) is closed. Gives the texts of the closed ones.</summary>
     Private Shared Function Drive(ByVal action As Action, ByVal ParamArray answers() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
         Dim seen As New List(Of String), done As New HashSet(Of Form), failure As Exception = Nothing
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.InvokeRequired OrElse Not f.Modal OrElse Not f.Visible OrElse done.Contains(f) Then Continue For
-                                   done.Add(f)
-                                   Dim a = answers.FirstOrDefault(Function(x) x.Key Is f.GetType())
-                                   If a.Value IsNot Nothing Then
-                                       Dim form As Form = f
-                                       f.BeginInvoke(New MethodInvoker(Sub()
-                                                                           Try
-                                                                               a.Value.Invoke(form)
-                                                                           Catch ex As Exception
-                                                                               failure = If(failure, ex)
-                                                                               form.Close()
-                                                                           End Try
-                                                                       End Sub))
-                                   Else
-                                       Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       seen.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
-                                       f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action.Invoke()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        EachModal(action, Sub(f)
+                              If f.InvokeRequired OrElse Not f.Visible OrElse done.Contains(f) Then Return
+                              done.Add(f)
+                              Dim a = answers.FirstOrDefault(Function(x) x.Key Is f.GetType())
+                              If a.Value IsNot Nothing Then
+                                  Dim form As Form = f
+                                  f.BeginInvoke(New MethodInvoker(Sub()
+                                                                      Try
+                                                                          a.Value.Invoke(form)
+                                                                      Catch ex As Exception
+                                                                          failure = If(failure, ex)
+                                                                          form.Close()
+                                                                      End Try
+                                                                  End Sub))
+                              Else
+                                  seen.Add(MessageText(f, f.Text))
+                                  f.Close()
+                              End If
+                          End Sub)
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Return seen
     End Function
@@ -77,11 +64,8 @@ Public Class ShipTests
 
     ''' <summary>Chooses a sub menu entry by its text, as a tap does, and gives the screen it opened.</summary>
     Private Shared Function Open(ByVal menu As frmSubMenu1, ByVal item As String) As Form
-        Dim lb As Object = menu.lb
         Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-        For i As Integer = 0 To lb.Items.Count - 1
-            If lb.Items(i).Text = item Then lb.SelectedIndex = i
-        Next
+        Choose(menu, item)
         Return Application.OpenForms.Cast(Of Form)().Except(before).SingleOrDefault()
     End Function
 

@@ -86,14 +86,19 @@ End Class
 Public Module Dialogs
     Public Function Run(ByVal action As Action) As List(Of String)
         Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 100}
+        EachModal(action, Sub(f)
+                              seen.Add(MessageText(f, AllText(f)))
+                              f.Close()
+                          End Sub)
+        Return seen
+    End Function
+
+    ''' <summary>Runs an action while a timer hands each modal form open to modal (every interval ms).</summary>
+    Public Sub EachModal(ByVal action As Action, ByVal modal As Action(Of Form), Optional ByVal interval As Integer = 100)
+        Dim t As New Timer With {.Interval = interval}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Modal Then
-                                       Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       seen.Add(If(msg Is Nothing, AllText(f), CStr(msg.GetValue(f))))
-                                       f.Close()
-                                   End If
+                                   If f.Modal Then modal(f)
                                Next
                            End Sub
         t.Start()
@@ -103,20 +108,74 @@ Public Module Dialogs
             t.Stop()
             t.Dispose()
         End Try
-        Return seen
+    End Sub
+
+    ''' <summary>The text of a message box (kept in its field msgbox_text); otherwise for any other form.</summary>
+    Public Function MessageText(ByVal f As Form, ByVal otherwise As String) As String
+        Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return If(msg Is Nothing, otherwise, CStr(msg.GetValue(f)))
     End Function
 
     Private Function AllText(ByVal c As Control) As String
         Return c.Text & " " & String.Join(" ", c.Controls.Cast(Of Control)().Select(Function(x) AllText(x)))
     End Function
 
-    ''' <summary>Calls a form's own (private) event handler, as the click or key would.</summary>
-    Public Sub Click(ByVal target As Object, ByVal handler As String)
-        target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, New Object() {Nothing, EventArgs.Empty})
+    ''' <summary>Presses the button of that text on a form (True), if it has one.</summary>
+    Public Function Press(ByVal c As Control, ByVal text As String) As Boolean
+        For Each x As Control In c.Controls
+            If (TypeOf x Is Button AndAlso x.Text.Replace("&", "") = text) Then
+                CType(x, Button).PerformClick()
+                Return True
+            End If
+            If Press(x, text) Then Return True
+        Next
+        Return False
+    End Function
+
+    ''' <summary>Calls a form's own (private) event handler, as the click or key would (e: the key's arguments).</summary>
+    Public Sub Click(ByVal target As Object, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
+        target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, New Object() {Nothing, If(e, EventArgs.Empty)})
+    End Sub
+
+    ''' <summary>Calls a form's KeyPress handler with Enter, as a scanner ends a scan.</summary>
+    Public Sub PressEnter(ByVal target As Object, ByVal handler As String)
+        Click(target, handler, New KeyPressEventArgs(ChrW(13)))
     End Sub
 
     ''' <summary>A form's control by its field (the device's designer names no controls).</summary>
     Public Function Find(ByVal f As Control, ByVal name As String) As Control
-        Return CType(f.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f, Nothing), Control)
+        Return CType(Member(f, name), Control)
+    End Function
+
+    ''' <summary>A member of an object: a WithEvents field (a property) or a plain field, of its type or a base type.</summary>
+    Public Function Member(ByVal obj As Object, ByVal name As String) As Object
+        Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim t As Type = obj.GetType()
+        Do
+            Dim p As PropertyInfo = t.GetProperty(name, Flags)
+            If p IsNot Nothing Then Return p.GetValue(obj, Nothing)
+            Dim f As FieldInfo = t.GetField(name, Flags)
+            If f IsNot Nothing Then Return f.GetValue(obj)
+            t = t.BaseType
+        Loop
+    End Function
+End Module
+
+''' <summary>Signing in and opening screens from the menus, as the tests begin.</summary>
+Public Module Screens
+    ''' <summary>Logs a user in behind the licence check: UserLogin, then SystemUtil.AfterLogin.</summary>
+    Public Sub Login(ByVal user As String, ByVal password As String)
+        dsACTIVE_USER = WS.Support().UserLogin(user, password)
+        activeUserPermissionList = Nothing
+        SystemUtil.AfterLogin()
+    End Sub
+
+    ''' <summary>Opens an entry of a menu form's list as a tap does; the form it opened.</summary>
+    Public Function Choose(ByVal menu As Form, ByVal entry As String) As Form
+        Dim lb As Object = Member(menu, "lb")
+        For i As Integer = 0 To lb.Items.Count - 1
+            If lb.Items(i).Text = entry Then lb.SelectedIndex = i
+        Next
+        Return CType(Member(menu, "frm"), Form)
     End Function
 End Module

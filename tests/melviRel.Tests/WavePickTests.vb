@@ -14,7 +14,6 @@ Imports Xunit
 Public Class WavePickTests
     Implements IClassFixture(Of WarehouseServerFixture)
     Private ReadOnly Server As WarehouseServerFixture
-    Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
 
     Public Sub New(ByVal server As WarehouseServerFixture)
         Me.Server = server
@@ -22,30 +21,15 @@ Public Class WavePickTests
 
     ''' <summary>Logs picker1 in behind the licence check, with these settings added to the server's.</summary>
     Private Shared Sub Login(ByVal extraSettings As String, Optional ByVal user As String = "picker1", Optional ByVal password As String = "pick1")
-        dsACTIVE_USER = WS.Support().UserLogin(user, password)
-        activeUserPermissionList = Nothing
-        SystemUtil.AfterLogin()
+        Screens.Login(user, password)
         Settings = New DeviceSettings(dsACTIVE_USER.Tables("Settings").Rows(0)(0) & ";" & extraSettings, Nothing)
     End Sub
-
-    Private Shared Function Member(ByVal obj As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = obj.GetType().GetProperty(name, Flags)
-        Return If(p IsNot Nothing, p.GetValue(obj, Nothing), obj.GetType().GetField(name, Flags).GetValue(obj))
-    End Function
 
     ''' <summary>Shipping / Receiving > Wave Pick, as the sub menu opens it; gives the screen it opened.</summary>
     Private Shared Function OpenWavePick(ByVal subMenu As frmSubMenu1) As Form
         subMenu.Show()
-        Dim lb As Object = Member(subMenu, "lb")
-        For i As Integer = 0 To lb.Items.Count - 1
-            If lb.Items(i).Text = "Wave Pick" Then lb.SelectedIndex = i
-        Next
-        Return CType(Member(subMenu, "frm"), Form)
+        Return Choose(subMenu, "Wave Pick")
     End Function
-
-    Private Shared Sub Key(ByVal target As Object, ByVal handler As String)
-        target.GetType().GetMethod(handler, Flags).Invoke(target, New Object() {Nothing, New KeyPressEventArgs(ChrW(13))})
-    End Sub
 
     ''' <summary>Runs code that opens modal dialogs: each message box is answered by answer(text) (None: closed), each
     ''' other new dialog is handed to fill, which confirms it (True), leaves it to be closed (False) or is asked again
@@ -53,32 +37,22 @@ Public Class WavePickTests
     Private Shared Function Answering(ByVal action As Action, Optional ByVal answer As Func(Of String, DialogResult) = Nothing, Optional ByVal fill As Func(Of Form, Boolean?) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
         Dim handled As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not f.Modal OrElse f.IsDisposed OrElse handled.Contains(f) Then Continue For
-                                   Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                   If msg IsNot Nothing Then
-                                       handled.Add(f)
-                                       seen.Add(CStr(msg.GetValue(f)))
-                                       Dim r As DialogResult = If(answer Is Nothing, DialogResult.None, answer(CStr(msg.GetValue(f))))
-                                       If r = DialogResult.None Then f.Close() Else f.DialogResult = r
-                                   Else
-                                       Dim done As Boolean? = If(fill Is Nothing, False, fill(f))
-                                       If Not done.HasValue Then Continue For
-                                       handled.Add(f)
-                                       seen.Add(f.Text)
-                                       If Not done.Value Then f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action.Invoke()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        EachModal(action, Sub(f)
+                              If f.IsDisposed OrElse handled.Contains(f) Then Return
+                              Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                              If msg IsNot Nothing Then
+                                  handled.Add(f)
+                                  seen.Add(CStr(msg.GetValue(f)))
+                                  Dim r As DialogResult = If(answer Is Nothing, DialogResult.None, answer(CStr(msg.GetValue(f))))
+                                  If r = DialogResult.None Then f.Close() Else f.DialogResult = r
+                              Else
+                                  Dim done As Boolean? = If(fill Is Nothing, False, fill(f))
+                                  If Not done.HasValue Then Return
+                                  handled.Add(f)
+                                  seen.Add(f.Text)
+                                  If Not done.Value Then f.Close()
+                              End If
+                          End Sub)
         Return seen
     End Function
 
@@ -105,7 +79,7 @@ Public Class WavePickTests
     ''' <summary>Types into a field of the screen and presses Enter; gives the messages shown.</summary>
     Private Shared Function Scan(ByVal f As Form, ByVal field As String, ByVal text As String, Optional ByVal fill As Func(Of Form, Boolean?) = Nothing) As String
         Find(f, field).Text = text
-        Return String.Join(" | ", Answering(Sub() Key(f, field & "_KeyPress"), Nothing, fill))
+        Return String.Join(" | ", Answering(Sub() PressEnter(f, field & "_KeyPress"), Nothing, fill))
     End Function
 
     Private Shared Function Guide(ByVal f As Form) As String
@@ -363,7 +337,7 @@ Public Class WavePickTests
                 Function(finder)
                     seen.Add(String.Join(",", CType(CType(Find(finder, "dgSearch_Waves"), DataGrid).DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("TaskName")))))
                     Find(finder, "txtSearch").Text = "WAVE-02"
-                    seen.AddRange(Answering(Sub() Key(finder, "txtSearch_TextChanged"), Nothing,
+                    seen.AddRange(Answering(Sub() PressEnter(finder, "txtSearch_TextChanged"), Nothing,
                         Function(viewer)
                             Dim grid As DataGrid = CType(Find(viewer, "dgAttributes"), DataGrid)
                             Dim t As DataTable = CType(grid.DataSource, DataTable)
