@@ -355,7 +355,7 @@ Public Class Common
                         End While
                         If Not frm.bDownloadCancelled Then
                             MsgBox("Download complete. Click OK to install update.")
-                            System.Diagnostics.Process.Start("wceload", "/noaskdest /delete 0 " & strFile)
+                            System.Diagnostics.Process.Start("wceload", "/noaskdest /delete 0 """ & strFile & """")
                             Application.Exit()
                         End If
                     End Using

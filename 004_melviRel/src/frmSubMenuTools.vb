@@ -92,6 +92,7 @@ Partial Public Class frmSubMenuTools
           Case "Device Update"
             If MsgBox("Check for updates?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
               Common.Update2()
+              If IsDisposed Then Return ' the install ended the program: its forms are gone
             End If
         End Select
 

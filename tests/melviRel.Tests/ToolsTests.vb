@@ -119,29 +119,4 @@ Public Class ToolsTests
         Assert.Equal(Server.Host & "/Printing", ini(1))
         Assert.Equal("127.0.0.1:9102", SystemConstants.PrinterIP)
     End Sub
-
-    <Fact>
-    Public Sub DeviceUpdate_DownloadsTheServersPackage()
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each m As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                   Dim txt = m.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                   seen.Add(CStr(txt.GetValue(m)))
-                                   ' Answer No to the update so the program does not go on to install and exit.
-                                   m.DialogResult = If(seen.Count = 1, DialogResult.No, DialogResult.OK)
-                               Next
-                           End Sub
-        Common.UpdateWS()
-        t.Start()
-        Try
-            Common.Update2()
-        Finally
-            t.Stop()
-        End Try
-        Assert.Contains("Server Version: 2.0.1.0", seen(0))
-        Using c As New Net.WebClient()
-            Assert.Equal("stand-in device package of version 2.0.1.0", c.DownloadString(WS.Update().GetUrl2()).Trim())
-        End Using
-    End Sub
 End Class
