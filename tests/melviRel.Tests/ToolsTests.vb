@@ -105,6 +105,181 @@ Public Class ToolsTests
         End Using
     End Sub
 
+    ''' <summary>Tools > Lookup of the given type and input: the result form it opens (Nothing when none).</summary>
+    Private Shared Function Look(ByVal f As frmLookup, ByVal lookupID As Integer, ByVal input As String) As frmLookupResult
+        CType(Find(f, "cmbLookupType"), ComboBox).SelectedValue = lookupID
+        Find(f, "txtInput1").Text = input
+        Click(f, "btnLookup_Click")
+        Return Application.OpenForms.OfType(Of frmLookupResult)().LastOrDefault()
+    End Function
+
+    <Fact>
+    Public Sub Lookup_PartShowsItsTextAndPicture()
+        Using f As New frmLookup()
+            f.Show()
+            Dim r As frmLookupResult = Look(f, 1, "GLV-100")
+            Assert.Contains("Description       :Nitrile gloves box", Find(r, "txtResult").Text)
+            Assert.False(Find(r, "vwImgButton").Visible) ' no picture of this part
+            r.Close()
+            r = Look(f, 1, "012345000031") ' the UPC of PMP-900, which has a picture
+            Assert.Contains("PartName          :PMP-900", Find(r, "txtResult").Text)
+            Click(r, "vwImg_Click")
+            Dim pic As frmViewPic = Application.OpenForms.OfType(Of frmViewPic)().Single()
+            Dim img As Drawing.Image = CType(Find(pic, "picBox"), PictureBox).Image
+            Assert.True(img IsNot Nothing AndAlso img.Width <= pic.Width - 4 AndAlso img.Height <= pic.Height - 40)
+            pic.Close()
+            r.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Lookup_AssetShowsItsPartAndBin()
+        Using f As New frmLookup()
+            f.Show()
+            Dim r As frmLookupResult = Look(f, 3, "PMP0041")
+            Assert.Equal("SerialNumber      :PMP0041" & vbCrLf & "PartName          :PMP-900" & vbCrLf & "WHName            :A-01-01-T1" & vbCrLf, Find(r, "txtResult").Text)
+            r.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Lookup_TransactionListsItsLines()
+        Using f As New frmLookup()
+            f.Show()
+            Dim r As frmLookupResult = Look(f, 4, "SO-3001")
+            Dim t As DataTable = CType(Find(r, "dgResult"), DataGrid).DataSource
+            Assert.Equal({"GLV-100 10/10", "SYR-250 6/4"}, t.Rows.Cast(Of DataRow)().Select(Function(x) x("PartName") & " " & CDec(x("QTY")) & "/" & CDec(x("QTYDone"))).ToArray())
+            r.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Runs the action; each modal form, once shown, gets the step given for its type (posted; then it is
+    ''' closed if still open); a message is closed. Gives the texts of the messages.</summary>
+    Private Shared Function Drive(ByVal action As Action, ByVal steps As Dictionary(Of Type, Action(Of Form))) As List(Of String)
+        Dim seen As New List(Of String), handled As New HashSet(Of Form), failed As Exception = Nothing
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If Not m.Modal OrElse Not m.Visible OrElse Not handled.Add(m) Then Continue For
+                                   Dim msg = m.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                   If msg IsNot Nothing Then seen.Add(CStr(msg.GetValue(m)))
+                                   ' Posted, so that a dialog the step opens is driven by later ticks.
+                                   Dim [step] As Action(Of Form) = If(steps.ContainsKey(m.GetType()), steps(m.GetType()), Sub(x)
+                                                                                                                      End Sub)
+                                   m.BeginInvoke(Sub()
+                                                     Try
+                                                         [step].Invoke(m)
+                                                     Catch ex As Exception
+                                                         failed = If(failed, ex)
+                                                     End Try
+                                                     If Not m.IsDisposed Then m.Close()
+                                                 End Sub)
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action.Invoke()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        If failed IsNot Nothing Then Throw New Exception("In a dialog: " & failed.Message, failed)
+        Return seen
+    End Function
+
+    ''' <summary>In the attribute viewer: an asset by serial, Go, then a tap on the attribute's row; grid gets the rows.</summary>
+    Private Shared Function ViewAsset(ByVal serial As String, ByVal attribute As String, ByVal grid As List(Of String)) As Action(Of Form)
+        Return Sub(v)
+                   CType(Find(v, "ddDataType"), ComboBox).SelectedIndex = 0
+                   Find(v, "txtWhat").Text = serial
+                   Click(v, "cmdLoad_Click")
+                   Dim dg As DataGrid = Find(v, "dgAttributes")
+                   If dg.DataSource Is Nothing Then Exit Sub
+                   Dim t As DataTable = dg.DataSource
+                   dg.CurrentCell = New DataGridCell(t.Rows.IndexOf(t.Select("[Attb Name]='" & attribute & "'")(0)), If(dg.CurrentCell.ColumnNumber = 1, 2, 1))
+                   grid.AddRange(CType(dg.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(x) CStr(x("Attb Name")) & "=" & x("Attb Value").ToString()))
+               End Sub
+    End Function
+
+    Private Function AttributeValue(ByVal attributeID As Integer, ByVal record As String) As String
+        Return Server.Table("AttributeDetails").Elements().Where(Function(x) CStr(x.Element("AttributeID")) = attributeID And CStr(x.Element("RecordID")) = record).Select(Function(x) CStr(x.Element("Value"))).SingleOrDefault()
+    End Function
+
+    <Fact>
+    Public Sub Lookup_AttributeEditedInTheEditorIsSavedOnTheServer()
+        Dim grid As New List(Of String)
+        Using f As New frmLookup()
+            f.Show()
+            For Each value As String In {"2026-11-30", "2026-12-15"} ' a first value is inserted, a second updates it
+                grid.Clear()
+                Dim steps As New Dictionary(Of Type, Action(Of Form)) From {
+                    {GetType(frmAttributeViewer), ViewAsset("PMP0002", "Calibrated on", grid)},
+                    {GetType(frmAttributeEditor), Sub(ed)
+                                                      Assert.Equal("Calibrated on", Find(ed, "lblAttributeName").Text)
+                                                      Find(ed, "txtAttribute").Text = value
+                                                      Click(ed, "cmdSaveValue_Click")
+                                                  End Sub}}
+                Assert.Empty(Drive(Sub() Click(f, "cmdAttributeViewer_Click"), steps))
+                Assert.Equal(value, AttributeValue(12, "2"))
+                Assert.Contains("Calibrated on=" & value, grid) ' the viewer reloads after the edit
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Lookup_AttributeViewerAsksForASerialAndRefusesAnUnknownOne()
+        Using f As New frmLookup()
+            f.Show()
+            Dim steps As New Dictionary(Of Type, Action(Of Form)) From {
+                {GetType(frmAttributeViewer), Sub(v)
+                                                  CType(Find(v, "ddDataType"), ComboBox).SelectedIndex = 0
+                                                  Click(v, "cmdLoad_Click")
+                                                  Find(v, "txtWhat").Text = "PMP9999"
+                                                  Click(v, "cmdLoad_Click")
+                                                  Assert.Null(CType(Find(v, "dgAttributes"), DataGrid).DataSource)
+                                              End Sub}}
+            Dim seen As List(Of String) = Drive(Sub() Click(f, "cmdAttributeViewer_Click"), steps)
+            Assert.Equal("Missing value to lookup in the text box. Please enter a value.", seen(0))
+            Assert.StartsWith("Asset was not found. Error: ", seen(1))
+            Assert.Contains("Asset -1 does not exist.", seen(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Lookup_ReadOnlyAttributeIsLockedAndRefusedByTheServer()
+        Using f As New frmLookup()
+            f.Show()
+            Dim steps As New Dictionary(Of Type, Action(Of Form)) From {
+                {GetType(frmAttributeViewer), ViewAsset("PMP0001", "Model", New List(Of String))},
+                {GetType(frmAttributeEditor), Sub(ed)
+                                                  Assert.False(Find(ed, "txtAttribute").Enabled)
+                                                  Click(ed, "cmdSaveValue_Click")
+                                              End Sub}}
+            Assert.Contains("This attribute is read only.", Drive(Sub() Click(f, "cmdAttributeViewer_Click"), steps).Single())
+            Assert.Equal("PMP-900 rev B", AttributeValue(13, "1"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Lookup_BinsOfAPartChosenInTheListFillTheCallersBox()
+        Using f As New frmPartMove() ' Item Move's bin lookup (picLookup) opens the part's bin list
+            f.Show()
+            Find(f, "cmbPN").Text = "GLV-100"
+            Dim bins As New List(Of String)
+            Dim steps As New Dictionary(Of Type, Action(Of Form)) From {
+                {GetType(frmLookupItem), Sub(l)
+                                             Dim dg As DataGrid = Find(l, "dgWHLocs")
+                                             bins.AddRange(CType(dg.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(x) CStr(x("WHName")) & "=" & CDec(x("QTY"))))
+                                             dg.CurrentCell = New DataGridCell(bins.IndexOf("A-01-02=15"), 0)
+                                             Click(l, "btnOK_Click")
+                                         End Sub}}
+            Assert.Empty(Drive(Sub() Click(f, "picLookup_Click"), steps))
+            Assert.Equal({"A-01-01=40", "A-01-02=15"}, bins.OrderBy(Function(x) x).ToArray())
+            Assert.Equal("A-01-02", Find(f, "txtFrom").Text)
+            f.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Settings_PrinterChosenFromTheListIsKeptInSettingsIni()
         Using f As New frmPrinterSettings()

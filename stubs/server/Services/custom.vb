@@ -13,7 +13,7 @@ Public Class custom
     End Function
 
     ''' <summary>Runs a named lookup with its parameters (@Name, value): a part (@Part, name or UPC), a bin's stock
-    ''' (@Bin), an asset (@Serial). Nothing found: strMessage says so. An unknown lookup is refused.</summary>
+    ''' (@Bin), an asset (@Serial), a transaction's lines (@DocNumber). Nothing found: strMessage says so. An unknown lookup is refused.</summary>
     <WebMethod()>
     Public Function Lookup(ByVal strPrmNames() As String, ByVal strPrmValues() As String, ByVal strCommandName As String, ByRef strMessage As String) As DataSet
         Dim prm As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
@@ -46,6 +46,14 @@ Public Class custom
                 If a IsNot Nothing Then
                     Dim b As DataRow = If(IsDBNull(a("WarehouseLocationID")), Nothing, FindOne("Bins", "WarehouseLocationID", a("WarehouseLocationID")))
                     t.Rows.Add(a("SerialNumber"), FindOne("Parts", "PartID", a("PartID"))("PartName"), If(b Is Nothing, Nothing, b("WHName")))
+                End If
+            Case "sp_Lookup_Transaction"
+                Dim doc As DataRow = FindOne("Orders", "DocNumber", v("@DocNumber"))
+                t = NewTable("Transaction", "DocNumber,Status,PartName,QTY:decimal,QTYDone:decimal")
+                If doc IsNot Nothing Then
+                    For Each l As DataRow In Find("OrderLines", "DocumentID", doc("DocumentID"))
+                        t.Rows.Add(doc("DocNumber"), doc("Status"), FindOne("Parts", "PartID", l("PartID"))("PartName"), l("QTY"), If(doc("IsReceiving").Equals(True), l("QTYReceived"), l("QTYShipped")))
+                    Next
                 End If
             Case "sp_Lookup_DocumentHeader"
                 t = NewTable("Table", "DocNumber,Client,Vendor,Location,Status,Lines:int,Ordered:decimal,Received:decimal")
