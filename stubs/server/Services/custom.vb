@@ -26,7 +26,7 @@ Public Class custom
             Case "sp_Lookup_Part"
                 Dim p As DataRow = If(FindOne("Parts", "PartName", v("@Part")), FindOne("Parts", "UPC", v("@Part")))
                 t = NewTable("Part", "PartName,Description,UPC,UoM,OnHand:decimal,PartImage")
-                If p IsNot Nothing Then t.Rows.Add(p("PartName"), p("Description"), p("UPC"), p("UoM"), Find("Stock", "PartID", p("PartID")).Sum(Function(s) CDec(s("QTY"))),
+                If p IsNot Nothing Then t.Rows.Add(p("PartName"), p("Description"), p("UPC"), p("UoM"), Find("Stock", "PartID", p("PartID")).Sum(Function(s) CDec(s("QTY"))) + Find("Assets", "PartID", p("PartID")).Where(Function(a) Not IsDBNull(a("WarehouseLocationID"))).Count(),
                                                    If(FindOne("PartImages", "PartID", p("PartID")) Is Nothing, Nothing, "part-image:" & p("PartID")))
             Case "sp_Lookup_Bin"
                 Dim b As DataRow = FindOne("Bins", "WHName", v("@Bin"))
