@@ -282,6 +282,29 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub Lookup_PartFoundByUpcFillsTheCallersBox_UnknownRefIsReported()
+        Settings = New DeviceSettings("BINMOVE_PART_LOOKUP=True", 1) ' the setting that shows Item Move's part lookup
+        Using f As New frmPartMove()
+            f.Show()
+            Dim msgs As New List(Of String)
+            Dim steps As New Dictionary(Of Type, Action(Of Form)) From {
+                {GetType(frmPartLookup), Sub(l)
+                                             For Each ref As String In {"999", "012345000048"}
+                                                 Find(l, "txtRef").Text = ref
+                                                 Click(l, "btnLookup_Click")
+                                                 msgs.Add(Find(l, "lblMessage").Text & " " & Find(l, "txtPartName").Text)
+                                             Next
+                                             Click(l, "btnOK_Click")
+                                         End Sub}}
+            Assert.Empty(Drive(Sub() Click(f, "picPartLookup_Click"), steps))
+            Assert.Equal({"No part found for '999'. ", "Part Found TAPE-20"}, msgs.ToArray())
+            Assert.Equal("TAPE-20", Find(f, "cmbPN").Text)
+            f.Close()
+        End Using
+        SystemUtil.AfterLogin() ' the logged-in user's own settings again
+    End Sub
+
+    <Fact>
     Public Sub Settings_PrinterChosenFromTheListIsKeptInSettingsIni()
         Using f As New frmPrinterSettings()
             f.Show()
