@@ -158,32 +158,22 @@ Public Class ToolsTests
     ''' closed if still open); a message is closed. Gives the texts of the messages.</summary>
     Private Shared Function Drive(ByVal action As Action, ByVal steps As Dictionary(Of Type, Action(Of Form))) As List(Of String)
         Dim seen As New List(Of String), handled As New HashSet(Of Form), failed As Exception = Nothing
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If Not m.Modal OrElse Not m.Visible OrElse Not handled.Add(m) Then Continue For
-                                   Dim msg = m.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                   If msg IsNot Nothing Then seen.Add(CStr(msg.GetValue(m)))
-                                   ' Posted, so that a dialog the step opens is driven by later ticks.
-                                   Dim [step] As Action(Of Form) = If(steps.ContainsKey(m.GetType()), steps(m.GetType()), Sub(x)
-                                                                                                                      End Sub)
-                                   m.BeginInvoke(Sub()
-                                                     Try
-                                                         [step].Invoke(m)
-                                                     Catch ex As Exception
-                                                         failed = If(failed, ex)
-                                                     End Try
-                                                     If Not m.IsDisposed Then m.Close()
-                                                 End Sub)
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action.Invoke()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        EachModal(action, Sub(m)
+                              If Not m.Visible OrElse Not handled.Add(m) Then Exit Sub
+                              Dim text As String = MessageText(m, Nothing)
+                              If text IsNot Nothing Then seen.Add(text)
+                              ' Posted, so that a dialog the step opens is driven by later ticks.
+                              Dim [step] As Action(Of Form) = If(steps.ContainsKey(m.GetType()), steps(m.GetType()), Sub(x)
+                                                                                                                 End Sub)
+                              m.BeginInvoke(Sub()
+                                                Try
+                                                    [step].Invoke(m)
+                                                Catch ex As Exception
+                                                    failed = If(failed, ex)
+                                                End Try
+                                                If Not m.IsDisposed Then m.Close()
+                                            End Sub)
+                          End Sub)
         If failed IsNot Nothing Then Throw New Exception("In a dialog: " & failed.Message, failed)
         Return seen
     End Function
