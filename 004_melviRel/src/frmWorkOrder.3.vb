@@ -455,6 +455,7 @@ Partial Public Class frmWorkOrder
         Me.dgWorkOrderLines.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer))
         Me.dgWorkOrderLines.Location = New System.Drawing.Point(0, 112)
         Me.dgWorkOrderLines.Name = "dgWorkOrderLines"
+        Me.dgWorkOrderLines.ReadOnly = True
         Me.dgWorkOrderLines.Size = New System.Drawing.Size(240, 120)
         Me.dgWorkOrderLines.TabIndex = 11
         Me.dgWorkOrderLines.TableStyles.Add(Me.DataGridTableStyle1)

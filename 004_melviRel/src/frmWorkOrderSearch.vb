@@ -10,6 +10,7 @@ Public Class frmWorkOrderSearch : Implements frmBaseInterface
         glkClient.Location = cmbClientPlaceHolder.Location
         glkClient.Width = cmbClientPlaceHolder.Width
         cmbClientPlaceHolder.Parent.Controls.Add(glkClient)
+        glkClient.BringToFront()
         glkClient.Focus()
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default

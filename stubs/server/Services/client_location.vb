@@ -18,4 +18,32 @@ Public Class client_location
         Return DataSetOf(Reply("Locations", Find("Locations", "ClientID", CInt(intClientID)), "LocationID", "LocationName"))
     End Function
 
+    ' --- Add Client Inventory ---
+    <WebMethod()>
+    Public Function GetLocationIdByBinName(ByVal binName As String) As Integer
+        Dim b As DataRow = FindOne("Bins", "WHName", If(binName, "").Trim())
+        Return If(b Is Nothing OrElse IsDBNull(b("LocationID")), -1, CInt(b("LocationID")))
+    End Function
+
+    ' --- Work Orders, Break Kits ---
+    <WebMethod()>
+    Public Function ClientName(ByVal ClientID As Integer) As String
+        Dim c As DataRow = FindOne("Clients", "ClientID", ClientID)
+        Return If(c Is Nothing, "", CStr(c("ClientName")))
+    End Function
+
+    ''' <summary>The client owning a location; -1 for an unknown location.</summary>
+    <WebMethod()>
+    Public Function GetClientIDByLocationID(ByVal LocationID As Integer) As Double
+        Dim l As DataRow = FindOne("Locations", "LocationID", LocationID)
+        Return If(l Is Nothing, -1, CDbl(l("ClientID")))
+    End Function
+
+    ''' <summary>The location of a bin of that location; -1 when the location has no such bin.</summary>
+    <WebMethod()>
+    Public Function GetLocationIDByClientWarehouse(ByVal binName As String, ByVal ClientLocationID As Double) As Integer
+        Dim b As DataRow = FindOne("Bins", "WHName", If(binName, "").Trim(), "LocationID", CInt(ClientLocationID))
+        Return If(b Is Nothing, -1, CInt(b("LocationID")))
+    End Function
+
 End Class

@@ -47,4 +47,16 @@ Public Class integration
         Return ""
     End Function
 
+    ' --- Build Kits ---
+    ''' <summary>The stored procedures the program reads through this call: sp_retrieve_WHSLocations (@bCommonLocations 1:
+    ''' only the common (process) bins).</summary>
+    <WebMethod()>
+    Public Function ProcedureRead(ByVal procedureName As String, ByVal values As Object(), ByVal directions As Char(), ByVal names As String(), ByVal types As Integer(), ByVal sizes As Integer(), ByRef oResult As Object()) As DataSet
+        If procedureName <> "sp_retrieve_WHSLocations" Then Throw Refuse("Unknown procedure " & procedureName & ".")
+        Dim i As Integer = Array.IndexOf(If(names, New String() {}), "@bCommonLocations")
+        Dim common As Boolean = i >= 0 AndAlso Convert.ToInt32(values(i)) = 1
+        Dim bins = Find("Bins").Where(Function(b) Not common OrElse b("bCommonLocation").Equals(True)).OrderBy(Function(b) CStr(b("WHName")))
+        Return DataSetOf(Reply("Table", bins, "WarehouseLocationID", "WHName"))
+    End Function
+
 End Class

@@ -44,4 +44,55 @@ Public Class notification
         Return labels
     End Function
 
+    ' --- Receiving ---
+    ''' <summary>Label text of a template (table LabelTemplates) with each {Name} replaced by the value given under
+    ''' that name; empty for an unknown template.</summary>
+    <WebMethod()>
+    Public Function GenericParameterTemplate(ByVal TemplateName As String, ByVal FieldName As String, ByVal Value As String) As Char()
+        Return Fill(TemplateName, FieldName, Value)
+    End Function
+
+    <WebMethod()>
+    Public Function AssetTemplate(ByVal SerialNumber As String, ByVal PONumber As String, ByVal PartNumber As String, ByVal FullUserName As String, ByVal WHName As String, ByVal TemplateName As String) As Char()
+        Return Fill(TemplateName, "SerialNumber", SerialNumber, "PONumber", PONumber, "PartNumber", PartNumber, "FullUserName", FullUserName, "WHName", WHName)
+    End Function
+
+    <WebMethod()>
+    Public Function LotTemplate(ByVal LotNumber As String, ByVal Qty As String, ByVal PONumber As String, ByVal PartNumber As String, ByVal FullUserName As String, ByVal WHName As String, ByVal TemplateName As String) As Char()
+        Return Fill(TemplateName, "LotNumber", LotNumber, "Qty", Qty, "PONumber", PONumber, "PartNumber", PartNumber, "FullUserName", FullUserName, "WHName", WHName)
+    End Function
+
+    <WebMethod()>
+    Public Function ItemTemplate(ByVal QTY As String, ByVal PONumber As String, ByVal PartNumber As String, ByVal FullUserName As String, ByVal WHName As String, ByVal TemplateName As String) As Char()
+        Return Fill(TemplateName, "QTY", QTY, "PONumber", PONumber, "PartNumber", PartNumber, "FullUserName", FullUserName, "WHName", WHName)
+    End Function
+
+    Private Function Fill(ByVal template As String, ByVal ParamArray pairs() As String) As Char()
+        Dim t As DataRow = FindOne("LabelTemplates", "TemplateName", template)
+        If t Is Nothing Then Return New Char() {}
+        Dim body As String = CStr(t("Body"))
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            body = body.Replace("{" & pairs(i) & "}", pairs(i + 1))
+        Next
+        Return body.ToCharArray()
+    End Function
+
+    ' --- Work Orders ---
+    ''' <summary>A template (LabelTemplates) filled with {strToReplace} and, when it names a SourceTable, with {Column}
+    ''' of that table's row whose column strToReplace holds the value.</summary>
+    <WebMethod()>
+    Public Function GenericTeplateSQLReplace(ByVal TemplateName As String, ByVal strToReplace As String, ByVal strReplaceWith As String) As Char()
+        Dim t As DataRow = FindOne("LabelTemplates", "TemplateName", TemplateName)
+        Dim pairs As New List(Of String) From {strToReplace, strReplaceWith}
+        If t IsNot Nothing AndAlso Not IsDBNull(t("SourceTable")) AndAlso Data.Tables(CStr(t("SourceTable"))).Columns.Contains(strToReplace) Then
+            Dim src As DataRow = FindOne(CStr(t("SourceTable")), strToReplace, strReplaceWith)
+            If src IsNot Nothing Then
+                For Each c As DataColumn In src.Table.Columns
+                    pairs.AddRange({c.ColumnName, Convert.ToString(src(c))})
+                Next
+            End If
+        End If
+        Return Fill(TemplateName, pairs.ToArray())
+    End Function
+
 End Class

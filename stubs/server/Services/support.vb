@@ -121,6 +121,108 @@ Public Class support
         Dim a As DataRow = FindOne("Assets", "SerialNumber", strSerialNumber)
         Return If(a Is Nothing, -1, CDbl(a("AssetID")))
     End Function
+    ' --- Work Orders, Build Kits, Break Kits ---
+    ''' <summary>The enabled reason codes of a type (e.g. "Add Client Inventory").</summary>
+    <WebMethod()>
+    Public Function GetReasonCodes(ByVal ReasonCodeType As String) As DataSet
+        Return DataSetOf(Reply("ReasonCodes", Find("ReasonCodes", "ReasonCodeType", ReasonCodeType, "bDisabled", False), "ReasonCodeID", "ReasonCodeTypeID", "ReasonCode", "bDisabled"))
+    End Function
+
+    <WebMethod()>
+    Public Function GetPartLocationsByPartID(ByVal partID As Double) As DataSet
+        Return DataSetOf(Inventory.BinQuantities(CInt(partID)))
+    End Function
+
+    ''' <summary>Adds a quantity of an item (not lot or serial) part to a bin.</summary>
+    <WebMethod()>
+    Public Function InsertPartQTY5(ByVal dblPartID As Double, ByVal strWareHouselocation As String, ByVal dblQTY As Double, ByVal AuditNotes As String, ByVal AuditReasonCodeID As Integer, ByVal WorkOrderID As Integer) As Boolean
+        Dim b As DataRow = BinNamed(strWareHouselocation)
+        Dim p As DataRow = PartRow(dblPartID)
+        If Kind(p) <> "Item" Then Throw Refuse(p("PartName") & " is tracked by " & Kind(p).ToLower() & ", not by quantity.")
+        If dblQTY <= 0 Then Throw Refuse("The quantity must be greater than 0.")
+        AddStock(b("WarehouseLocationID"), p("PartID"), Nothing, CDec(dblQTY))
+        Audit("Add Client Inventory", p("PartID"), b("WarehouseLocationID"), CDec(dblQTY), AuditReasonCodeID, AuditNotes)
+        Return True
+    End Function
+
+    <WebMethod()>
+    Public Function GetSerialNumber(ByVal AssetID As Integer) As String
+        Dim a As DataRow = FindOne("Assets", "AssetID", AssetID)
+        Return If(a Is Nothing, "", CStr(a("SerialNumber")))
+    End Function
+
+    ''' <summary>Takes kits (of a kit part kept by quantity) out of a bin to break them down.</summary>
+    <WebMethod()>
+    Public Function KitBreak_Master_Item(ByVal dblPartID As Double, ByVal strWareHouseLocation As String, ByVal dblQTY As Double, ByVal Username As String) As Boolean
+        Return BreakKit(dblPartID, strWareHouseLocation, -1, dblQTY)
+    End Function
+
+    <WebMethod()>
+    Public Function KitBreak_Master_Item_AtLocation(ByVal dblPartID As Double, ByVal strWareHouseLocation As String, ByVal ClientLocationID As Double, ByVal dblQTY As Double, ByVal Username As String) As Boolean
+        Return BreakKit(dblPartID, strWareHouseLocation, CInt(ClientLocationID), dblQTY)
+    End Function
+
+    ''' <summary>Puts a component (kept by quantity) of a broken kit into a bin.</summary>
+    <WebMethod()>
+    Public Function KitBreak_Child_Item(ByVal dblPartID As Double, ByVal strWareHouselocation As String, ByVal dblQTY As Double, ByVal UserName As String) As Boolean
+        Return PutBack(dblPartID, strWareHouselocation, -1, dblQTY)
+    End Function
+
+    <WebMethod()>
+    Public Function KitBreak_Child_Item_AtLocation(ByVal dblPartID As Double, ByVal strWareHouselocation As String, ByVal ClientLocationID As Double, ByVal dblQTY As Double, ByVal UserName As String) As Boolean
+        Return PutBack(dblPartID, strWareHouselocation, CInt(ClientLocationID), dblQTY)
+    End Function
+
+    ''' <summary>Puts a serialized component of a broken kit into a bin (a new asset for a new serial); its AssetID, -1
+    ''' when the serial is already in a bin. The proxy sends this call's parameters bare.</summary>
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function KitBreak_Child_Asset(ByVal dblLocationID As Double, ByVal dblPartID As Double, ByVal strSerialNumber As String, ByVal strBarcode As String, ByVal strWarehouseLocation As String, ByVal userName As String) As Double
+        Return PutBackAsset(dblPartID, strSerialNumber, strWarehouseLocation, -1)
+    End Function
+
+    <WebMethod()>
+    Public Function KitBreak_Child_Asset_AtLocation(ByVal dblLocationID As Double, ByVal dblPartID As Double, ByVal strSerialNumber As String, ByVal strBarcode As String, ByVal strWarehouseLocation As String, ByVal ClientLocationID As Double, ByVal userName As String) As Double
+        Return PutBackAsset(dblPartID, strSerialNumber, strWarehouseLocation, CInt(ClientLocationID))
+    End Function
+
+    ''' <summary>A bin by name, of the location when one is given (locationID >= 0).</summary>
+    Private Function BinAt(ByVal name As String, ByVal locationID As Integer) As DataRow
+        Dim b As DataRow = BinNamed(name)
+        If locationID >= 0 AndAlso Not b("LocationID").Equals(locationID) Then Throw Refuse("Bin " & name & " is not in this location.")
+        Return b
+    End Function
+
+    Private Function BreakKit(ByVal kitPartID As Double, ByVal bin As String, ByVal locationID As Integer, ByVal qty As Double) As Boolean
+        Dim b As DataRow = BinAt(bin, locationID)
+        Dim p As DataRow = PartRow(kitPartID)
+        If FindOne("KitParts", "KitPartID", p("PartID")) Is Nothing Then Throw Refuse(p("PartName") & " is not a kit.")
+        If Kind(p) <> "Item" OrElse qty <= 0 Then Return False
+        TakeStock(b("WarehouseLocationID"), p("PartID"), Nothing, CDec(qty))
+        Return True
+    End Function
+
+    Private Function PutBack(ByVal partID As Double, ByVal bin As String, ByVal locationID As Integer, ByVal qty As Double) As Boolean
+        Dim b As DataRow = BinAt(bin, locationID)
+        Dim p As DataRow = PartRow(partID)
+        If Kind(p) <> "Item" OrElse qty <= 0 Then Return False
+        AddStock(b("WarehouseLocationID"), p("PartID"), Nothing, CDec(qty))
+        Return True
+    End Function
+
+    Private Function PutBackAsset(ByVal partID As Double, ByVal serial As String, ByVal bin As String, ByVal locationID As Integer) As Double
+        Dim b As DataRow = BinAt(bin, locationID)
+        Dim p As DataRow = PartRow(partID)
+        If Kind(p) <> "Asset" Then Throw Refuse(p("PartName") & " is not a serialized part.")
+        Dim sn As String = If(serial, "").Trim()
+        If sn = "" Then Throw Refuse("A serial number is needed.")
+        Dim a As DataRow = FindOne("Assets", "SerialNumber", sn)
+        If a IsNot Nothing AndAlso Not a("PartID").Equals(p("PartID")) Then Throw Refuse("Serial " & sn & " belongs to part " & PartRow(a("PartID"))("PartName") & ".")
+        If a IsNot Nothing AndAlso Not IsDBNull(a("WarehouseLocationID")) Then Return -1
+        If a Is Nothing Then a = Data.Tables("Assets").Rows.Add(NextID("Assets", "AssetID"), p("PartID"), sn)
+        a("WarehouseLocationID") = b("WarehouseLocationID")
+        Return CDbl(a("AssetID"))
+    End Function
+
 End Class
 
 Public Class ExtraClientInfo

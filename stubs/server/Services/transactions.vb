@@ -221,4 +221,28 @@ Public Class transactions
         Return DataSetOf(t)
     End Function
 
+    ' --- Build Kits ---
+    ''' <summary>A kit request by its number (the request ID): number, kit part, requested and built.</summary>
+    <WebMethod()>
+    Public Function KitRequestByNumber(ByVal RequestNumber As String) As DataSet
+        Return KitRequests(Find("KitRequests").Where(Function(k) k("KitRequestID").ToString() = If(RequestNumber, "").Trim()))
+    End Function
+
+    ''' <summary>The kit requests of a kit part not yet fully built.</summary>
+    <WebMethod()>
+    Public Function KitRequestLookup(ByVal iPartID As Integer) As DataSet
+        Return KitRequests(Find("KitRequests", "PartID", iPartID).Where(Function(k) CDec(k("QTYBuilt")) < CDec(k("QTY"))))
+    End Function
+
+    ''' <summary>The kit requests not yet fully built made on or after the day.</summary>
+    <WebMethod()>
+    Public Function KitRequestByDate(ByVal StartDate As Date) As DataSet
+        Return KitRequests(Find("KitRequests").Where(Function(k) CDec(k("QTYBuilt")) < CDec(k("QTY")) AndAlso CDate(k("dtCreated")) >= StartDate.Date))
+    End Function
+
+    Private Function KitRequests(ByVal rows As IEnumerable(Of DataRow)) As DataSet
+        Return DataSetOf(TableOf("Table", "KitRequestID:Int32,PartName,QTY:Decimal,QTYBuilt:Decimal,dtCreated:DateTime", rows.Select(Function(k) New Object() {
+            k("KitRequestID"), FindOne("Parts", "PartID", k("PartID"))("PartName"), k("QTY"), k("QTYBuilt"), k("dtCreated")})))
+    End Function
+
 End Class

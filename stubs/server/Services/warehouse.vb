@@ -291,6 +291,32 @@ Public Class warehouse
         Public Qty As Double
         Public WHName As String
     End Class
+
+    ' --- Work Orders, Build Kits ---
+    <WebMethod()>
+    Public Function duplicateWarehouseLocationsExist(ByVal strWarehouseLocation As String) As Boolean
+        Return Find("Bins", "WHName", If(strWarehouseLocation, "").Trim()).Count > 1
+    End Function
+
+    ''' <summary>The common locations (carts), of one location when locationID is given.</summary>
+    <WebMethod()>
+    Public Function CommonWarehouseListByLocationID(ByVal locationID As String) As DataSet
+        Dim bins As List(Of DataRow) = Find("Bins", "bCommonLocation", True)
+        If Not String.IsNullOrEmpty(locationID) Then bins = bins.Where(Function(b) b("LocationID").ToString() = locationID).ToList()
+        Return DataSetOf(Reply("Bins", bins, "WarehouseLocationID", "WHName", "LocationID"))
+    End Function
+
+    ''' <summary>The moves of a kit build into its child bin (kept with the notes and user of the build).</summary>
+    <WebMethod()>
+    Public Function MovePartQTY3(ByVal strPartName As String, ByVal strFROM As String, ByVal strTO As String, ByVal dblQTY As String, ByVal notes As String, ByVal UserName As String) As Boolean
+        Return MovePart(strPartName, strFROM, strTO, dblQTY, -1)
+    End Function
+
+    <WebMethod()>
+    Public Function WarehouseMove_AssetSN3(ByVal sAssetSN As String, ByVal strWarehouseLocation As String, ByVal notes As String, ByVal UserName As String) As String
+        Return MoveAsset(sAssetSN, strWarehouseLocation, -1)
+    End Function
+
 End Class
 
 Public Enum ResultType
