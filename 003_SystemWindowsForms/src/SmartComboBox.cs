@@ -81,6 +81,16 @@ namespace System.Windows.Forms {
 
         protected override void SetItemsCore(System.Collections.IList items) {
             base.SetItemsCore(items);
+            IndexItems();
+        }
+
+        // A list bound before its DisplayMember is set is indexed again by display text.
+        protected override void OnDisplayMemberChanged(EventArgs e) {
+            base.OnDisplayMemberChanged(e);
+            IndexItems();
+        }
+
+        private void IndexItems() {
             // Replacing the items discards every registered cross-reference, so AddXref must be
             // called again after each data bind.
             htXref = null;
@@ -94,7 +104,7 @@ namespace System.Windows.Forms {
                         // so a lookup by any casing restores the exact item text. Duplicate keys
                         // keep the last item. Only DataRowView items are indexed; other item types
                         // are skipped.
-                        htText[drv[this.DisplayMember].ToString().ToUpper().Trim()] = drv[this.DisplayMember].ToString();
+                        htText[GetItemText(drv).ToUpper().Trim()] = GetItemText(drv);
                         break;
                     default:
                         break;

@@ -165,7 +165,8 @@ Partial Public Class frmKitBreakDown
     End Sub
 
     ''' <summary>
-    ''' Takes quantity kits out of the source bin and puts their components (KitInfo rows: PartID,
+    ''' Takes quantity kits (a lot kit by its lot number, a serialized one by each serial number) out of
+    ''' the source bin and puts their components (KitInfo rows: PartID,
     ''' PartName, QTY per kit) into the destination bin, or back into the source bin when no move
     ''' is asked for. Lot components are entered through GetLotInfo, asset components by serial.
     ''' </summary>
@@ -177,12 +178,33 @@ Partial Public Class frmKitBreakDown
         Dim bPrint As Boolean = Settings("BREAK_KIT_PRINT_CHILDREN").ToLower = "true"
         Dim oPrint As New cPrint(SystemConstants.PrinterIP)
         Try
-            Dim bTaken As Boolean
-            If InventoryRequireLocation Then
-                bTaken = oSupport.KitBreak_Master_Item_AtLocation(kitPartID, sourceBin, ClientLocationID, quantity, Username)
-            Else
-                bTaken = oSupport.KitBreak_Master_Item(kitPartID, sourceBin, quantity, Username)
-            End If
+            Dim bTaken As Boolean = True
+            Select Case oPart.PartRequires(kitPartID)
+                Case WELMETEC_Parts.PartType.Lot
+                    Dim frmKitLot As New frmDynamicInput("Enter LotNumber", "Enter LotNumber of " & cboKitPart.Text & ":", True, frmDynamicInput.InputMode.GenericText, "", Nothing)
+                    If frmKitLot.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+                    Dim sError As String
+                    If InventoryRequireLocation Then
+                        sError = oSupport.KitBreak_Master_Lot_AtLocation(kitPartID, sourceBin, ClientLocationID, frmKitLot.DynamicInputValue, quantity, Username)
+                    Else
+                        sError = oSupport.KitBreak_Master_Lot(kitPartID, sourceBin, frmKitLot.DynamicInputValue, quantity, Username)
+                    End If
+                    If Not String.IsNullOrEmpty(sError) Then SetMessage(sError, MessageColor.Bad_RED, True) : Return
+                Case WELMETEC_Parts.PartType.Asset
+                    For i As Integer = 1 To CInt(quantity)
+                        Dim frmKitSN As New frmDynamicInput("Enter SerialNumber", String.Format("Enter SerialNumber of {0} ({1} of {2}):", cboKitPart.Text, i, CInt(quantity)), True, frmDynamicInput.InputMode.GenericText, "", Nothing)
+                        If frmKitSN.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+                        Dim assetID As Double = oSupport.GetAssetIDBySerialNumber(frmKitSN.DynamicInputValue)
+                        bTaken = assetID > 0 AndAlso oSupport.KitBreak_Master_Asset(CInt(assetID), Username)
+                        If Not bTaken Then Exit For
+                    Next
+                Case Else
+                    If InventoryRequireLocation Then
+                        bTaken = oSupport.KitBreak_Master_Item_AtLocation(kitPartID, sourceBin, ClientLocationID, quantity, Username)
+                    Else
+                        bTaken = oSupport.KitBreak_Master_Item(kitPartID, sourceBin, quantity, Username)
+                    End If
+            End Select
             If Not bTaken Then
                 SetMessage(String.Format("{0} x {1} could not be taken from {2}", quantity, cboKitPart.Text, sourceBin), MessageColor.Bad_RED, True)
                 Return
@@ -204,10 +226,15 @@ Partial Public Class frmKitBreakDown
                         For i As Integer = 1 To CInt(childQty)
                             Dim frmSN As New frmDynamicInput("Enter SerialNumber", String.Format("Enter SerialNumber of {0} ({1} of {2}):", childName, i, CInt(childQty)), True, frmDynamicInput.InputMode.GenericText, "", Nothing)
                             If frmSN.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+                            Dim newAssetID As Double
                             If InventoryRequireLocation Then
-                                oSupport.KitBreak_Child_Asset_AtLocation(ClientLocationID, childID, frmSN.DynamicInputValue, frmSN.DynamicInputValue, destBin, ClientLocationID, Username)
+                                newAssetID = oSupport.KitBreak_Child_Asset_AtLocation(ClientLocationID, childID, frmSN.DynamicInputValue, frmSN.DynamicInputValue, destBin, ClientLocationID, Username)
                             Else
-                                oSupport.KitBreak_Child_Asset(ClientLocationID, childID, frmSN.DynamicInputValue, frmSN.DynamicInputValue, destBin, Username)
+                                newAssetID = oSupport.KitBreak_Child_Asset(ClientLocationID, childID, frmSN.DynamicInputValue, frmSN.DynamicInputValue, destBin, Username)
+                            End If
+                            If newAssetID <= 0 Then
+                                SetMessage(String.Format("{0} {1} is already in a bin", childName, frmSN.DynamicInputValue), MessageColor.Bad_RED, True)
+                                Return
                             End If
                             If bPrint Then labels.Add(oPrint.AssetLabel(childName, frmSN.DynamicInputValue, "", Username, destBin, cPrint.PrinterType.PORTABLE))
                         Next

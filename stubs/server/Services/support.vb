@@ -162,6 +162,27 @@ Public Class support
         Return BreakKit(dblPartID, strWareHouseLocation, CInt(ClientLocationID), dblQTY)
     End Function
 
+    ''' <summary>Takes kits of one lot (of a kit part kept by lot) out of a bin to break them down; empty when done,
+    ''' else why not.</summary>
+    <WebMethod()>
+    Public Function KitBreak_Master_Lot(ByVal dblPartID As Double, ByVal lotLocation As String, ByVal lotNumber As String, ByVal dblQTY As Double, ByVal Username As String) As String
+        Return BreakKitLot(dblPartID, lotLocation, -1, lotNumber, dblQTY)
+    End Function
+
+    <WebMethod()>
+    Public Function KitBreak_Master_Lot_AtLocation(ByVal dblPartID As Double, ByVal lotLocation As String, ByVal ClientLocationID As Double, ByVal lotNumber As String, ByVal dblQTY As Double, ByVal Username As String) As String
+        Return BreakKitLot(dblPartID, lotLocation, CInt(ClientLocationID), lotNumber, dblQTY)
+    End Function
+
+    ''' <summary>Takes a serialized kit out of its bin to break it down; False when it is no kit or in no bin.</summary>
+    <WebMethod()>
+    Public Function KitBreak_Master_Asset(ByVal assetID As Integer, ByVal Username As String) As Boolean
+        Dim a As DataRow = FindOne("Assets", "AssetID", assetID)
+        If a Is Nothing OrElse IsDBNull(a("WarehouseLocationID")) OrElse FindOne("KitParts", "KitPartID", a("PartID")) Is Nothing Then Return False
+        a("WarehouseLocationID") = DBNull.Value
+        Return True
+    End Function
+
     ''' <summary>Puts a component (kept by quantity) of a broken kit into a bin.</summary>
     <WebMethod()>
     Public Function KitBreak_Child_Item(ByVal dblPartID As Double, ByVal strWareHouselocation As String, ByVal dblQTY As Double, ByVal UserName As String) As Boolean
@@ -199,6 +220,21 @@ Public Class support
         If Kind(p) <> "Item" OrElse qty <= 0 Then Return False
         TakeStock(b("WarehouseLocationID"), p("PartID"), Nothing, CDec(qty))
         Return True
+    End Function
+
+    Private Function BreakKitLot(ByVal kitPartID As Double, ByVal bin As String, ByVal locationID As Integer, ByVal lotNumber As String, ByVal qty As Double) As String
+        Try
+            Dim b As DataRow = BinAt(bin, locationID)
+            Dim p As DataRow = PartRow(kitPartID)
+            If FindOne("KitParts", "KitPartID", p("PartID")) Is Nothing OrElse Kind(p) <> "Lot" Then Return p("PartName") & " is no kit kept by lot."
+            Dim l As DataRow = LotRow(p("PartID"), lotNumber)
+            If l Is Nothing Then Return "Lot " & lotNumber & " of " & p("PartName") & " does not exist."
+            If qty <= 0 Then Return "The quantity must be greater than 0."
+            TakeStock(b("WarehouseLocationID"), p("PartID"), l("LotID"), CDec(qty))
+            Return ""
+        Catch ex As SoapException
+            Return ex.Message
+        End Try
     End Function
 
     Private Function PutBack(ByVal partID As Double, ByVal bin As String, ByVal locationID As Integer, ByVal qty As Double) As Boolean

@@ -222,7 +222,8 @@ Public Class transactions
     End Function
 
     ' --- Build Kits ---
-    ''' <summary>A kit request by its number (the request ID): number, kit part, requested and built.</summary>
+    ''' <summary>A kit request by its number (the request ID): number, kit part, requested and built (the lookup
+    ''' grids show the first two columns, and none named ...ID).</summary>
     <WebMethod()>
     Public Function KitRequestByNumber(ByVal RequestNumber As String) As DataSet
         Return KitRequests(Find("KitRequests").Where(Function(k) k("KitRequestID").ToString() = If(RequestNumber, "").Trim()))
@@ -241,7 +242,7 @@ Public Class transactions
     End Function
 
     Private Function KitRequests(ByVal rows As IEnumerable(Of DataRow)) As DataSet
-        Return DataSetOf(TableOf("Table", "KitRequestID:Int32,PartName,QTY:Decimal,QTYBuilt:Decimal,dtCreated:DateTime", rows.Select(Function(k) New Object() {
+        Return DataSetOf(TableOf("Table", "RequestNumber:Int32,PartName,QTY:Decimal,QTYBuilt:Decimal,dtCreated:DateTime", rows.Select(Function(k) New Object() {
             k("KitRequestID"), FindOne("Parts", "PartID", k("PartID"))("PartName"), k("QTY"), k("QTYBuilt"), k("dtCreated")})))
     End Function
 
