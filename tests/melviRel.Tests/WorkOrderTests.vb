@@ -38,22 +38,20 @@ Public Class WorkOrderTests
     End Sub
 
     ''' <summary>Runs an action; each modal dialog it opens is handed to answer (True: handled) or else closed. Gives
-    ''' the dialogs seen (a message box's text, else the form's type).</summary>
+    ''' the dialogs seen (a message box's text, else the form's type). A dialog the answer keeps open is not
+    ''' answered again.</summary>
     Friend Shared Function WithDialogs(ByVal action As Action, Optional ByVal answer As Func(Of Form, Boolean) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
-        Dim busy As Boolean
+        Dim handled As New HashSet(Of Form)
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
-                               If busy Then Return
-                               busy = True
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Modal AndAlso f.Visible Then
+                                   If f.Modal AndAlso f.Visible AndAlso handled.Add(f) Then
                                        Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                        seen.Add(If(msg Is Nothing, f.GetType().Name, CStr(msg.GetValue(f))))
                                        If answer Is Nothing OrElse Not answer(f) Then f.Close()
                                    End If
                                Next
-                               busy = False
                            End Sub
         t.Start()
         Try
@@ -94,20 +92,43 @@ Public Class WorkOrderTests
         Return Rows("Stock").Where(Function(e) e.Element("WarehouseLocationID").Value = bin AndAlso e.Element("PartID").Value = part).Sum(Function(e) CDec(e.Element("QTY").Value))
     End Function
 
-    <Fact>
-    Public Sub WorkOrder_OpensAndPicksItsLines()
+    ''' <summary>Opens a work order as the menu does (Inventory, Work Orders, the search it starts with); gives the
+    ''' forms opened, the work order first (the caller closes them).</summary>
+    Friend Shared Function OpenWorkOrder(ByVal name As String) As List(Of Form)
         Dim menu As frmMenu = Login()
         Dim inventory As Form = Choose(menu, "Inventory")
+        Dim wo As frmWorkOrder = Nothing
+        Dim seen As List(Of String) = WithDialogs(Sub() wo = CType(Choose(inventory, "Work Orders"), frmWorkOrder),
+                                                  Function(f)
+                                                      If TypeOf f IsNot frmWorkOrderSearch Then Return False
+                                                      Scan(Field(f, "txtWorkOrderName"), name)
+                                                      Click(f, "btnOpen_Click")
+                                                      Return True
+                                                  End Function)
+        Assert.Equal({"frmWorkOrderSearch"}, seen)
+        Return New List(Of Form) From {wo, inventory, menu}
+    End Function
+
+    Friend Shared Sub CloseAll(ByVal forms As List(Of Form))
+        For Each f As Form In forms
+            f.Close()
+        Next
+    End Sub
+
+    ''' <summary>Answers message boxes with the result given (other dialogs are closed).</summary>
+    Friend Shared Function Press(ByVal result As DialogResult) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing Then Return False
+                   f.DialogResult = result
+                   Return True
+               End Function
+    End Function
+
+    <Fact>
+    Public Sub WorkOrder_OpensAndPicksItsLines()
+        Dim forms As List(Of Form) = OpenWorkOrder("5001")
+        Dim wo As frmWorkOrder = CType(forms(0), frmWorkOrder)
         Try
-            Dim wo As frmWorkOrder = Nothing
-            Dim seen As List(Of String) = WithDialogs(Sub() wo = CType(Choose(inventory, "Work Orders"), frmWorkOrder),
-                                                      Function(f)
-                                                          If TypeOf f IsNot frmWorkOrderSearch Then Return False
-                                                          Scan(Field(f, "txtWorkOrderName"), "5001")
-                                                          Click(f, "btnOpen_Click")
-                                                          Return True
-                                                      End Function)
-            Assert.Equal({"frmWorkOrderSearch"}, seen)
             Assert.Equal("WO-5001", Field(wo, "lblWONumber").Text)
             Assert.Equal("Acme Medical", Field(wo, "lblClientName").Text)
             Assert.Equal("Open", Field(wo, "ddStatus").Text)
@@ -121,14 +142,14 @@ Public Class WorkOrderTests
             Assert.Equal("Saved...", Field(wo, "lblMessage").Text)
             Scan(part, "SYR-250")
             Scan(bin, "A-01-02")
-            seen = WithDialogs(Sub() Scan(entry, "L2401"),
-                               Function(f)
-                                   If TypeOf f IsNot frmPickOrderLotInfo Then Return False
-                                   Assert.Equal("5", Field(f, "txtQty").Text)
-                                   Field(f, "txtQty").Text = "2"
-                                   Click(f, "btnOk_Click")
-                                   Return True
-                               End Function)
+            Dim seen As List(Of String) = WithDialogs(Sub() Scan(entry, "L2401"),
+                                                      Function(f)
+                                                          If TypeOf f IsNot frmPickOrderLotInfo Then Return False
+                                                          Assert.Equal("5", Field(f, "txtQty").Text)
+                                                          Field(f, "txtQty").Text = "2"
+                                                          Click(f, "btnOk_Click")
+                                                          Return True
+                                                      End Function)
             Assert.Equal({"frmPickOrderLotInfo"}, seen)
             Scan(part, "PMP-900")
             Scan(bin, "A-01-02")
@@ -138,6 +159,177 @@ Public Class WorkOrderTests
             Assert.Equal(lot - 2, StockOf("2", "2"))
             Assert.Null(Value("Assets", "SerialNumber", "PMP0051", "WarehouseLocationID"))
             Assert.Equal({"3", "2", "1"}, Rows("WorkOrderLines").Where(Function(l) l.Element("WorkOrderID").Value = "1").Select(Function(l) CDec(l.Element("QTYPicked").Value).ToString()).ToArray())
+        Finally
+            CloseAll(forms)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WorkOrder_RefusesPicksFromABinWithoutThePartOrLotAndUnknownSerials()
+        Dim forms As List(Of Form) = OpenWorkOrder("WO-5001")
+        Dim wo As frmWorkOrder = CType(forms(0), frmWorkOrder)
+        Try
+            Dim picks As Integer = Rows("WorkOrderPicks").Count()
+            Field(wo, "TabControl1").SelectedIndex = 2
+            Dim part As Control = Field(wo, "cmbPartNumber"), bin As Control = Field(wo, "txtBin"), entry As Control = Field(wo, "txtQtySN")
+            Scan(part, "GLV-100")
+            Scan(bin, "B-02-01")
+            Assert.Equal({"5=Only 0 of GLV-100 in bin B-02-01."}, WithDialogs(Sub() Scan(entry, "2")))
+            Scan(part, "SYR-250")
+            Scan(bin, "A-01-01")
+            Assert.Equal({"Lot L2402 is not in bin A-01-01."}, WithDialogs(Sub() Scan(entry, "L2402")))
+            Scan(part, "PMP-900")
+            Scan(bin, "A-01-02")
+            Assert.Equal({"This serial number does not exist."}, WithDialogs(Sub() Scan(entry, "PMP9999")))
+            Assert.Equal(picks, Rows("WorkOrderPicks").Count())
+        Finally
+            CloseAll(forms)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WorkOrder_ClosesOnlyWithItsRequiredFieldsAndTakesNoPicksOnceClosed()
+        Dim forms As List(Of Form) = OpenWorkOrder("WO-5003")
+        Dim wo As frmWorkOrder = CType(forms(0), frmWorkOrder)
+        Try
+            Dim status As ComboBox = Field(wo, "ddStatus")
+            status.SelectedValue = 3
+            Assert.Equal({"Error Saving Custom Fields. Technician is required to close the work order.", "This Work Order cannot be closed. Please provide the proper information on the Info tab."},
+                         WithDialogs(Sub() Click(wo, "btnSetStatus_Click")))
+            Assert.Equal("1", Value("WorkOrders", "WorkOrderName", "WO-5003", "WorkOrderStatusID"))
+            Assert.Equal("Open", status.Text)
+
+            Field(wo, "TabControl1").SelectedIndex = 3
+            Field(wo, "txtCustom1").Text = "Sam"
+            Click(wo, "btnSaveInfo_Click")
+            Field(wo, "TabControl1").SelectedIndex = 0
+            status.SelectedValue = 3
+            Assert.Equal({"This will close the Work Order. Are You Sure?", "Status Updated."}, WithDialogs(Sub() Click(wo, "btnSetStatus_Click"), Press(DialogResult.OK)))
+            Assert.Equal("3", Value("WorkOrders", "WorkOrderName", "WO-5003", "WorkOrderStatusID"))
+            Assert.Equal("Sam", Rows("WorkOrderCustomValues").Single(Function(v) v.Element("WorkOrderID").Value = "3").Element("Value").Value)
+
+            Field(wo, "TabControl1").SelectedIndex = 2
+            Scan(Field(wo, "cmbPartNumber"), "GLV-100")
+            Scan(Field(wo, "txtBin"), "A-01-01")
+            Assert.Equal({"5=Work order WO-5003 is closed."}, WithDialogs(Sub() Scan(Field(wo, "txtQtySN"), "1")))
+            Assert.Equal("0", Value("WorkOrderLines", "WorkOrderLineID", "5", "QTYPicked"))
+        Finally
+            CloseAll(forms)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WorkOrder_KeepsLaborNotesSignatureAndVerification()
+        Dim forms As List(Of Form) = OpenWorkOrder("WO-5002")
+        Dim wo As frmWorkOrder = CType(forms(0), frmWorkOrder)
+        Try
+            Field(wo, "txtHours").Text = "x"
+            Assert.Equal({"Hours must be specified as a number. Update of labor was aborted."}, WithDialogs(Sub() Click(wo, "btnAddLabor_Click")))
+            Field(wo, "txtHours").Text = "2"
+            Click(wo, "btnAddLabor_Click")
+            Assert.Equal("3.50", Field(wo, "lblHours").Text)
+
+            WithDialogs(Sub() Click(wo, "btnAddProcessNotes_Click_1"),
+                        Function(f)
+                            If TypeOf f IsNot frmWorkOrderNotes Then Return False
+                            Field(f, "txtNotes").Text = "Rack 2 done."
+                            Click(f, "btnSaveClose_Click")
+                            Return True
+                        End Function)
+            WithDialogs(Sub() Click(wo, "btnSignature_Click"),
+                        Function(f)
+                            If TypeOf f Is frmWorkOrderConfirm Then
+                                Dim pad As Control = Field(f, "pictureBox1")
+                                Dim move As MethodInfo = GetType(Control).GetMethod("OnMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pad, {New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)})
+                                move.Invoke(pad, {New MouseEventArgs(MouseButtons.Left, 0, 90, 60, 0)})
+                                Click(f, "cmdOK_Click")
+                            ElseIf TypeOf f Is frmDynamicInput Then
+                                Field(f, "txtEntry").Text = "Dr. Lee"
+                                Click(f, "btnOk_Click")
+                            Else
+                                Return False
+                            End If
+                            Return True
+                        End Function)
+            WithDialogs(Sub() Click(wo, "btnVerifyWO_Click"),
+                        Function(f)
+                            If TypeOf f IsNot frmWorkOrderVerify Then Return False
+                            Click(f, "btnSubmit_Click")
+                            Assert.Equal("The work order has been marked as verified.", Field(f, "lblMessage").Text)
+                            f.Close()
+                            Return True
+                        End Function)
+            Dim w As XElement = Rows("WorkOrders").Single(Function(r) r.Element("WorkOrderName").Value = "WO-5002")
+            Assert.Equal("3.5", w.Element("Hours").Value)
+            Assert.Equal("Rack 2 done.", w.Element("InProcessNotes").Value)
+            Assert.Equal("Dr. Lee", w.Element("SignatureName").Value)
+            Assert.Equal("Qk", w.Element("Signature").Value.Substring(0, 2))
+            Assert.Equal("pat.picker@warehouse.example", w.Element("VerifiedBy").Value)
+        Finally
+            CloseAll(forms)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WorkOrder_AddsItsFinishedGoodToStockUpToTheQuantityNeeded()
+        Dim forms As List(Of Form) = OpenWorkOrder("WO-5001")
+        Dim wo As frmWorkOrder = CType(forms(0), frmWorkOrder)
+        Try
+            Dim kits As Decimal = StockOf("3", "51")
+            Dim seen As List(Of String) = WithDialogs(Sub() Click(wo, "btnBuildGood_Click"),
+                                                      Function(f)
+                                                          If TypeOf f Is frmInventory Then
+                                                              Assert.Equal("KIT-FA", Field(f, "cmbPartNumber").Text)
+                                                              f.BeginInvoke(New Action(Sub()
+                                                                                           Field(f, "txtWHLoc").Text = "B-02-01"
+                                                                                           Field(f, "txtSerialNumber").Text = "3"
+                                                                                           Click(f, "btnSave_Click")
+                                                                                           Field(f, "txtSerialNumber").Text = "2"
+                                                                                           Click(f, "btnSave_Click")
+                                                                                       End Sub))
+                                                          ElseIf TypeOf f Is frmReasonCode Then
+                                                              Field(f, "txtReasonNotes").Text = "Built for WO-5001"
+                                                              Click(f, "btnSave_Click")
+                                                          Else
+                                                              Return False
+                                                          End If
+                                                          Return True
+                                                      End Function)
+            Assert.Equal({"frmInventory", "This work order only needs 2 more!", "frmReasonCode"}, seen)
+            Assert.Equal(kits + 2, StockOf("3", "51"))
+            Assert.Equal("2", Value("WorkOrders", "WorkOrderName", "WO-5001", "FinishedGoodsQtyCreated"))
+            Assert.False(Field(wo, "btnBuildGood").Visible)
+        Finally
+            CloseAll(forms)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WorkOrderSearch_FindsAClientsOpenWorkOrdersAndRefusesAnUnknownClient()
+        Dim menu As frmMenu = Login()
+        Dim inventory As Form = Choose(menu, "Inventory")
+        Try
+            Dim found As New List(Of String)
+            Dim wo As Form = Nothing
+            Dim shown As List(Of String) = WithDialogs(Sub() wo = Choose(inventory, "Work Orders"),
+                        Function(f)
+                            If TypeOf f IsNot frmWorkOrderSearch Then Return False
+                            Dim client As Control = Field(f, "glkClient")
+                            f.BeginInvoke(New Action(Sub()
+                                                         client.Text = "Nobody"
+                                                         Click(f, "btnLookupByClient_Click")
+                                                         client.Text = "Borealis Labs"
+                                                         Click(f, "btnLookupByClient_Click")
+                                                         Dim t As DataTable = CType(Field(f, "dgWorkOrders"), DataGrid).DataSource
+                                                         found.AddRange(t.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("WorkOrderName"))))
+                                                         f.Close()
+                                                     End Sub))
+                            Return True
+                        End Function)
+            Assert.Equal({"frmWorkOrderSearch", "Client 'Nobody' does not exist."}, shown)
+            Assert.Equal({"WO-5002"}, found)
+            wo.Close()
         Finally
             inventory.Close()
             menu.Close()
