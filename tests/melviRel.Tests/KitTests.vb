@@ -120,16 +120,22 @@ Public Class KitTests
             Assert.Equal(gloves + 4, Wip("1"))
             Assert.Equal("2", Field(f, "lblTotalCanBuild").Text)
 
-            WorkOrderTests.WithDialogs(Sub() Click(f, "btnSetDynQtys_Click"),
+            Dim shown As List(Of String) = WorkOrderTests.WithDialogs(Sub() Click(f, "btnSetDynQtys_Click"),
                                        Function(d)
                                            If TypeOf d IsNot frmKitRequestDynamicQtys Then Return False
-                                           d.Controls.Find("txt52", True).Single().Text = "3"
-                                           Click(d, "btnDone_Click")
+                                           Dim qty As Control = d.Controls.Find("txt52", True).Single()
+                                           Assert.Equal("2", qty.Text)
+                                           d.BeginInvoke(New Action(Sub()
+                                                                        qty.Text = "9"
+                                                                        Click(d, "btnDone_Click")
+                                                                        qty.Text = "3"
+                                                                        Click(d, "btnDone_Click")
+                                                                    End Sub))
                                            Return True
                                        End Function)
+            Assert.Equal({"frmKitRequestDynamicQtys", "Qty of GZE-10 must be less than 4!"}, shown)
             Field(f, "chkPrint").Checked = True
             Field(f, "txtBuildQty").Text = "2"
-            Dim shown As List(Of String) = Nothing
             Dim label As String = Printed(Sub() shown = WorkOrderTests.WithDialogs(Sub() Click(f, "btnBuild_Click"), Answer("1")))
             Assert.Equal("Build succeeded", Field(f, "lblMessage").Text)
             Assert.Contains("KIT-FA  x2", label)
@@ -197,6 +203,105 @@ Public Class KitTests
         Dim lot As XElement = Wo.Rows("Lots").Single(Function(l) l.Element("LotNumber").Value = "L2601")
         Assert.Equal("2028-03-31", lot.Element("ExpirationDate").Value.Substring(0, 10))
         Assert.Equal(1D, Wo.Rows("Stock").Where(Function(s) s.Element("LotID") IsNot Nothing AndAlso s.Element("LotID").Value = lot.Element("LotID").Value).Sum(Function(s) CDec(s.Element("QTY").Value)))
+    End Sub
+
+    ''' <summary>Opens Build Kits from the menu with a request number typed in; gives the forms opened, the build
+    ''' screen first (the caller closes them).</summary>
+    Private Shared Function OpenRequest(ByVal number As String) As List(Of Form)
+        Dim menu As frmMenu = WorkOrderTests.Login()
+        Dim inventory As Form = WorkOrderTests.Choose(menu, "Inventory")
+        Dim kits As Form = WorkOrderTests.Choose(inventory, "Kits")
+        Dim f As frmBuildKits = CType(WorkOrderTests.Choose(kits, "Build Kits"), frmBuildKits)
+        Field(f, "txtReqNumScan").Text = number
+        Click(f, "btnOpenKR_Click")
+        ChooseWip(f, "KIT-WIP")
+        Return New List(Of Form) From {f, kits, inventory, menu}
+    End Function
+
+    <Fact>
+    Public Sub BuildKits_BuildsAStrictSerializedKitBySerialAndRefusesItsRequestOncePartlyBuilt()
+        Dim forms As List(Of Form) = OpenRequest("1002")
+        Dim f As frmBuildKits = CType(forms(0), frmBuildKits)
+        Try
+            Assert.Equal("KIT-PMP", Field(f, "lblKitPN").Text)
+            Assert.Empty(Move(f, "PMP-900", "A-01-02", "PMP0052"))
+            Assert.Empty(Move(f, "GLV-100", "A-01-01", "1"))
+            Assert.Equal("51", Wo.Value("Assets", "SerialNumber", "PMP0052", "WarehouseLocationID"))
+            Field(f, "chkPrint").Checked = True
+            Field(f, "txtBuildQty").Text = "1"
+            Dim shown As List(Of String) = Nothing
+            Dim label As String = Printed(Sub() shown = WorkOrderTests.WithDialogs(Sub() Click(f, "btnBuild_Click"), Answer("", "KP-0001", "1")))
+            Assert.Equal({"Are you sure you want to build 1 kits?", "frmDynamicInput", "Invalid SerialNumber", "frmDynamicInput", "frmDynamicInput",
+                          "This kit request cannot be used as it has been partialy fulfilled and the kit part is set to strict kitting."}, shown)
+            Assert.Contains("KP-0001", label)
+            Assert.Equal("53", Wo.Value("Assets", "SerialNumber", "KP-0001", "PartID"))
+            Assert.Equal("51", Wo.Value("Assets", "SerialNumber", "KP-0001", "WarehouseLocationID"))
+            Assert.Null(Wo.Value("Assets", "SerialNumber", "PMP0052", "WarehouseLocationID"))
+            Assert.Equal("1", Wo.Value("KitRequests", "KitRequestID", "1002", "QTYBuilt"))
+            Assert.False(Field(f, "pnlBuildKits").Enabled)
+        Finally
+            WorkOrderTests.CloseAll(forms)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BuildKits_BuildsALotKitWithinWhatTheWipHoldsAndItsBreakGivesTheLotsExpiry()
+        Dim forms As List(Of Form) = OpenRequest("1003")
+        Dim f As frmBuildKits = CType(forms(0), frmBuildKits)
+        Try
+            Assert.Equal({"frmDynamicInput"}, Move(f, "SYR-250", "A-01-02", "L2402", "10"))
+            Assert.Equal("2", Field(f, "lblTotalCanBuild").Text)
+            Field(f, "txtBuildQty").Text = "3"
+            Assert.Equal({"The WIP Locaion only has contents to build 2 kits."},
+                         WorkOrderTests.WithDialogs(Sub() f.GetType().GetMethod("txtBuildQty_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, New KeyEventArgs(Keys.D3)})))
+            Assert.Equal("2", Field(f, "txtBuildQty").Text)
+            Dim shown As List(Of String) = WorkOrderTests.WithDialogs(Sub() Click(f, "btnBuild_Click"),
+                                                                      Function(d)
+                                                                          If TypeOf d Is frmLotAdd Then
+                                                                              Assert.Equal("2", Field(d, "txtQty").Text)
+                                                                              CType(d, frmLotAdd).SetDateTimeValue("06/30/2027")
+                                                                              Click(d, "btnOk_Click")
+                                                                              Return True
+                                                                          End If
+                                                                          Return Answer("KS-01")(d)
+                                                                      End Function)
+            Assert.Equal({"Are you sure you want to build 2 kits?", "frmDynamicInput", "frmLotAdd"}, shown)
+            Assert.Equal("Build succeeded", Field(f, "lblMessage").Text)
+            Dim kitLot As XElement = Wo.Rows("Lots").Single(Function(l) l.Element("LotNumber").Value = "KS-01")
+            Assert.Equal("54", kitLot.Element("PartID").Value)
+            Assert.Equal("2027-06-30", kitLot.Element("ExpirationDate").Value.Substring(0, 10))
+            Assert.Equal(2D, Wip("54"))
+        Finally
+            WorkOrderTests.CloseAll(forms)
+        End Try
+
+        Dim expiry As String = Nothing
+        Dim message As String = Break("KIT-SYR", "KIT-WIP", "A-01-02", "1",
+                                      Function(d)
+                                          If TypeOf d Is frmDynamicInput Then
+                                              Field(d, "txtEntry").Text = "KS-01"
+                                              Click(d, "btnOk_Click")
+                                          ElseIf TypeOf d Is frmLotAdd Then
+                                              expiry = CType(Field(d, "dateTimeControl"), DateTimePicker).Value.ToString("yyyy-MM-dd")
+                                              Click(d, "btnOk_Click")
+                                          Else
+                                              Return False
+                                          End If
+                                          Return True
+                                      End Function)
+        Assert.Equal("1 x KIT-SYR broken down into A-01-02", message)
+        Assert.Equal("2027-06-30", expiry)
+        Assert.Equal(1D, Wip("54"))
+        Dim childLot As XElement = Wo.Rows("Lots").Single(Function(l) l.Element("LotNumber").Value = "KS-01" AndAlso l.Element("PartID").Value = "2")
+        Assert.Equal(5D, Wo.Rows("Stock").Where(Function(s) s.Element("LotID") IsNot Nothing AndAlso s.Element("LotID").Value = childLot.Element("LotID").Value AndAlso s.Element("WarehouseLocationID").Value = "2").Sum(Function(s) CDec(s.Element("QTY").Value)))
+    End Sub
+
+    <Fact>
+    Public Sub BreakKits_RefusesAnUnknownBinAndMoreKitsThanTheBinHolds()
+        Dim kitsIn As Decimal = Wo.StockOf("3", "51")
+        Assert.Equal("Source Bin Does Not Exist", Break("KIT-FA", "NOPE-1", Nothing, "1", Nothing))
+        Assert.Equal(String.Format("Only {0} of KIT-FA in bin B-02-01.", kitsIn), Break("KIT-FA", "B-02-01", Nothing, "99", Nothing))
+        Assert.Equal(kitsIn, Wo.StockOf("3", "51"))
     End Sub
 
 End Class
