@@ -340,4 +340,33 @@ Public Class WorkOrderTests
         End Try
     End Sub
 
+    ''' <summary>Adds a line through the add button (shown by the setting APP_ALLOW_ADD_WOLINE).</summary>
+    Private Shared Function AddLine(ByVal wo As frmWorkOrder, ByVal part As String, ByVal qty As String) As List(Of String)
+        Return WithDialogs(Sub() Click(wo, "btnAddDetail_Click"),
+                           Function(f)
+                               If TypeOf f IsNot frmAddQty Then Return False
+                               Field(f, "txtPartName").Text = part
+                               Field(f, "txtLineQty").Text = qty
+                               Click(f, "btnOk_Click")
+                               Return True
+                           End Function)
+    End Function
+
+    <Fact>
+    Public Sub WorkOrder_AddsALineOnlyForAKnownPart()
+        Dim forms As List(Of Form) = OpenWorkOrder("WO-5002")
+        Dim wo As frmWorkOrder = CType(forms(0), frmWorkOrder)
+        Try
+            Field(wo, "TabControl1").SelectedIndex = 2
+            Assert.True(Field(wo, "btnAddDetail").Visible)
+            Assert.Equal({"frmAddQty", "Part 'NOPE-1' does not exist."}, AddLine(wo, "NOPE-1", "3"))
+            Assert.Equal({"frmAddQty"}, AddLine(wo, "GZE-10", "5"))
+            Dim c As ComboBox = Field(wo, "cmbPartNumber")
+            Assert.Equal({"TAPE-20", "GZE-10"}, Enumerable.Range(0, c.Items.Count).Select(Function(i) c.GetItemText(c.Items(i))).ToArray())
+            Assert.Equal(2, Rows("WorkOrderLines").Count(Function(l) l.Element("WorkOrderID").Value = "2"))
+        Finally
+            CloseAll(forms)
+        End Try
+    End Sub
+
 End Class
