@@ -304,4 +304,23 @@ Public Class KitTests
         Assert.Equal(kitsIn, Wo.StockOf("3", "51"))
     End Sub
 
+    <Fact>
+    Public Sub BreakKits_TakesASerializedKitByItsSerialOnlyOnce()
+        Dim gloves As Decimal = Wo.StockOf("2", "1")
+        Dim serials As New Queue(Of String)({"KP-0900", "PMP0900"})
+        Dim answer As Func(Of Form, Boolean) = Function(d)
+                                                   If TypeOf d IsNot frmDynamicInput Then Return False
+                                                   Field(d, "txtEntry").Text = serials.Dequeue()
+                                                   Click(d, "btnOk_Click")
+                                                   Return True
+                                               End Function
+        Assert.Equal("1 x KIT-PMP broken down into A-01-02", Break("KIT-PMP", "B-02-01", "A-01-02", "1", answer))
+        Assert.Null(Wo.Value("Assets", "SerialNumber", "KP-0900", "WarehouseLocationID"))
+        Assert.Equal("2", Wo.Value("Assets", "SerialNumber", "PMP0900", "WarehouseLocationID"))
+        Assert.Equal(gloves + 1, Wo.StockOf("2", "1"))
+        serials.Enqueue("KP-0900")
+        Assert.Equal("1 x KIT-PMP could not be taken from B-02-01", Break("KIT-PMP", "B-02-01", "A-01-02", "1", answer))
+        Assert.Equal(gloves + 1, Wo.StockOf("2", "1"))
+    End Sub
+
 End Class

@@ -39,7 +39,8 @@ Public Class WorkOrderTests
 
     ''' <summary>Runs an action; each modal dialog it opens is handed to answer (True: handled) or else closed. Gives
     ''' the dialogs seen (a message box's text, else the form's type). A dialog the answer keeps open is not
-    ''' answered again; a dialog of another thread (a test running beside) is closed, not counted.</summary>
+    ''' answered again; a dialog of another thread (a test running beside) is closed as
+    ''' Dialogs.Run does, not counted.</summary>
     Friend Shared Function WithDialogs(ByVal action As Action, Optional ByVal answer As Func(Of Form, Boolean) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
         Dim handled As New HashSet(Of Form)
@@ -48,7 +49,7 @@ Public Class WorkOrderTests
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                    If f.Modal AndAlso f.Visible AndAlso handled.Add(f) Then
                                        If f.InvokeRequired Then
-                                           f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
+                                           f.Close()
                                            Continue For
                                        End If
                                        Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
