@@ -59,7 +59,6 @@ Public Class integration
         Return DataSetOf(Reply("Table", bins, "WarehouseLocationID", "WHName"))
     End Function
 
-
     ' --- Receiving ---
     <WebMethod()>
     Public Function ExistsPart(ByVal strPartName As String) As Boolean

@@ -51,7 +51,6 @@ Public Class notification
         Return labels
     End Function
 
-
     ''' <summary>Label text of a template (table LabelTemplates) with each {Name} replaced by the value given under
     ''' that name; empty for an unknown template.</summary>
     <WebMethod()>
@@ -95,4 +94,21 @@ Public Class notification
         Return DataSetOf(Reply("Printers", Find("Printers", "LocationID", LocationID), "PrinterName", "PrinterIP", "PrinterPort"))
     End Function
 
+    ' --- Work Orders ---
+    ''' <summary>A template (LabelTemplates) filled with {strToReplace} and, when it names a SourceTable, with {Column}
+    ''' of that table's row whose column strToReplace holds the value.</summary>
+    <WebMethod()>
+    Public Function GenericTeplateSQLReplace(ByVal TemplateName As String, ByVal strToReplace As String, ByVal strReplaceWith As String) As Char()
+        Dim t As DataRow = FindOne("LabelTemplates", "TemplateName", TemplateName)
+        Dim pairs As New List(Of String) From {strToReplace, strReplaceWith}
+        If t IsNot Nothing AndAlso Not IsDBNull(t("SourceTable")) AndAlso Data.Tables(CStr(t("SourceTable"))).Columns.Contains(strToReplace) Then
+            Dim src As DataRow = FindOne(CStr(t("SourceTable")), strToReplace, strReplaceWith)
+            If src IsNot Nothing Then
+                For Each c As DataColumn In src.Table.Columns
+                    pairs.AddRange({c.ColumnName, Convert.ToString(src(c))})
+                Next
+            End If
+        End If
+        Return Fill(TemplateName, pairs.ToArray())
+    End Function
 End Class

@@ -144,7 +144,6 @@ Public Class receiving
         Return ReceiveLot(DocumentDetailID, PartID, Bin, CInt(ClientLocationID), LotNumber, info, PreDocumentLineItemID)
     End Function
 
-
     ''' <summary>Adds a quantity of a lot (a new lot for a new number, or '.') to a bin; refusals come back in OtherError.</summary>
     <WebMethod()>
     Public Function CreateLotNumberAndInventory3(ByVal PartID As Integer, ByVal LotNumber As String, ByVal BinName As String, ByVal info As LotReceiveInformation, ByVal AuditNotes As String, ByVal AuditReasonCodeID As Integer, ByVal WorkOrderID As Integer) As LotReceiveResult
@@ -182,6 +181,32 @@ Public Class receiving
         If a Is Nothing Then Throw Refuse("Asset " & AssetID & " does not exist.")
         If info IsNot Nothing Then a("Custom1") = If(info.Custom1, DBNull.Value)
     End Sub
+
+    ' --- Build Kits, Break Kits ---
+    ''' <summary>Puts a lot component of a broken kit into a bin (a new lot for a new number, or '.', with the expiry
+    ''' given); Nothing when done, else why not.</summary>
+    <WebMethod()>
+    Public Function KitBreak_Child_Lot(ByVal PartID As Integer, ByVal LotNumber As String, ByVal BinName As String, ByVal info As LotReceiveInformation, ByVal Username As String) As String
+        Try
+            Dim b As DataRow = BinNamed(BinName)
+            Dim p As DataRow = PartRow(PartID)
+            If Kind(p) <> "Lot" Then Return p("PartName") & " is not lot tracked."
+            If info Is Nothing OrElse info.QTY <= 0 Then Return "The quantity must be greater than 0."
+            Dim ln As String = If(LotNumber, "").Trim()
+            If ln = "" Then Return "A lot number is needed."
+            If ln = "." Then ln = "LOT" & NextID("Lots", "LotID").ToString("00000")
+            Dim l As DataRow = LotRow(PartID, ln)
+            If l Is Nothing Then
+                If Not IsDate(info.dtExpires) Then Return "Enter the expiry date of the new lot " & ln & "."
+                l = LotRow(PartID, ln, True)
+                l("ExpirationDate") = CDate(info.dtExpires)
+            End If
+            Inventory.AddStock(b("WarehouseLocationID"), PartID, l("LotID"), CDec(info.QTY))
+            Return Nothing
+        Catch ex As SoapException
+            Return ex.Message
+        End Try
+    End Function
 End Class
 
 ''' <summary>What the receiving, transactions, parts and support stand-ins share about purchase orders and receipts.</summary>
@@ -196,7 +221,6 @@ Public Module Receipts
         Next
         Return t
     End Function
-
 
     Public Function Line(ByVal detailID As Double) As DataRow
         Dim d As DataRow = FindOne("OrderLines", "DocumentDetailID", CInt(detailID))
@@ -383,8 +407,10 @@ Public Class AssetReceiveInformation
 End Class
 
 Public Class LotReceivePrompt
-    Public BinError, PartError, LotError, Info, ErrorPrompt1, ExpiresPrompt, ExpiresValue As String
-    Public ExpiresReadonly As Boolean
+    Public BinError, PartError, LotError, Info, ErrorPrompt1, ErrorPrompt2, ErrorPrompt3, ExpiresPrompt As String
+    Public Custom1Prompt, Custom2Prompt, Custom3Prompt, Custom4Prompt, QTYValue, ExpiresValue As String
+    Public Custom1Value, Custom2Value, Custom3Value, Custom4Value As String
+    Public QTYReadonly, ExpiresReadonly, Custom1Readonly, Custom2Readonly, Custom3Readonly, Custom4Readonly As Boolean
 End Class
 
 Public Class LotReceiveInformation
@@ -393,6 +419,7 @@ Public Class LotReceiveInformation
 End Class
 
 Public Class LotReceiveResult
-    Public QTYError, ExpiresError, OtherError, Info As String
-    Public DocumentLineItemID, LotID As Integer
+    Public QTYError, ExpiresError, Custom1Error, Custom2Error, Custom3Error, Custom4Error, OtherError, Info As String
+    Public DocumentLineItemID As Integer
+    Public LotID As Integer
 End Class

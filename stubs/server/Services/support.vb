@@ -113,7 +113,6 @@ Public Class support
         Return DataSetOf(t)
     End Function
 
-
     ' --- Order Pick ---
     ''' <summary>The asset's ID, -1 for an unknown serial number.</summary>
     <WebMethod()>
@@ -246,7 +245,6 @@ Public Class support
         d("Value") = AttributeText(CInt(d("AttributeID")), AttributeValue, AttributeValueID)
         Return AttributeDetailID
     End Function
-
 
     ' --- Receiving ---
     <WebMethod()>
@@ -773,6 +771,107 @@ Public Class support
         Return If(w Is Nothing, "", CStr(w("TaskName")))
     End Function
 
+    ' --- Work Orders, Build Kits, Break Kits ---
+    ''' <summary>Takes kits (of a kit part kept by quantity) out of a bin to break them down.</summary>
+    <WebMethod()>
+    Public Function KitBreak_Master_Item(ByVal dblPartID As Double, ByVal strWareHouseLocation As String, ByVal dblQTY As Double, ByVal Username As String) As Boolean
+        Return BreakKit(dblPartID, strWareHouseLocation, Nothing, dblQTY)
+    End Function
+
+    <WebMethod()>
+    Public Function KitBreak_Master_Item_AtLocation(ByVal dblPartID As Double, ByVal strWareHouseLocation As String, ByVal ClientLocationID As Double, ByVal dblQTY As Double, ByVal Username As String) As Boolean
+        Return BreakKit(dblPartID, strWareHouseLocation, CInt(ClientLocationID), dblQTY)
+    End Function
+
+    ''' <summary>Takes kits of one lot (of a kit part kept by lot) out of a bin to break them down; empty when done,
+    ''' else why not.</summary>
+    <WebMethod()>
+    Public Function KitBreak_Master_Lot(ByVal dblPartID As Double, ByVal lotLocation As String, ByVal lotNumber As String, ByVal dblQTY As Double, ByVal Username As String) As String
+        Return BreakKitLot(dblPartID, lotLocation, Nothing, lotNumber, dblQTY)
+    End Function
+
+    <WebMethod()>
+    Public Function KitBreak_Master_Lot_AtLocation(ByVal dblPartID As Double, ByVal lotLocation As String, ByVal ClientLocationID As Double, ByVal lotNumber As String, ByVal dblQTY As Double, ByVal Username As String) As String
+        Return BreakKitLot(dblPartID, lotLocation, CInt(ClientLocationID), lotNumber, dblQTY)
+    End Function
+
+    ''' <summary>Takes a serialized kit out of its bin to break it down; False when it is no kit or in no bin.</summary>
+    <WebMethod()>
+    Public Function KitBreak_Master_Asset(ByVal assetID As Integer, ByVal Username As String) As Boolean
+        Dim a As DataRow = FindOne("Assets", "AssetID", assetID)
+        If a Is Nothing OrElse IsDBNull(a("WarehouseLocationID")) OrElse FindOne("KitParts", "KitPartID", a("PartID")) Is Nothing Then Return False
+        a("WarehouseLocationID") = DBNull.Value
+        Return True
+    End Function
+
+    ''' <summary>Puts a component (kept by quantity) of a broken kit into a bin.</summary>
+    <WebMethod()>
+    Public Function KitBreak_Child_Item(ByVal dblPartID As Double, ByVal strWareHouselocation As String, ByVal dblQTY As Double, ByVal UserName As String) As Boolean
+        Return PutBack(dblPartID, strWareHouselocation, Nothing, dblQTY)
+    End Function
+
+    <WebMethod()>
+    Public Function KitBreak_Child_Item_AtLocation(ByVal dblPartID As Double, ByVal strWareHouselocation As String, ByVal ClientLocationID As Double, ByVal dblQTY As Double, ByVal UserName As String) As Boolean
+        Return PutBack(dblPartID, strWareHouselocation, CInt(ClientLocationID), dblQTY)
+    End Function
+
+    ''' <summary>Puts a serialized component of a broken kit into a bin (a new asset for a new serial); its AssetID, -1
+    ''' when the serial is already in a bin. The proxy sends this call's parameters bare.</summary>
+    <WebMethod(), SoapDocumentMethod(ParameterStyle:=SoapParameterStyle.Bare)>
+    Public Function KitBreak_Child_Asset(ByVal dblLocationID As Double, ByVal dblPartID As Double, ByVal strSerialNumber As String, ByVal strBarcode As String, ByVal strWarehouseLocation As String, ByVal userName As String) As Double
+        Return PutBackAsset(dblPartID, strSerialNumber, strWarehouseLocation, Nothing)
+    End Function
+
+    <WebMethod()>
+    Public Function KitBreak_Child_Asset_AtLocation(ByVal dblLocationID As Double, ByVal dblPartID As Double, ByVal strSerialNumber As String, ByVal strBarcode As String, ByVal strWarehouseLocation As String, ByVal ClientLocationID As Double, ByVal userName As String) As Double
+        Return PutBackAsset(dblPartID, strSerialNumber, strWarehouseLocation, CInt(ClientLocationID))
+    End Function
+
+    Private Function BreakKit(ByVal kitPartID As Double, ByVal bin As String, ByVal locationID As Integer?, ByVal qty As Double) As Boolean
+        Dim b As DataRow = BinIn(bin, locationID)
+        Dim p As DataRow = PartRow(kitPartID)
+        If FindOne("KitParts", "KitPartID", p("PartID")) Is Nothing Then Throw Refuse(p("PartName") & " is not a kit.")
+        If Kind(p) <> "Item" OrElse qty <= 0 Then Return False
+        TakeStock(b("WarehouseLocationID"), p("PartID"), Nothing, CDec(qty))
+        Return True
+    End Function
+
+    Private Function BreakKitLot(ByVal kitPartID As Double, ByVal bin As String, ByVal locationID As Integer?, ByVal lotNumber As String, ByVal qty As Double) As String
+        Try
+            Dim b As DataRow = BinIn(bin, locationID)
+            Dim p As DataRow = PartRow(kitPartID)
+            If FindOne("KitParts", "KitPartID", p("PartID")) Is Nothing OrElse Kind(p) <> "Lot" Then Return p("PartName") & " is no kit kept by lot."
+            Dim l As DataRow = LotRow(p("PartID"), lotNumber)
+            If l Is Nothing Then Return "Lot " & lotNumber & " of " & p("PartName") & " does not exist."
+            If qty <= 0 Then Return "The quantity must be greater than 0."
+            TakeStock(b("WarehouseLocationID"), p("PartID"), l("LotID"), CDec(qty))
+            Return ""
+        Catch ex As SoapException
+            Return ex.Message
+        End Try
+    End Function
+
+    Private Function PutBack(ByVal partID As Double, ByVal bin As String, ByVal locationID As Integer?, ByVal qty As Double) As Boolean
+        Dim b As DataRow = BinIn(bin, locationID)
+        Dim p As DataRow = PartRow(partID)
+        If Kind(p) <> "Item" OrElse qty <= 0 Then Return False
+        Inventory.AddStock(b("WarehouseLocationID"), p("PartID"), Nothing, CDec(qty))
+        Return True
+    End Function
+
+    Private Function PutBackAsset(ByVal partID As Double, ByVal serial As String, ByVal bin As String, ByVal locationID As Integer?) As Double
+        Dim b As DataRow = BinIn(bin, locationID)
+        Dim p As DataRow = PartRow(partID)
+        If Kind(p) <> "Asset" Then Throw Refuse(p("PartName") & " is not a serialized part.")
+        Dim sn As String = If(serial, "").Trim()
+        If sn = "" Then Throw Refuse("A serial number is needed.")
+        Dim a As DataRow = FindOne("Assets", "SerialNumber", sn)
+        If a IsNot Nothing AndAlso Not a("PartID").Equals(p("PartID")) Then Throw Refuse("Serial " & sn & " belongs to part " & PartRow(a("PartID"))("PartName") & ".")
+        If a IsNot Nothing AndAlso Not IsDBNull(a("WarehouseLocationID")) Then Return -1
+        If a Is Nothing Then a = Data.Tables("Assets").Rows.Add(NextID("Assets", "AssetID"), p("PartID"), sn)
+        a("WarehouseLocationID") = b("WarehouseLocationID")
+        Return CDbl(a("AssetID"))
+    End Function
 End Class
 
 Public Class ExtraClientInfo
