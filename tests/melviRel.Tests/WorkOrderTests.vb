@@ -79,7 +79,7 @@ Public Class WorkOrderTests
         Dim splash As New frmSplash
         CType(Field(splash, "txtUserName"), TextBox).Text = "picker1"
         CType(Field(splash, "txtPassword"), TextBox).Text = "pick1"
-        Click(splash, "picLogin_Click")
+        Assert.Empty(WithDialogs(Sub() Click(splash, "picLogin_Click")))     ' a refused login fails the test, not waits
         Return CType(Field(splash, "frm"), frmMenu)
     End Function
 
