@@ -334,8 +334,7 @@ Public Class work_orders
         Dim line As DataRow = LineOf(workOrderID, lineID, partID)
         Dim p As DataRow = PartRow(partID)
         If Kind(p) <> "Item" Then Throw Refuse(p("PartName") & " is picked by " & If(Kind(p) = "Lot", "lot.", "serial number."))
-        Dim b As DataRow = BinNamed(bin)
-        If locationID >= 0 AndAlso Not b("LocationID").Equals(locationID) Then Throw Refuse("Bin " & bin & " is not in this location.")
+        Dim b As DataRow = BinIn(bin, If(locationID >= 0, locationID, CType(Nothing, Integer?)))
         If noOverpick AndAlso CDec(line("QTYPicked")) + CDec(qty) > CDec(line("QTY")) Then Return False
         Take(line, b, Nothing, Nothing, CDec(qty), user)
         Return True
