@@ -243,7 +243,6 @@ Public Class warehouse
         Return DataSetOf(Reply("WarehouseLocation", {bin}, "WarehouseLocationID", "WHName", "LocationID", "ParentID"))
     End Function
 
-
     ' --- Order Pick ---
     ''' <summary>The bin's ID, -1 for an unknown name.</summary>
     <WebMethod()>
@@ -463,6 +462,17 @@ Public Class warehouse
         Data.Tables("Events").Rows.Add("NotFound", Username, String.Format("PartID={0};BinID={1};LotNumber={2}", PartID, BinID, LotNumber), Now)
     End Sub
 
+    ' --- Work Orders, Build Kits ---
+    ''' <summary>The moves of a kit build into its child bin (kept with the notes and user of the build).</summary>
+    <WebMethod()>
+    Public Function MovePartQTY3(ByVal strPartName As String, ByVal strFROM As String, ByVal strTO As String, ByVal dblQTY As String, ByVal notes As String, ByVal UserName As String) As Boolean
+        Return MovePart(strPartName, strFROM, strTO, dblQTY, -1)
+    End Function
+
+    <WebMethod()>
+    Public Function WarehouseMove_AssetSN3(ByVal sAssetSN As String, ByVal strWarehouseLocation As String, ByVal notes As String, ByVal UserName As String) As String
+        Return MoveAsset(sAssetSN, strWarehouseLocation, -1)
+    End Function
 End Class
 
 Public Enum ResultType
