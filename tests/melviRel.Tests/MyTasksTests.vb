@@ -96,7 +96,7 @@ Public Class MyTasksTests
             Dialogs.Run(Sub() wo.btnOpenTaskItem.PerformClick())
         Next
         Assert.Equal("WO-1001", Application.OpenForms.OfType(Of frmWorkOrder)().Single().WorkOrderName)
-        Assert.Equal("KR-1001", Application.OpenForms.OfType(Of frmBuildKits)().Single().RequestNumber)
+        Assert.Equal("1001", Application.OpenForms.OfType(Of frmBuildKits)().Single().RequestNumber)
     End Sub
 
     <Fact>

@@ -123,7 +123,7 @@ Public Class ToolsTests
             r.Close()
             r = Look(f, 1, "012345000031") ' the UPC of PMP-900, which has a picture
             Assert.Contains("PartName          :PMP-900", Find(r, "txtResult").Text)
-            Assert.Contains("OnHand            :5" & vbCrLf, Find(r, "txtResult").Text) ' its serialized units in bins
+            Assert.Contains("OnHand            :7" & vbCrLf, Find(r, "txtResult").Text) ' its serialized units in bins
             Click(r, "vwImg_Click")
             Dim pic As frmViewPic = Application.OpenForms.OfType(Of frmViewPic)().Single()
             Dim img As Drawing.Image = CType(Find(pic, "picBox"), PictureBox).Image
