@@ -1,6 +1,4 @@
 Option Strict Off
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Xml.Linq
 Imports melviRel
 Imports Xunit
@@ -8,8 +6,8 @@ Imports Xunit
 ''' <summary>
 ''' Build Kits (frmBuildKits, frmLookupKitRequests, frmKitRequestDynamicQtys) and Break Kits (frmKitBreakDown) against
 ''' the stand-in's kits: KIT-FA (2 gloves, 1 syringe by lot, gauze by a dynamic quantity), KIT-PMP (serialized: a pump
-''' and a glove), KIT-SYR (built by lot: 5 syringes); requests 1001-1003 and the WIP bin KIT-WIP (141), kits and their parts in K-01-01 and K-02-01. A TcpListener on
-''' loopback stands for the label printer.
+''' and a glove), KIT-SYR (built by lot: 5 syringes); requests 1001-1003 and the WIP bin KIT-WIP (141), kits and their parts in K-01-01 and K-02-01.
+''' Labels go to the server's printer stand-in.
 ''' </summary>
 <Collection("WarehouseServer")>
 Public Class KitTests
@@ -27,21 +25,17 @@ Public Class KitTests
         Wo.Dispose()
     End Sub
 
-    Private Shared Function Field(ByVal obj As Object, ByVal name As String) As Object
-        Return WorkOrderTests.Field(obj, name)
-    End Function
-
     ''' <summary>Answers a frmDynamicInput with a value, a message box with Yes; closes any other dialog.</summary>
     Private Shared Function Answer(ByVal ParamArray values() As String) As Func(Of Form, Boolean)
         Dim i As Integer = 0
         Return Function(f)
                    If TypeOf f Is frmDynamicInput AndAlso i < values.Length Then
-                       Field(f, "txtEntry").Text = values(i)
+                       Member(f, "txtEntry").Text = values(i)
                        i += 1
                        Click(f, "btnOk_Click")
                        Return True
                    End If
-                   If f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) IsNot Nothing Then
+                   If MessageText(f, Nothing) IsNot Nothing Then
                        f.DialogResult = DialogResult.Yes
                        Return True
                    End If
@@ -50,32 +44,19 @@ Public Class KitTests
     End Function
 
     ''' <summary>The labels the stand-in printer receives while the action runs.</summary>
-    Private Shared Function Printed(ByVal action As Action) As String
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        Dim old As String = SystemConstants.PrinterIP
-        SystemConstants.PrinterIP = "127.0.0.1:" & CType(l.LocalEndpoint, IPEndPoint).Port
-        Dim got As New Text.StringBuilder
-        Dim reader As New Threading.Thread(Sub()
-                                               Try
-                                                   Do
-                                                       Using c As TcpClient = l.AcceptTcpClient(), r As New IO.StreamReader(c.GetStream())
-                                                           got.Append(r.ReadToEnd())
-                                                       End Using
-                                                   Loop
-                                               Catch ex As SocketException
-                                               End Try
-                                           End Sub)
-        reader.Start()
+    Private Function Printed(ByVal action As Action) As String
+        Dim before As Integer = Wo.Rows("PrintedLabels").Count(), old As String = SystemConstants.PrinterIP
+        SystemConstants.PrinterIP = "127.0.0.1:" & Server.PrinterPort
         Try
             action.Invoke()
         Finally
             SystemConstants.PrinterIP = old
-            Threading.Thread.Sleep(300)
-            l.Stop()
-            reader.Join()
         End Try
-        Return got.ToString()
+        For i As Integer = 1 To 30 ' the labels arrive just after the send
+            If Wo.Rows("PrintedLabels").Count() > before Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return String.Concat(Wo.Rows("PrintedLabels").Skip(before).Select(Function(r) CStr(r.Element("Label"))))
     End Function
 
     Private Function Wip(ByVal part As String) As Decimal
@@ -83,7 +64,7 @@ Public Class KitTests
     End Function
 
     Private Shared Sub ChooseWip(ByVal f As frmBuildKits, ByVal bin As String)
-        Dim c As ComboBox = Field(f, "cmbWipLoc")
+        Dim c As ComboBox = Member(f, "cmbWipLoc")
         For i As Integer = 0 To c.Items.Count - 1
             If c.GetItemText(c.Items(i)) = bin Then c.SelectedIndex = i
         Next
@@ -91,40 +72,40 @@ Public Class KitTests
 
     ''' <summary>Moves a component into the WIP bin as the materials panel does: part, bin, then quantity, serial or lot.</summary>
     Private Shared Function Move(ByVal f As frmBuildKits, ByVal part As String, ByVal bin As String, ByVal entry As String, ByVal ParamArray answers() As String) As List(Of String)
-        Dim c As ComboBox = Field(f, "cmbPartNumber")
+        Dim c As ComboBox = Member(f, "cmbPartNumber")
         For i As Integer = 0 To c.Items.Count - 1
             If c.GetItemText(c.Items(i)) = part Then c.SelectedIndex = i
         Next
-        Field(f, "txtWHSLocation").Text = bin
-        Field(f, "txtSerialNumber").Text = entry
+        Member(f, "txtWHSLocation").Text = bin
+        Member(f, "txtSerialNumber").Text = entry
         Return WorkOrderTests.WithDialogs(Sub() Click(f, "btnSave_Click"), Answer(answers))
     End Function
 
     <Fact>
     Public Sub BuildKits_MovesComponentsToTheWipBinAndBuildsKitsFromThem()
         Dim menu As frmMenu = WorkOrderTests.Login()
-        Dim inventory As Form = WorkOrderTests.Choose(menu, "Inventory")
-        Dim kits As Form = WorkOrderTests.Choose(inventory, "Kits")
+        Dim inventory As Form = Choose(menu, "Inventory")
+        Dim kits As Form = Choose(inventory, "Kits")
         Try
-            Dim f As frmBuildKits = CType(WorkOrderTests.Choose(kits, "Build Kits"), frmBuildKits)
+            Dim f As frmBuildKits = CType(Choose(kits, "Build Kits"), frmBuildKits)
             WorkOrderTests.WithDialogs(Sub() Click(f, "picReqLookup_Click"),
                                        Function(d)
                                            If TypeOf d IsNot frmLookupKitRequests Then Return False
-                                           Field(d, "dtpStartDate").Value = New Date(2026, 12, 1)
+                                           Member(d, "dtpStartDate").Value = New Date(2026, 12, 1)
                                            Click(d, "btnSearch2_Click")
-                                           Dim g As DataGrid = Field(d, "dgByDate")
+                                           Dim g As DataGrid = Member(d, "dgByDate")
                                            g.CurrentRowIndex = Enumerable.Range(0, 3).First(Function(r) CStr(g(r, 0)) = "1001")
                                            Click(d, "btnOpenRequest2_Click")
                                            Return True
                                        End Function)
-            Assert.Equal("KIT-FA", Field(f, "lblKitPN").Text)
+            Assert.Equal("KIT-FA", Member(f, "lblKitPN").Text)
             ChooseWip(f, "KIT-WIP")
             Dim gloves As Decimal = Wip("1")
             Assert.Empty(Move(f, "GLV-100", "A-01-01", "4"))
             Assert.Equal({"frmDynamicInput"}, Move(f, "SYR-250", "A-01-02", "L2401", "2"))
             Assert.Empty(Move(f, "GZE-10", "K-01-01", "6"))
             Assert.Equal(gloves + 4, Wip("1"))
-            Assert.Equal("2", Field(f, "lblTotalCanBuild").Text)
+            Assert.Equal("2", Member(f, "lblTotalCanBuild").Text)
 
             Dim shown As List(Of String) = WorkOrderTests.WithDialogs(Sub() Click(f, "btnSetDynQtys_Click"),
                                        Function(d)
@@ -140,10 +121,10 @@ Public Class KitTests
                                            Return True
                                        End Function)
             Assert.Equal({"frmKitRequestDynamicQtys", "Qty of GZE-10 must be less than 4!"}, shown)
-            Field(f, "chkPrint").Checked = True
-            Field(f, "txtBuildQty").Text = "2"
+            Member(f, "chkPrint").Checked = True
+            Member(f, "txtBuildQty").Text = "2"
             Dim label As String = Printed(Sub() shown = WorkOrderTests.WithDialogs(Sub() Click(f, "btnBuild_Click"), Answer("1")))
-            Assert.Equal("Build succeeded", Field(f, "lblMessage").Text)
+            Assert.Equal("Build succeeded", Member(f, "lblMessage").Text)
             Assert.Contains("KIT-FA  x2", label)
             Assert.Equal(2D, Wip("51"))
             Assert.Equal(gloves, Wip("1"))
@@ -161,18 +142,18 @@ Public Class KitTests
     ''' <summary>Breaks kits down on the Break Kits screen: kit part, source bin, destination bin, quantity.</summary>
     Private Function Break(ByVal kit As String, ByVal source As String, ByVal dest As String, ByVal qty As String, ByVal answer As Func(Of Form, Boolean)) As String
         Dim menu As frmMenu = WorkOrderTests.Login()
-        Dim inventory As Form = WorkOrderTests.Choose(menu, "Inventory")
-        Dim kits As Form = WorkOrderTests.Choose(inventory, "Kits")
+        Dim inventory As Form = Choose(menu, "Inventory")
+        Dim kits As Form = Choose(inventory, "Kits")
         Try
-            Dim f As frmKitBreakDown = CType(WorkOrderTests.Choose(kits, "Break Kits"), frmKitBreakDown)
-            Dim c As ComboBox = Field(f, "cboKitPart")
+            Dim f As frmKitBreakDown = CType(Choose(kits, "Break Kits"), frmKitBreakDown)
+            Dim c As ComboBox = Member(f, "cboKitPart")
             c.SelectedIndex = Enumerable.Range(0, c.Items.Count).First(Function(i) c.GetItemText(c.Items(i)) = kit)
-            Field(f, "txtSourceBin").Text = source
-            Field(f, "chkBinMove").Checked = dest IsNot Nothing
-            Field(f, "txtDestBin").Text = dest
-            Field(f, "txtNumQty").Text = qty
+            Member(f, "txtSourceBin").Text = source
+            Member(f, "chkBinMove").Checked = dest IsNot Nothing
+            Member(f, "txtDestBin").Text = dest
+            Member(f, "txtNumQty").Text = qty
             WorkOrderTests.WithDialogs(Sub() Click(f, "btnSave_Click"), answer)
-            Dim message As String = Field(f, "lblSaveResultMsg").Text
+            Dim message As String = Member(f, "lblSaveResultMsg").Text
             f.Close()
             Return message
         Finally
@@ -189,11 +170,11 @@ Public Class KitTests
         Dim message As String = Break("KIT-FA", "K-02-01", "A-01-02", "1",
                                       Function(d)
                                           If TypeOf d Is frmDynamicInput Then
-                                              Field(d, "txtEntry").Text = "L2601"
+                                              Member(d, "txtEntry").Text = "L2601"
                                               Click(d, "btnOk_Click")
                                           ElseIf TypeOf d Is frmLotAdd Then
                                               lots += 1
-                                              Assert.Equal("1", Field(d, "txtQty").Text)
+                                              Assert.Equal("1", Member(d, "txtQty").Text)
                                               CType(d, frmLotAdd).SetDateTimeValue("03/31/2028")
                                               Click(d, "btnOk_Click")
                                           Else
@@ -215,10 +196,10 @@ Public Class KitTests
     ''' screen first (the caller closes them).</summary>
     Private Shared Function OpenRequest(ByVal number As String) As List(Of Form)
         Dim menu As frmMenu = WorkOrderTests.Login()
-        Dim inventory As Form = WorkOrderTests.Choose(menu, "Inventory")
-        Dim kits As Form = WorkOrderTests.Choose(inventory, "Kits")
-        Dim f As frmBuildKits = CType(WorkOrderTests.Choose(kits, "Build Kits"), frmBuildKits)
-        Field(f, "txtReqNumScan").Text = number
+        Dim inventory As Form = Choose(menu, "Inventory")
+        Dim kits As Form = Choose(inventory, "Kits")
+        Dim f As frmBuildKits = CType(Choose(kits, "Build Kits"), frmBuildKits)
+        Member(f, "txtReqNumScan").Text = number
         Click(f, "btnOpenKR_Click")
         ChooseWip(f, "KIT-WIP")
         Return New List(Of Form) From {f, kits, inventory, menu}
@@ -229,12 +210,12 @@ Public Class KitTests
         Dim forms As List(Of Form) = OpenRequest("1002")
         Dim f As frmBuildKits = CType(forms(0), frmBuildKits)
         Try
-            Assert.Equal("KIT-PMP", Field(f, "lblKitPN").Text)
+            Assert.Equal("KIT-PMP", Member(f, "lblKitPN").Text)
             Assert.Empty(Move(f, "PMP-900", "K-01-01", "PMP0052"))
             Assert.Empty(Move(f, "GLV-100", "A-01-01", "1"))
             Assert.Equal("141", Wo.Value("Assets", "SerialNumber", "PMP0052", "WarehouseLocationID"))
-            Field(f, "chkPrint").Checked = True
-            Field(f, "txtBuildQty").Text = "1"
+            Member(f, "chkPrint").Checked = True
+            Member(f, "txtBuildQty").Text = "1"
             Dim shown As List(Of String) = Nothing
             Dim label As String = Printed(Sub() shown = WorkOrderTests.WithDialogs(Sub() Click(f, "btnBuild_Click"), Answer("", "KP-0001", "1")))
             Assert.Equal({"Are you sure you want to build 1 kits?", "frmDynamicInput", "Invalid SerialNumber", "frmDynamicInput", "frmDynamicInput",
@@ -244,7 +225,7 @@ Public Class KitTests
             Assert.Equal("141", Wo.Value("Assets", "SerialNumber", "KP-0001", "WarehouseLocationID"))
             Assert.Null(Wo.Value("Assets", "SerialNumber", "PMP0052", "WarehouseLocationID"))
             Assert.Equal("1", Wo.Value("KitRequests", "KitRequestID", "1002", "QTYBuilt"))
-            Assert.False(Field(f, "pnlBuildKits").Enabled)
+            Assert.False(Member(f, "pnlBuildKits").Enabled)
         Finally
             WorkOrderTests.CloseAll(forms)
         End Try
@@ -256,15 +237,15 @@ Public Class KitTests
         Dim f As frmBuildKits = CType(forms(0), frmBuildKits)
         Try
             Assert.Equal({"frmDynamicInput"}, Move(f, "SYR-250", "A-01-02", "L2402", "10"))
-            Assert.Equal("2", Field(f, "lblTotalCanBuild").Text)
-            Field(f, "txtBuildQty").Text = "3"
+            Assert.Equal("2", Member(f, "lblTotalCanBuild").Text)
+            Member(f, "txtBuildQty").Text = "3"
             Assert.Equal({"The WIP Locaion only has contents to build 2 kits."},
                          WorkOrderTests.WithDialogs(Sub() f.GetType().GetMethod("txtBuildQty_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, New KeyEventArgs(Keys.D3)})))
-            Assert.Equal("2", Field(f, "txtBuildQty").Text)
+            Assert.Equal("2", Member(f, "txtBuildQty").Text)
             Dim shown As List(Of String) = WorkOrderTests.WithDialogs(Sub() Click(f, "btnBuild_Click"),
                                                                       Function(d)
                                                                           If TypeOf d Is frmLotAdd Then
-                                                                              Assert.Equal("2", Field(d, "txtQty").Text)
+                                                                              Assert.Equal("2", Member(d, "txtQty").Text)
                                                                               CType(d, frmLotAdd).SetDateTimeValue("06/30/2027")
                                                                               Click(d, "btnOk_Click")
                                                                               Return True
@@ -272,7 +253,7 @@ Public Class KitTests
                                                                           Return Answer("KS-01")(d)
                                                                       End Function)
             Assert.Equal({"Are you sure you want to build 2 kits?", "frmDynamicInput", "frmLotAdd"}, shown)
-            Assert.Equal("Build succeeded", Field(f, "lblMessage").Text)
+            Assert.Equal("Build succeeded", Member(f, "lblMessage").Text)
             Dim kitLot As XElement = Wo.Rows("Lots").Single(Function(l) l.Element("LotNumber").Value = "KS-01")
             Assert.Equal("54", kitLot.Element("PartID").Value)
             Assert.Equal("2027-06-30", kitLot.Element("ExpirationDate").Value.Substring(0, 10))
@@ -285,10 +266,10 @@ Public Class KitTests
         Dim message As String = Break("KIT-SYR", "KIT-WIP", "A-01-02", "1",
                                       Function(d)
                                           If TypeOf d Is frmDynamicInput Then
-                                              Field(d, "txtEntry").Text = "KS-01"
+                                              Member(d, "txtEntry").Text = "KS-01"
                                               Click(d, "btnOk_Click")
                                           ElseIf TypeOf d Is frmLotAdd Then
-                                              expiry = CType(Field(d, "dateTimeControl"), DateTimePicker).Value.ToString("yyyy-MM-dd")
+                                              expiry = CType(Member(d, "dateTimeControl"), DateTimePicker).Value.ToString("yyyy-MM-dd")
                                               Click(d, "btnOk_Click")
                                           Else
                                               Return False
@@ -316,7 +297,7 @@ Public Class KitTests
         Dim serials As New Queue(Of String)({"KP-0900", "PMP0900"})
         Dim answer As Func(Of Form, Boolean) = Function(d)
                                                    If TypeOf d IsNot frmDynamicInput Then Return False
-                                                   Field(d, "txtEntry").Text = serials.Dequeue()
+                                                   Member(d, "txtEntry").Text = serials.Dequeue()
                                                    Click(d, "btnOk_Click")
                                                    Return True
                                                End Function

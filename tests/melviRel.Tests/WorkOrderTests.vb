@@ -25,11 +25,6 @@ Public Class WorkOrderTests
         UserBinFilter.Disable()
     End Sub
 
-    Friend Shared Function Field(ByVal obj As Object, ByVal name As String) As Object
-        Dim f As FieldInfo = obj.GetType().GetField(name, Flags)
-        Return If(f Is Nothing, obj.GetType().GetProperty(name, Flags).GetValue(obj, Nothing), f.GetValue(obj))
-    End Function
-
     ''' <summary>Types into a box and presses Enter, as a scanner does (a combo takes each key).</summary>
     Friend Shared Sub Scan(ByVal box As Control, ByVal text As String)
         box.Focus()
@@ -51,44 +46,24 @@ Public Class WorkOrderTests
     Friend Shared Function WithDialogs(ByVal action As Action, Optional ByVal answer As Func(Of Form, Boolean) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
         Dim handled As New HashSet(Of Form)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Modal AndAlso f.Visible AndAlso handled.Add(f) Then
-                                       If f.InvokeRequired Then
-                                           f.Close()
-                                           Continue For
-                                       End If
-                                       Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       seen.Add(If(msg Is Nothing, f.GetType().Name, CStr(msg.GetValue(f))))
-                                       If answer Is Nothing OrElse Not answer(f) Then f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action.Invoke()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        EachModal(action, Sub(f)
+                              If Not f.Visible OrElse Not handled.Add(f) Then Return
+                              If f.InvokeRequired Then
+                                  f.Close()
+                                  Return
+                              End If
+                              seen.Add(MessageText(f, f.GetType().Name))
+                              If answer Is Nothing OrElse Not answer(f) Then f.Close()
+                          End Sub)
         Return seen
     End Function
 
     Friend Shared Function Login() As frmMenu
         Dim splash As New frmSplash
-        CType(Field(splash, "txtUserName"), TextBox).Text = "picker1"
-        CType(Field(splash, "txtPassword"), TextBox).Text = "pick1"
+        CType(Member(splash, "txtUserName"), TextBox).Text = "picker1"
+        CType(Member(splash, "txtPassword"), TextBox).Text = "pick1"
         Assert.Empty(WithDialogs(Sub() Click(splash, "picLogin_Click")))     ' a refused login fails the test, not waits
-        Return CType(Field(splash, "frm"), frmMenu)
-    End Function
-
-    Friend Shared Function Choose(ByVal menu As Form, ByVal item As String) As Form
-        Dim lb As Object = Field(menu, "lb")
-        For i As Integer = 0 To lb.Items.Count - 1
-            If lb.Items(i).Text = item Then lb.SelectedIndex = i
-        Next
-        Return CType(Field(menu, "frm"), Form)
+        Return CType(Member(splash, "frm"), frmMenu)
     End Function
 
     Friend Function Rows(ByVal table As String) As IEnumerable(Of XElement)
@@ -113,7 +88,7 @@ Public Class WorkOrderTests
         Dim seen As List(Of String) = WithDialogs(Sub() wo = CType(Choose(inventory, "Work Orders"), frmWorkOrder),
                                                   Function(f)
                                                       If TypeOf f IsNot frmWorkOrderSearch Then Return False
-                                                      Scan(Field(f, "txtWorkOrderName"), name)
+                                                      Scan(Member(f, "txtWorkOrderName"), name)
                                                       Click(f, "btnOpen_Click")
                                                       Return True
                                                   End Function)
@@ -130,7 +105,7 @@ Public Class WorkOrderTests
     ''' <summary>Answers message boxes with the result given (other dialogs are closed).</summary>
     Friend Shared Function Press(ByVal result As DialogResult) As Func(Of Form, Boolean)
         Return Function(f)
-                   If f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing Then Return False
+                   If MessageText(f, Nothing) Is Nothing Then Return False
                    f.DialogResult = result
                    Return True
                End Function
@@ -141,24 +116,24 @@ Public Class WorkOrderTests
         Dim forms As List(Of Form) = OpenWorkOrder("5001")
         Dim wo As frmWorkOrder = CType(forms(0), frmWorkOrder)
         Try
-            Assert.Equal("WO-5001", Field(wo, "lblWONumber").Text)
-            Assert.Equal("Acme Medical", Field(wo, "lblClientName").Text)
-            Assert.Equal("Open", Field(wo, "ddStatus").Text)
+            Assert.Equal("WO-5001", Member(wo, "lblWONumber").Text)
+            Assert.Equal("Acme Medical", Member(wo, "lblClientName").Text)
+            Assert.Equal("Open", Member(wo, "ddStatus").Text)
 
             Dim gloves As Decimal = StockOf("1", "1"), lot As Decimal = StockOf("2", "2")
-            Field(wo, "TabControl1").SelectedIndex = 2
-            Dim part As Control = Field(wo, "cmbPartNumber"), bin As Control = Field(wo, "txtBin"), entry As Control = Field(wo, "txtQtySN")
+            Member(wo, "TabControl1").SelectedIndex = 2
+            Dim part As Control = Member(wo, "cmbPartNumber"), bin As Control = Member(wo, "txtBin"), entry As Control = Member(wo, "txtQtySN")
             Scan(part, "GLV-100")
             Scan(bin, "A-01-01")
             Scan(entry, "3")
-            Assert.Equal("Saved...", Field(wo, "lblMessage").Text)
+            Assert.Equal("Saved...", Member(wo, "lblMessage").Text)
             Scan(part, "SYR-250")
             Scan(bin, "A-01-02")
             Dim seen As List(Of String) = WithDialogs(Sub() Scan(entry, "L2401"),
                                                       Function(f)
                                                           If TypeOf f IsNot frmPickOrderLotInfo Then Return False
-                                                          Assert.Equal("5", Field(f, "txtQty").Text)
-                                                          Field(f, "txtQty").Text = "2"
+                                                          Assert.Equal("5", Member(f, "txtQty").Text)
+                                                          Member(f, "txtQty").Text = "2"
                                                           Click(f, "btnOk_Click")
                                                           Return True
                                                       End Function)
@@ -166,7 +141,7 @@ Public Class WorkOrderTests
             Scan(part, "PMP-900")
             Scan(bin, "K-01-01")
             Scan(entry, "PMP0051")
-            Assert.Equal("Saved...", Field(wo, "lblMessage").Text)
+            Assert.Equal("Saved...", Member(wo, "lblMessage").Text)
             Assert.Equal(gloves - 3, StockOf("1", "1"))
             Assert.Equal(lot - 2, StockOf("2", "2"))
             Assert.Null(Value("Assets", "SerialNumber", "PMP0051", "WarehouseLocationID"))
@@ -182,8 +157,8 @@ Public Class WorkOrderTests
         Dim wo As frmWorkOrder = CType(forms(0), frmWorkOrder)
         Try
             Dim picks As Integer = Rows("WorkOrderPicks").Count()
-            Field(wo, "TabControl1").SelectedIndex = 2
-            Dim part As Control = Field(wo, "cmbPartNumber"), bin As Control = Field(wo, "txtBin"), entry As Control = Field(wo, "txtQtySN")
+            Member(wo, "TabControl1").SelectedIndex = 2
+            Dim part As Control = Member(wo, "cmbPartNumber"), bin As Control = Member(wo, "txtBin"), entry As Control = Member(wo, "txtQtySN")
             Scan(part, "GLV-100")
             Scan(bin, "B-02-01")
             Assert.Equal({"5=Only 0 of GLV-100 in bin B-02-01."}, WithDialogs(Sub() Scan(entry, "2")))
@@ -204,26 +179,26 @@ Public Class WorkOrderTests
         Dim forms As List(Of Form) = OpenWorkOrder("WO-5003")
         Dim wo As frmWorkOrder = CType(forms(0), frmWorkOrder)
         Try
-            Dim status As ComboBox = Field(wo, "ddStatus")
+            Dim status As ComboBox = Member(wo, "ddStatus")
             status.SelectedValue = 3
             Assert.Equal({"Error Saving Custom Fields. Technician is required to close the work order.", "This Work Order cannot be closed. Please provide the proper information on the Info tab."},
                          WithDialogs(Sub() Click(wo, "btnSetStatus_Click")))
             Assert.Equal("1", Value("WorkOrders", "WorkOrderName", "WO-5003", "WorkOrderStatusID"))
             Assert.Equal("Open", status.Text)
 
-            Field(wo, "TabControl1").SelectedIndex = 3
-            Field(wo, "txtCustom1").Text = "Sam"
+            Member(wo, "TabControl1").SelectedIndex = 3
+            Member(wo, "txtCustom1").Text = "Sam"
             Click(wo, "btnSaveInfo_Click")
-            Field(wo, "TabControl1").SelectedIndex = 0
+            Member(wo, "TabControl1").SelectedIndex = 0
             status.SelectedValue = 3
             Assert.Equal({"This will close the Work Order. Are You Sure?", "Status Updated."}, WithDialogs(Sub() Click(wo, "btnSetStatus_Click"), Press(DialogResult.OK)))
             Assert.Equal("3", Value("WorkOrders", "WorkOrderName", "WO-5003", "WorkOrderStatusID"))
             Assert.Equal("Sam", Rows("WorkOrderCustomValues").Single(Function(v) v.Element("WorkOrderID").Value = "3").Element("Value").Value)
 
-            Field(wo, "TabControl1").SelectedIndex = 2
-            Scan(Field(wo, "cmbPartNumber"), "GLV-100")
-            Scan(Field(wo, "txtBin"), "A-01-01")
-            Assert.Equal({"5=Work order WO-5003 is closed."}, WithDialogs(Sub() Scan(Field(wo, "txtQtySN"), "1")))
+            Member(wo, "TabControl1").SelectedIndex = 2
+            Scan(Member(wo, "cmbPartNumber"), "GLV-100")
+            Scan(Member(wo, "txtBin"), "A-01-01")
+            Assert.Equal({"5=Work order WO-5003 is closed."}, WithDialogs(Sub() Scan(Member(wo, "txtQtySN"), "1")))
             Assert.Equal("0", Value("WorkOrderLines", "WorkOrderLineID", "5", "QTYPicked"))
         Finally
             CloseAll(forms)
@@ -235,29 +210,29 @@ Public Class WorkOrderTests
         Dim forms As List(Of Form) = OpenWorkOrder("WO-5002")
         Dim wo As frmWorkOrder = CType(forms(0), frmWorkOrder)
         Try
-            Field(wo, "txtHours").Text = "x"
+            Member(wo, "txtHours").Text = "x"
             Assert.Equal({"Hours must be specified as a number. Update of labor was aborted."}, WithDialogs(Sub() Click(wo, "btnAddLabor_Click")))
-            Field(wo, "txtHours").Text = "2"
+            Member(wo, "txtHours").Text = "2"
             Click(wo, "btnAddLabor_Click")
-            Assert.Equal("3.50", Field(wo, "lblHours").Text)
+            Assert.Equal("3.50", Member(wo, "lblHours").Text)
 
             WithDialogs(Sub() Click(wo, "btnAddProcessNotes_Click_1"),
                         Function(f)
                             If TypeOf f IsNot frmWorkOrderNotes Then Return False
-                            Field(f, "txtNotes").Text = "Rack 2 done."
+                            Member(f, "txtNotes").Text = "Rack 2 done."
                             Click(f, "btnSaveClose_Click")
                             Return True
                         End Function)
             WithDialogs(Sub() Click(wo, "btnSignature_Click"),
                         Function(f)
                             If TypeOf f Is frmWorkOrderConfirm Then
-                                Dim pad As Control = Field(f, "pictureBox1")
+                                Dim pad As Control = Member(f, "pictureBox1")
                                 Dim move As MethodInfo = GetType(Control).GetMethod("OnMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance)
                                 GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pad, {New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)})
                                 move.Invoke(pad, {New MouseEventArgs(MouseButtons.Left, 0, 90, 60, 0)})
                                 Click(f, "cmdOK_Click")
                             ElseIf TypeOf f Is frmDynamicInput Then
-                                Field(f, "txtEntry").Text = "Dr. Lee"
+                                Member(f, "txtEntry").Text = "Dr. Lee"
                                 Click(f, "btnOk_Click")
                             Else
                                 Return False
@@ -268,7 +243,7 @@ Public Class WorkOrderTests
                         Function(f)
                             If TypeOf f IsNot frmWorkOrderVerify Then Return False
                             Click(f, "btnSubmit_Click")
-                            Assert.Equal("The work order has been marked as verified.", Field(f, "lblMessage").Text)
+                            Assert.Equal("The work order has been marked as verified.", Member(f, "lblMessage").Text)
                             f.Close()
                             Return True
                         End Function)
@@ -292,16 +267,16 @@ Public Class WorkOrderTests
             Dim seen As List(Of String) = WithDialogs(Sub() Click(wo, "btnBuildGood_Click"),
                                                       Function(f)
                                                           If TypeOf f Is frmInventory Then
-                                                              Assert.Equal("KIT-FA", Field(f, "cmbPartNumber").Text)
+                                                              Assert.Equal("KIT-FA", Member(f, "cmbPartNumber").Text)
                                                               f.BeginInvoke(New Action(Sub()
-                                                                                           Field(f, "txtWHLoc").Text = "K-02-01"
-                                                                                           Field(f, "txtSerialNumber").Text = "3"
+                                                                                           Member(f, "txtWHLoc").Text = "K-02-01"
+                                                                                           Member(f, "txtSerialNumber").Text = "3"
                                                                                            Click(f, "btnSave_Click")
-                                                                                           Field(f, "txtSerialNumber").Text = "2"
+                                                                                           Member(f, "txtSerialNumber").Text = "2"
                                                                                            Click(f, "btnSave_Click")
                                                                                        End Sub))
                                                           ElseIf TypeOf f Is frmReasonCode Then
-                                                              Field(f, "txtReasonNotes").Text = "Built for WO-5001"
+                                                              Member(f, "txtReasonNotes").Text = "Built for WO-5001"
                                                               Click(f, "btnSave_Click")
                                                           Else
                                                               Return False
@@ -311,7 +286,7 @@ Public Class WorkOrderTests
             Assert.Equal({"frmInventory", "This work order only needs 2 more!", "frmReasonCode"}, seen)
             Assert.Equal(kits + 2, StockOf("143", "51"))
             Assert.Equal("2", Value("WorkOrders", "WorkOrderName", "WO-5001", "FinishedGoodsQtyCreated"))
-            Assert.False(Field(wo, "btnBuildGood").Visible)
+            Assert.False(Member(wo, "btnBuildGood").Visible)
         Finally
             CloseAll(forms)
         End Try
@@ -327,13 +302,13 @@ Public Class WorkOrderTests
             Dim shown As List(Of String) = WithDialogs(Sub() wo = Choose(inventory, "Work Orders"),
                         Function(f)
                             If TypeOf f IsNot frmWorkOrderSearch Then Return False
-                            Dim client As Control = Field(f, "glkClient")
+                            Dim client As Control = Member(f, "glkClient")
                             f.BeginInvoke(New Action(Sub()
                                                          client.Text = "Nobody"
                                                          Click(f, "btnLookupByClient_Click")
                                                          client.Text = "Borealis Labs"
                                                          Click(f, "btnLookupByClient_Click")
-                                                         Dim t As DataTable = CType(Field(f, "dgWorkOrders"), DataGrid).DataSource
+                                                         Dim t As DataTable = CType(Member(f, "dgWorkOrders"), DataGrid).DataSource
                                                          found.AddRange(t.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("WorkOrderName"))))
                                                          f.Close()
                                                      End Sub))
@@ -353,8 +328,8 @@ Public Class WorkOrderTests
         Return WithDialogs(Sub() Click(wo, "btnAddDetail_Click"),
                            Function(f)
                                If TypeOf f IsNot frmAddQty Then Return False
-                               Field(f, "txtPartName").Text = part
-                               Field(f, "txtLineQty").Text = qty
+                               Member(f, "txtPartName").Text = part
+                               Member(f, "txtLineQty").Text = qty
                                Click(f, "btnOk_Click")
                                Return True
                            End Function)
@@ -365,11 +340,11 @@ Public Class WorkOrderTests
         Dim forms As List(Of Form) = OpenWorkOrder("WO-5002")
         Dim wo As frmWorkOrder = CType(forms(0), frmWorkOrder)
         Try
-            Field(wo, "TabControl1").SelectedIndex = 2
-            Assert.True(Field(wo, "btnAddDetail").Visible)
+            Member(wo, "TabControl1").SelectedIndex = 2
+            Assert.True(Member(wo, "btnAddDetail").Visible)
             Assert.Equal({"frmAddQty", "Part 'NOPE-1' does not exist."}, AddLine(wo, "NOPE-1", "3"))
             Assert.Equal({"frmAddQty"}, AddLine(wo, "GZE-10", "5"))
-            Dim c As ComboBox = Field(wo, "cmbPartNumber")
+            Dim c As ComboBox = Member(wo, "cmbPartNumber")
             Assert.Equal({"TAPE-20", "GZE-10"}, Enumerable.Range(0, c.Items.Count).Select(Function(i) c.GetItemText(c.Items(i))).ToArray())
             Assert.Equal(2, Rows("WorkOrderLines").Count(Function(l) l.Element("WorkOrderID").Value = "2"))
         Finally
