@@ -37,8 +37,8 @@ Public Class frmCheckInOut
     ''' <summary>
     ''' Scanner input arrives as key presses ending in a carriage return. While bKeyPress is True,
     ''' every SelectedIndexChanged handler returns at once, so partial input and programmatic
-    ''' rebinding do not cascade. iOriginalIndex is shared by all six combos and holds whatever the
-    ''' last handler to run recorded.
+    ''' rebinding do not cascade. iOriginalIndex holds the scanned combo's selection from the start
+    ''' of its scan.
     ''' </summary>
     Private bKeyPress As Boolean = False
     Private sKeys As String = String.Empty
@@ -384,7 +384,7 @@ Public Class frmCheckInOut
 
                 If iIndex = -100 Then
                     MsgBox(sKeys & " was not found in the dropdown.  Please retry.")
-                    ' Restores the index from the last handler that ran and discards the scan, so
+                    ' Restores the combo's selection from before the scan and discards the scan, so
                     ' a bad barcode does not leave a partial selection.
                     cboControl.SelectedIndex = iOriginalIndex
                     sKeys = String.Empty
@@ -427,6 +427,7 @@ Public Class frmCheckInOut
             End If
         Else
             If Not Char.IsControl(e.KeyChar) Then
+                If sKeys.Length = 0 Then iOriginalIndex = cboControl.SelectedIndex
                 sKeys = sKeys & e.KeyChar.ToString
                 bKeyPress = True
             End If

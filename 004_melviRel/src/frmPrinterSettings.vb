@@ -95,7 +95,7 @@ Public Class frmPrinterSettings
             pt.PrintLabel(pt.PORT_PRINT_ADDRESS, zpl, cPrint.PrinterType.PORTABLE, False, -1, "Label QTY")
 
             'CPCL TEST LABEL
-            zpl = "! 0 200 200 210 1\r\nTEXT 4 0 30 40 This is a CPCL test.\r\nFORM\r\nPRINT\r\n"
+            zpl = "! 0 200 200 210 1" & vbCrLf & "TEXT 4 0 30 40 This is a CPCL test." & vbCrLf & "FORM" & vbCrLf & "PRINT" & vbCrLf
             pt.PrintLabel(pt.PORT_PRINT_ADDRESS, zpl, cPrint.PrinterType.PORTABLE, False, -1, "Label QTY")
         Catch wex As WebException
             MsgBox("Could Not Connect to Printer.")

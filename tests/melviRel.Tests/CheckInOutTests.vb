@@ -153,6 +153,17 @@ Public Class CheckInOutTests
     End Sub
 
     <Fact>
+    Public Sub CheckInOut_ScanNotInTheListPutsBackThatListsOwnChoice()
+        Dim f As frmCheckInOut = Open()
+        f.rbCheckOut.Checked = True
+        Assert.Empty(Answer(Sub() WorkOrderTests.Scan(f.OutFromBin, "STAGE-01"))) ' a bin far down its list
+        Assert.Equal("STAGE-01", f.OutFromBin.Text)
+        Dim chosen As Integer = f.OutIntoType.SelectedIndex
+        Assert.Equal(New String() {"NOPE was not found in the dropdown.  Please retry."}, Answer(Sub() WorkOrderTests.Scan(f.OutIntoType, "NOPE")).ToArray())
+        Assert.Equal(chosen, f.OutIntoType.SelectedIndex)
+    End Sub
+
+    <Fact>
     Public Sub CheckInOut_ClientAndOtherUserBinsAreNamedAfterThem()
         Dim f As frmCheckInOut = Open()
         Assert.Equal(New String() {"Client Select", "Location Select"},

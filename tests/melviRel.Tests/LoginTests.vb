@@ -131,11 +131,11 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub AnErrorReportReachesTheDiagnosticsService()
-        Dim sent As Boolean
-        Dim shown As List(Of String) = Dialogs.Run(Sub() sent = WelmetecDiagnostics.RecordError(New InvalidOperationException("scanner jammed"), "scanner jammed at bin A-01", False))
-        Assert.True(sent)
+    Public Sub AnErrorReportReachesTheDiagnosticsServiceWithItsScreenshotAndLog()
+        SetupLog() ' as the start does: the log file the report sends
+        Dim shown As List(Of String) = Dialogs.Run(Sub() ErrorTools.Report(New InvalidOperationException("scanner jammed at bin A-01"), False))
         Assert.Contains("An error report has been sent to WELMETEC. Use ERR-", shown.Single())
-        Assert.Contains(Server.Table("Errors").Elements("Errors"), Function(e) e.Element("Msg").Value.StartsWith("scanner jammed at bin A-01"))
+        Dim id As String = Server.Table("Errors").Elements("Errors").Single(Function(e) e.Element("Msg").Value.StartsWith("scanner jammed at bin A-01")).Element("ErrorID").Value
+        Assert.Equal(New String() {"bmp", "txt"}, Server.Table("ErrorFiles").Elements("ErrorFiles").Where(Function(e) e.Element("ErrorID").Value = id).Select(Function(e) e.Element("ext").Value).ToArray())
     End Sub
 End Class

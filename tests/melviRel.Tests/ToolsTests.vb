@@ -20,17 +20,6 @@ Public Class ToolsTests
         SystemUtil.WriteSettings("127.0.0.1:" & server.PrinterPort, Server.Host & "/Printing")
     End Sub
 
-    ''' <summary>The labels the printer has received that contain the text (they arrive just after the send).</summary>
-    Private Function Printed(ByVal text As String, ByVal expected As Integer) As List(Of String)
-        Dim found As New List(Of String)
-        For i As Integer = 1 To 30
-            found = Server.Table("PrintedLabels").Elements("PrintedLabels").Select(Function(r) CStr(r.Element("Label"))).Where(Function(l) l.Contains(text)).ToList()
-            If found.Count >= expected Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
-        Return found
-    End Function
-
     <Fact>
     Public Sub LabelPrinting_OtherLabelPrintsTheCountAsked_CaretRefused()
         Using f As New frmPrintLabel()
@@ -39,11 +28,11 @@ Public Class ToolsTests
             Find(f, "txtOther").Text = "DOCK-7"
             Find(f, "txtLabelQty4").Text = "2"
             Assert.Empty(Dialogs.Run(Sub() Click(f, "btnPrintOther_Click")))
-            Assert.Equal(2, Printed("^FDDOCK-7^FS", 2).Count)
+            Assert.Equal(2, Server.Printed("^FDDOCK-7^FS", 2).Count)
 
             Find(f, "txtOther").Text = "A^B"
             Assert.Contains("Caret character is not allowed!", Dialogs.Run(Sub() Click(f, "btnPrintOther_Click")))
-            Assert.Empty(Printed("A^B", 0))
+            Assert.Empty(Server.Printed("A^B", 0))
             f.Close()
         End Using
     End Sub
@@ -60,7 +49,7 @@ Public Class ToolsTests
             Assert.Contains("LotNumber is invalid for Selected Part", Dialogs.Run(Sub() Click(f, "btnPrint_Click")))
             Find(f, "txtLotNumber").Text = "L2402"
             Assert.Empty(Dialogs.Run(Sub() Click(f, "btnPrint_Click")))
-            Assert.Single(Printed("SYR-250  Lot L2402  x5", 1))
+            Assert.Single(Server.Printed("SYR-250  Lot L2402  x5", 1))
             f.Close()
         End Using
     End Sub
@@ -75,7 +64,7 @@ Public Class ToolsTests
             Find(f, "txtCustom2").Text = "A-01-01-T1"
             Click(f, "btnPrint_Click")
             Assert.Equal("The 2 labels were sent to the printer", Find(f, "lblErrorSuccess").Text)
-            Assert.Single(Printed("^FDA-01-01-T1^FS", 1))
+            Assert.Single(Server.Printed("^FDA-01-01-T1^FS", 1))
             Find(f, "txtCustom1").Text = "ZZ"
             Find(f, "txtCustom2").Text = ""
             Click(f, "btnPrint_Click")
@@ -307,5 +296,54 @@ Public Class ToolsTests
         Assert.Equal("127.0.0.1:9102", ini(0))
         Assert.Equal(Server.Host & "/Printing", ini(1))
         Assert.Equal("127.0.0.1:9102", SystemConstants.PrinterIP)
+    End Sub
+
+    <Fact>
+    Public Sub Settings_TestButtonPrintsAZplAndACpclLabelWithItsLineEnds()
+        Using f As New frmPrinterSettings()
+            f.Show()
+            Find(f, "txtIP").Text = "127.0.0.1:" & Server.PrinterPort
+            Assert.Empty(Dialogs.Run(Sub() Click(f, "TestButton_Click")))
+            f.Close()
+        End Using
+        Assert.Single(Server.Printed("This is a ZPL test.", 1))
+        Assert.Contains("This is a CPCL test." & vbLf & "FORM" & vbLf & "PRINT", Server.Printed("This is a CPCL test.", 1).Single()) ' CR LF read back as LF
+    End Sub
+End Class
+
+''' <summary>Label Printing against a server whose seed has no bin label template (WHLabel): the Bin tab hands the bin to
+''' the local printing service (LOCAL_Printing), which prints a label of its own on its printer.</summary>
+<Collection("WarehouseServer")>
+Public Class LocalPrintingTests
+    Implements IClassFixture(Of NoBinTemplateServerFixture)
+    Private ReadOnly Server As NoBinTemplateServerFixture
+
+    Public Sub New(ByVal server As NoBinTemplateServerFixture)
+        Me.Server = server
+        Login("picker1", "pick1")
+        SystemUtil.WriteSettings("127.0.0.1:" & server.PrinterPort, server.Host & "/Printing")
+    End Sub
+
+    <Fact>
+    Public Sub LabelPrinting_BinsWithoutATemplateArePrintedByTheLocalPrintingService()
+        Using f As New frmPrintLabel()
+            f.Show()
+            CType(Find(f, "TabControl1"), TabControl).SelectedIndex = 1
+            For Each bin As String In {"A-01-02", "B-02-01"}
+                Find(f, "glkBin").Text = bin
+                Assert.Empty(Dialogs.Run(Sub() Click(f, "btnPrintWHLocation_Click")))
+                Assert.Single(Server.Printed("^FD" & bin & "^FS", 1))
+            Next
+            f.Close()
+        End Using
+    End Sub
+End Class
+
+''' <summary>The server stand-in started on its seed without the WHLabel template.</summary>
+Public Class NoBinTemplateServerFixture
+    Inherits WarehouseServerFixture
+
+    Public Sub New()
+        MyBase.New("WHLabel")
     End Sub
 End Class

@@ -24,6 +24,11 @@ Public Class WarehouseServerFixture
     Private ReadOnly Card As String
 
     Public Sub New()
+        Me.New(Nothing)
+    End Sub
+
+    ''' <summary>A server whose seed lacks the label template of that name (Nothing: the seed as it is).</summary>
+    Protected Sub New(ByVal withoutTemplate As String)
         Dim l As New Sockets.TcpListener(IPAddress.Loopback, 0)
         l.Start()
         Host = "127.0.0.1:" & CType(l.LocalEndpoint, IPEndPoint).Port
@@ -36,7 +41,17 @@ Public Class WarehouseServerFixture
         Do Until File.Exists(Path.Combine(dir.FullName, "stubs/server/bin/Debug/net48/WarehouseServer.exe"))
             dir = dir.Parent
         Loop
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(dir.FullName, "stubs/server/bin/Debug/net48/WarehouseServer.exe") & """ " & Host.Split(":"c)(1) & " printer=" & PrinterPort)
+        ' The tests' own storage card, so that no card of a start (run.sh) or of another run is read or written.
+        Card = Path.Combine(Path.GetTempPath(), "melviRel.Tests card " & Host.Split(":"c)(1))
+        Directory.CreateDirectory(Card)
+        Dim seed As String = Path.Combine(dir.FullName, "stubs/server/bin/Debug/net48/seed.xml")
+        If withoutTemplate IsNot Nothing Then
+            Dim doc As XDocument = XDocument.Load(seed)
+            doc.Descendants("r").Where(Function(r) CStr(r.Attribute("TemplateName")) = withoutTemplate).Remove()
+            seed = Path.Combine(Card, "seed.xml")
+            doc.Save(seed)
+        End If
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(dir.FullName, "stubs/server/bin/Debug/net48/WarehouseServer.exe") & """ " & Host.Split(":"c)(1) & " """ & seed & """ printer=" & PrinterPort)
         psi.UseShellExecute = False
         Server = Process.Start(psi)
         For i As Integer = 1 To 300
@@ -47,9 +62,6 @@ Public Class WarehouseServerFixture
                 Threading.Thread.Sleep(100)
             End Try
         Next
-        ' The tests' own storage card, so that no card of a start (run.sh) or of another run is read or written.
-        Card = Path.Combine(Path.GetTempPath(), "melviRel.Tests card " & Host.Split(":"c)(1))
-        Directory.CreateDirectory(Card)
         GetType(Common).GetField("_storagePath", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Card & "\")
         File.WriteAllLines(HostIni, New String() {"hostoverride=" & Host, "username=" & WebUser, "password=" & WebPassword})
         SystemUtil.ReadSettings(SystemConstants.PrinterIP, SystemConstants.WHPrintingURL)
@@ -69,6 +81,17 @@ Public Class WarehouseServerFixture
         Using c As New WebClient()
             Return XElement.Parse(c.DownloadString("http://" & Host & "/data/" & name))
         End Using
+    End Function
+
+    ''' <summary>The labels the printer has received that contain the text (they arrive just after the send).</summary>
+    Public Function Printed(ByVal text As String, ByVal expected As Integer) As List(Of String)
+        Dim found As New List(Of String)
+        For i As Integer = 1 To 30
+            found = Table("PrintedLabels").Elements("PrintedLabels").Select(Function(r) CStr(r.Element("Label"))).Where(Function(l) l.Contains(text)).ToList()
+            If found.Count >= expected Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return found
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -67,7 +67,7 @@ Public Class WavePickTests
                    Else
                        input.txtEntry.Text = value
                    End If
-                   input.btnOk_Click(Nothing, Nothing)
+                   Answering(Sub() input.btnOk_Click(Nothing, Nothing)) ' a message of the OK (a print that failed) is closed
                    Return True
                End Function
     End Function
@@ -173,12 +173,14 @@ Public Class WavePickTests
 
     <Fact>
     Public Sub WavePick_LegacyOrderListMovesStockIntoThePickBinAndThenToStaging()
-        Login("USE_LEGACY_WAVE_PICK_FORM=true;PRINT_TOTE_DEFAULT_UNCHECKED=true")
-        Dim clip As Decimal = Stock("54", "16"), sal As Decimal = Stock("54", "17", "13")
+        Login("USE_LEGACY_WAVE_PICK_FORM=true")
+        Dim clip As Decimal = Stock("54", "16"), sal As Decimal = Stock("54", "17", "13"), printerIP As String = SystemConstants.PrinterIP
+        SystemConstants.PrinterIP = "127.0.0.1:" & Server.PrinterPort
         Using subMenu As New frmSubMenu1()
             Dim f As frmWavePickOrders = Nothing
             Answering(Sub() f = CType(OpenWavePick(subMenu), frmWavePickOrders))
             Assert.Equal("Tote Label Optional", Scan(f, "txtORD", "SO-2006", Entering("TOTE-06")))
+            Assert.Single(Server.Printed("^FDPick Order 2006^FS", 1)) ' Print SO is checked: the order's pick label
             Scan(f, "txtORD", "SO-9999")
             Assert.Equal("Bad Sales Order", Find(f, "lblMessage").Text)
             Assert.Equal("Tote Label Required", Scan(f, "txtORD", "SO-2007", Entering("TOTE-07")))
@@ -212,6 +214,7 @@ Public Class WavePickTests
         Assert.True(Stock("62", "17", "13") >= 2D)
         Assert.Equal("5", Value("OrderLines", "QTYWavePicked", "DocumentDetailID", "20061"))
         Assert.Equal("STAGE-01", Value("OrderLines", "PickBin", "DocumentDetailID", "20071"))
+        SystemConstants.PrinterIP = printerIP
     End Sub
 
     <Fact>

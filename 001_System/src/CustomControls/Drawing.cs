@@ -193,7 +193,6 @@ namespace CustomControls
             // pbitmap receives a pointer to the section's pixel memory, which is read after the
             // blit.
             IntPtr section = CreateDIBSection(hDC, bbb, 0, ref pbitmap, IntPtr.Zero, 0);
-            Marshal.PtrToStructure(bbb, bmpheader);
             // The header is read back after CreateDIBSection, and this copy is the one written
             // into the file.
             BITMAPINFOHEADER MyNewBMP = (BITMAPINFOHEADER)Marshal.PtrToStructure(bbb, typeof(BITMAPINFOHEADER));
@@ -288,7 +287,6 @@ namespace CustomControls
             Marshal.StructureToPtr(bmpheader, bbb, false);
 
             IntPtr section = CreateDIBSection(hDC, bbb, 0, ref pbitmap, IntPtr.Zero, 0);
-            Marshal.PtrToStructure(bbb, bmpheader);
             BITMAPINFOHEADER MyNewBMP = (BITMAPINFOHEADER)Marshal.PtrToStructure(bbb, typeof(BITMAPINFOHEADER));
 
             IntPtr myobject = SelectObject(hMemoryDC, section);

@@ -6,13 +6,12 @@ Public Class Service1
     Inherits WebService
 
     ' --- Label Printing ---
-    ''' <summary>Prints a bin's label (template WHLabel) on this service's printer; an unknown bin is refused.</summary>
+    ''' <summary>Prints this service's own plain bin label (the bin's name as text and barcode) on its printer; an
+    ''' unknown bin is refused.</summary>
     <WebMethod()>
     Public Function PrintWHLocation(ByVal strWarehouseLocationName As String) As Boolean
         If FindOne("Bins", "WHName", strWarehouseLocationName) Is Nothing Then Throw Refuse("Bin " & strWarehouseLocationName & " does not exist.")
-        Dim t As DataRow = FindOne("LabelTemplates", "TemplateName", "WHLabel")
-        If t Is Nothing Then Throw Refuse("No bin label template.")
-        Printer.Send(CStr(t("Body")).Replace("{WHName}", strWarehouseLocationName))
+        Printer.Send("^XA^FO30,30^A0N,30,30^FD" & strWarehouseLocationName & "^FS^FO30,70^BCN,80,Y,N,N^FD" & strWarehouseLocationName & "^FS^XZ")
         Return True
     End Function
 
