@@ -12,25 +12,10 @@ Imports Xunit
 <Collection("WarehouseServer")>
 Public Class OrderPickTests
     Implements IClassFixture(Of WarehouseServerFixture)
-    Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
     Private ReadOnly Server As WarehouseServerFixture
 
     Public Sub New(ByVal server As WarehouseServerFixture)
         Me.Server = server
-    End Sub
-
-    ''' <summary>Types into a box and presses Enter, as a scanner does (the combo takes each key).</summary>
-    Private Shared Sub Scan(ByVal box As Control, ByVal text As String)
-        box.Focus()
-        Dim press As MethodInfo = GetType(Control).GetMethod("OnKeyPress", Flags)
-        If TypeOf box Is ComboBox Then
-            For Each ch As Char In text
-                press.Invoke(box, New Object() {New KeyPressEventArgs(ch)})
-            Next
-        Else
-            box.Text = text
-        End If
-        press.Invoke(box, New Object() {New KeyPressEventArgs(ChrW(13))})
     End Sub
 
     ''' <summary>Runs an action; each dialog it opens is handed to answer (True: it was handled) or else closed.</summary>
@@ -73,19 +58,19 @@ Public Class OrderPickTests
         Dim shipping As Form = Choose(menu, "Shipping / Receiving")
         Try
             Dim pick As frmPickOrder = CType(Choose(shipping, "Order Pick"), frmPickOrder)
-            Scan(Member(pick, "txtORD"), "SO-1001")
+            WorkOrderTests.Scan(Member(pick, "txtORD"), "SO-1001")
             Assert.Equal("Acme Medical", Member(pick, "lblClientName").Text)
             Assert.Equal("Boston Clinic", Member(pick, "lblClientLoc").Text)
 
             Dim part As Control = Member(pick, "cmbPartNumber"), bin As Control = Member(pick, "txtWHSLocation"), entry As Control = Member(pick, "txtSerialNumber")
-            Scan(part, "GLV-100")
-            Scan(bin, "A-01-01")
-            Scan(entry, "4")
+            WorkOrderTests.Scan(part, "GLV-100")
+            WorkOrderTests.Scan(bin, "A-01-01")
+            WorkOrderTests.Scan(entry, "4")
             Assert.Equal("Saved...", Member(pick, "lblMessage").Text)
 
-            Scan(part, "SYR-250")
-            Scan(bin, "A-01-02")
-            Dim shown As List(Of String) = WithDialogs(Sub() Scan(entry, "L2401"),
+            WorkOrderTests.Scan(part, "SYR-250")
+            WorkOrderTests.Scan(bin, "A-01-02")
+            Dim shown As List(Of String) = WithDialogs(Sub() WorkOrderTests.Scan(entry, "L2401"),
                                                        Function(f)
                                                            If TypeOf f IsNot frmPickOrderLotInfo Then Return False
                                                            Assert.Equal("8", Member(f, "txtQty").Text)
@@ -96,8 +81,8 @@ Public Class OrderPickTests
             Assert.Contains("frmPickOrderLotInfo", shown)
             Assert.Equal("SAVED...", Member(pick, "lblMessage").Text)
 
-            Scan(part, "PMP-900")
-            Scan(entry, "PMP0001")
+            WorkOrderTests.Scan(part, "PMP-900")
+            WorkOrderTests.Scan(entry, "PMP0001")
             Assert.Equal("Saved...", Member(pick, "lblMessage").Text)
             Dialogs.Run(Sub() pick.Close())
         Finally
@@ -123,9 +108,9 @@ Public Class OrderPickTests
         Try
             orderPick = Choose(shipping, "Order Pick")
             Dim pick As frmPickPrePickedAssets = CType(Choose(orderPick, "Pick Pre Assets"), frmPickPrePickedAssets)
-            Scan(Member(pick, "txtORD"), "SO-1002")
+            WorkOrderTests.Scan(Member(pick, "txtORD"), "SO-1002")
             Assert.False(Member(pick, "txtORD").Enabled)
-            Scan(Member(pick, "txtSN"), "PMP0003")
+            WorkOrderTests.Scan(Member(pick, "txtSN"), "PMP0003")
             Assert.Equal("Saved...", Member(pick, "lblMessage").Text)
             pick.Close()
         Finally
@@ -146,14 +131,14 @@ Public Class OrderPickTests
         Using pick As New frmPickPrePickedAssets
             pick.Show()
             Dim order As Control = Member(pick, "txtORD"), msg As Control = Member(pick, "lblMessage")
-            Scan(order, "SO-1001")
+            WorkOrderTests.Scan(order, "SO-1001")
             Assert.Equal("The order does not contain any PrePicked Assets", msg.Text)
-            Scan(order, "SO-1003")
+            WorkOrderTests.Scan(order, "SO-1003")
             Assert.Equal("The transaction needs to be fully Pre-Picked before it can be picked.", msg.Text)
-            Scan(order, "SO-1002")
-            Scan(Member(pick, "txtSN"), "PMP0002")
+            WorkOrderTests.Scan(order, "SO-1002")
+            WorkOrderTests.Scan(Member(pick, "txtSN"), "PMP0002")
             Assert.Equal("The information given does not match any unfulfilled PrePicked assets!", msg.Text)
-            Scan(Member(pick, "txtSN"), "NO-SUCH-SN")
+            WorkOrderTests.Scan(Member(pick, "txtSN"), "NO-SUCH-SN")
             Assert.Equal("This serial number does not exist.", msg.Text)
         End Using
         Assert.Equal("3", Row("Assets", "SerialNumber", "PMP0002").Element("WarehouseLocationID").Value)
@@ -164,9 +149,9 @@ Public Class OrderPickTests
         SignIn()
         Using pick As New frmPickOrder
             pick.Show()
-            Scan(Member(pick, "txtORD"), "SO-9999")
+            WorkOrderTests.Scan(Member(pick, "txtORD"), "SO-9999")
             Assert.Equal("Bad Sales Order", Member(pick, "lblMessage").Text)
-            Scan(Member(pick, "txtORD"), "SO-1003")
+            WorkOrderTests.Scan(Member(pick, "txtORD"), "SO-1003")
             Assert.Equal("The transaction needs to be fully Pre-Picked before it can be picked.", Member(pick, "lblMessage").Text)
             Assert.True(Member(pick, "txtORD").Enabled)
         End Using
@@ -178,16 +163,16 @@ Public Class OrderPickTests
         SignIn()
         Using pick As New frmPickOrder
             pick.Show()
-            Scan(Member(pick, "txtORD"), "SO-1001")
+            WorkOrderTests.Scan(Member(pick, "txtORD"), "SO-1001")
             Dim bin As Control = Member(pick, "txtWHSLocation"), entry As Control = Member(pick, "txtSerialNumber"), msg As Control = Member(pick, "lblMessage")
-            Scan(Member(pick, "cmbPartNumber"), "GLV-100")
-            Scan(bin, "Z-99-99")
-            Scan(entry, "1")
+            WorkOrderTests.Scan(Member(pick, "cmbPartNumber"), "GLV-100")
+            WorkOrderTests.Scan(bin, "Z-99-99")
+            WorkOrderTests.Scan(entry, "1")
             Assert.Equal("Error - Check Bin", msg.Text)
-            Scan(bin, "A-01-02")
-            Scan(entry, "abc")
+            WorkOrderTests.Scan(bin, "A-01-02")
+            WorkOrderTests.Scan(entry, "abc")
             Assert.Equal("QTY Must be a number.", msg.Text)
-            Dim shown As List(Of String) = Dialogs.Run(Sub() Scan(entry, CStr(before + 1)))
+            Dim shown As List(Of String) = Dialogs.Run(Sub() WorkOrderTests.Scan(entry, CStr(before + 1)))
             Assert.Equal("Only " & before & " of GLV-100 in bin A-01-02.", msg.Text)
             Assert.Contains("5=Only " & before & " of GLV-100 in bin A-01-02.", shown)
             Dialogs.Run(Sub() pick.Close())
@@ -200,14 +185,14 @@ Public Class OrderPickTests
         SignIn()
         Using pick As New frmPickOrder
             pick.Show()
-            Scan(Member(pick, "txtORD"), "MO-2001")
+            WorkOrderTests.Scan(Member(pick, "txtORD"), "MO-2001")
             Assert.Equal("SO-1002", Member(pick, "txtORD").Text)
             Dim bin As Control = Member(pick, "txtWHSLocation"), entry As Control = Member(pick, "txtSerialNumber")
-            Scan(Member(pick, "cmbPartNumber"), "GLV-100")
-            Scan(bin, "A-01-02")
-            Assert.Contains("The information given does not match any unfulfilled PrePicked items!", Dialogs.Run(Sub() Scan(entry, "5")))
-            Scan(bin, "A-01-01")
-            Scan(entry, "5")
+            WorkOrderTests.Scan(Member(pick, "cmbPartNumber"), "GLV-100")
+            WorkOrderTests.Scan(bin, "A-01-02")
+            Assert.Contains("The information given does not match any unfulfilled PrePicked items!", Dialogs.Run(Sub() WorkOrderTests.Scan(entry, "5")))
+            WorkOrderTests.Scan(bin, "A-01-01")
+            WorkOrderTests.Scan(entry, "5")
             Assert.Equal("Saved...", Member(pick, "lblMessage").Text)
             Dialogs.Run(Sub() pick.Close())
         End Using
@@ -221,9 +206,9 @@ Public Class OrderPickTests
         SignIn()
         Using pick As New frmPickOrder
             pick.Show()
-            Scan(Member(pick, "txtORD"), "SO-1001")
-            Scan(Member(pick, "cmbPartNumber"), "SYR-250")
-            Scan(Member(pick, "txtWHSLocation"), "A-01-02")
+            WorkOrderTests.Scan(Member(pick, "txtORD"), "SO-1001")
+            WorkOrderTests.Scan(Member(pick, "cmbPartNumber"), "SYR-250")
+            WorkOrderTests.Scan(Member(pick, "txtWHSLocation"), "A-01-02")
             Dim entry As Control = Member(pick, "txtSerialNumber"), status As String = Nothing, yes As Boolean = False
             Dim answer As Func(Of Form, Boolean) = Function(f)
                                                        If TypeOf f IsNot frmPickOrderLotInfo Then
@@ -236,11 +221,11 @@ Public Class OrderPickTests
                                                        status = Member(f, "lblStatus").Text
                                                        Return True
                                                    End Function
-            Dim shown As List(Of String) = WithDialogs(Sub() Scan(entry, "L2402"), answer)
+            Dim shown As List(Of String) = WithDialogs(Sub() WorkOrderTests.Scan(entry, "L2402"), answer)
             Assert.Contains("Lot L2401 expires sooner (" & New Date(2027, 6, 30).ToShortDateString() & ")." & vbNewLine & vbNewLine & "Are you sure you want to pick this lot?", shown)
             Assert.Equal("Select another lot?", Member(pick, "lblMessage").Text)
             yes = True
-            WithDialogs(Sub() Scan(entry, "L2402"), answer)
+            WithDialogs(Sub() WorkOrderTests.Scan(entry, "L2402"), answer)
             Assert.Equal("Only " & before & " of lot L2402 in bin A-01-02." & vbNewLine, status)
             Assert.Equal("Canceled - not saved", Member(pick, "lblMessage").Text)
             Dialogs.Run(Sub() pick.Close())
@@ -264,10 +249,10 @@ Public Class OrderPickTests
         Try
             Using pick As New frmPickOrder
                 pick.Show()
-                Scan(Member(pick, "txtORD"), "SO-1004")
-                Scan(Member(pick, "cmbPartNumber"), "TAPE-20")
-                Scan(Member(pick, "txtWHSLocation"), "A-01-01")
-                Scan(Member(pick, "txtSerialNumber"), "6")
+                WorkOrderTests.Scan(Member(pick, "txtORD"), "SO-1004")
+                WorkOrderTests.Scan(Member(pick, "cmbPartNumber"), "TAPE-20")
+                WorkOrderTests.Scan(Member(pick, "txtWHSLocation"), "A-01-01")
+                WorkOrderTests.Scan(Member(pick, "txtSerialNumber"), "6")
                 Dim result As String = Nothing
                 Dim shown As List(Of String) = WithDialogs(Sub() Click(pick, "btnNew_Click"),
                                                            Function(f)
