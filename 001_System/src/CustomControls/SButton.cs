@@ -162,29 +162,40 @@ namespace CustomControls
             // The right cap is anchored to the right edge, whatever the width.
             gfx.DrawImage(SButton_Blue_Right, Width - SButton_Blue_Right.Width, 0);
             gfx.DrawImage(SButton_Blue_Center, new Rectangle(SButton_Blue_Left.Width, 0, Width - SButton_Blue_Left.Width - SButton_Blue_Right.Width, Height), new Rectangle(0, 0, SButton_Blue_Center.Width, SButton_Blue_Center.Height), GraphicsUnit.Pixel);
-            gfx.DrawString(Text, Font, new SolidBrush(Color.White), (Width - textsize.Width) / 2, (Height - textsize.Height) / 2);
+            gfx.DrawString(Text, Font, Brushes.White, (Width - textsize.Width) / 2, (Height - textsize.Height) / 2);
+            if (gBlue != null) gBlue.Dispose();
             gBlue = off;
 
             //Disabled
             gfx1.DrawImage(SButton_Disabled_Left, 0, 0);
             gfx1.DrawImage(SButton_Disabled_Right, Width - SButton_Disabled_Right.Width, 0);
             gfx1.DrawImage(SButton_Disabled_Center, new Rectangle(SButton_Disabled_Left.Width, 0, Width - SButton_Disabled_Left.Width - SButton_Disabled_Right.Width, Height), new Rectangle(0, 0, SButton_Disabled_Center.Width, SButton_Disabled_Center.Height), GraphicsUnit.Pixel);
-            gfx1.DrawString(Text, Font, new SolidBrush(Color.FromArgb(184, 184, 184)), (Width - textsize.Width) / 2, (Height - textsize.Height) / 2);
+            using (SolidBrush brush1 = new SolidBrush(Color.FromArgb(184, 184, 184)))
+                gfx1.DrawString(Text, Font, brush1, (Width - textsize.Width) / 2, (Height - textsize.Height) / 2);
+            if (gDisabled != null) gDisabled.Dispose();
             gDisabled = off1;
 
             //Idle
             gfx2.DrawImage(SButton_Idle_Left, 0, 0);
             gfx2.DrawImage(SButton_Idle_Right, Width - SButton_Idle_Right.Width, 0);
             gfx2.DrawImage(SButton_Idle_Center, new Rectangle(SButton_Idle_Left.Width, 0, Width - SButton_Idle_Left.Width - SButton_Idle_Right.Width, Height), new Rectangle(0, 0, SButton_Idle_Center.Width, SButton_Idle_Center.Height), GraphicsUnit.Pixel);
-            gfx2.DrawString(Text, Font, new SolidBrush(Color.FromArgb(87, 87, 87)), (Width - textsize.Width) / 2, (Height - textsize.Height) / 2);
+            using (SolidBrush brush2 = new SolidBrush(Color.FromArgb(87, 87, 87)))
+                gfx2.DrawString(Text, Font, brush2, (Width - textsize.Width) / 2, (Height - textsize.Height) / 2);
+            if (gIdle != null) gIdle.Dispose();
             gIdle = off2;
 
             //Pressed
             gfx3.DrawImage(SButton_Pressed_Left, 0, 0);
             gfx3.DrawImage(SButton_Pressed_Right, Width - SButton_Pressed_Right.Width, 0);
             gfx3.DrawImage(SButton_Pressed_Center, new Rectangle(SButton_Pressed_Left.Width, 0, Width - SButton_Pressed_Left.Width - SButton_Pressed_Right.Width, Height), new Rectangle(0, 0, SButton_Pressed_Center.Width, SButton_Pressed_Center.Height), GraphicsUnit.Pixel);
-            gfx3.DrawString(Text, Font, new SolidBrush(Color.White), (Width - textsize.Width) / 2, (Height - textsize.Height) / 2);
+            gfx3.DrawString(Text, Font, Brushes.White, (Width - textsize.Width) / 2, (Height - textsize.Height) / 2);
+            if (gPressed != null) gPressed.Dispose();
             gPressed = off3;
+
+            gfx.Dispose();
+            gfx1.Dispose();
+            gfx2.Dispose();
+            gfx3.Dispose();
      
         }
         #endregion
