@@ -214,7 +214,7 @@ public class SegmentedButton : Control
                 // left out next to a focused segment so the highlight stays unbroken.
                 if (_Items.IndexOf(item) != 0 && item.Item.Focused == false && prevItemFocused == false)
                 {
-                    pe.Graphics.DrawLine(new Pen(LineColor, 1.0f), left, 0, left, this.Height);
+                    using (Pen pen = new Pen(LineColor, 1.0f)) pe.Graphics.DrawLine(pen, left, 0, left, this.Height);
                 }
 
                 prevItemFocused = item.Item.Focused;
@@ -237,7 +237,7 @@ public class SegmentedButton : Control
             // The stack is centred vertically. For example, Height 100 with two 30 px segments
             // gives top = 20, and the bands above and below are filled with the background colour.
             int top = (this.Height - totalHeight) / 2;
-            pe.Graphics.FillRectangle(new SolidBrush(Color.FromArgb(237, 237, 237)), 0, 0, this.Width, top);
+            using (SolidBrush back = new SolidBrush(Color.FromArgb(237, 237, 237))) pe.Graphics.FillRectangle(back, 0, 0, this.Width, top);
 
             foreach (GraphicsCache item in _Items)
             {
@@ -259,7 +259,7 @@ public class SegmentedButton : Control
 
             }
 
-            pe.Graphics.FillRectangle(new SolidBrush(Color.FromArgb(237, 237, 237)), 0, top, this.Width, this.Height - top);
+            using (SolidBrush back = new SolidBrush(Color.FromArgb(237, 237, 237))) pe.Graphics.FillRectangle(back, 0, top, this.Width, this.Height - top);
 
         }
 
@@ -285,6 +285,9 @@ public class SegmentedButton : Control
     public void Clear()
     {
         _Items.Clear();
+        _SelectedIndex = -1;
+        _PrevSelectedIndex = -1;
+        _MouseDownIndex = -1;
         UpdateCache();
     }
 
@@ -509,7 +512,7 @@ public class SegmentedButton : Control
         // This must hit-test exactly like OnMouseDown, because a click only fires when the release
         // lands on the same index that was pressed.
         int index = _Items.Count == 0 ? -1 : Orientation == SegmentedOrientation.Horizontal ? e.X / (this.Width / _Items.Count) : GetSelectedIndex(e.Y);
-        if (index >= _Items.Count) index = -1;
+        if (index >= _Items.Count || index < 0) index = -1;
 
         if (index != -1 && !_Items[index].Item.Disabled)
         {
@@ -560,9 +563,21 @@ public class SegmentedButton : Control
             Invalidate();
 
         }
+        else if (_MouseDownIndex >= 0)
+        {
+            _Items[_MouseDownIndex].Item.Focused = false;
+            Invalidate();
+        }
 
         base.OnMouseUp(e);
 
+    }
+
+    protected override void OnResize(EventArgs e)
+    {
+        base.OnResize(e);
+        Valid = false;
+        Invalidate();
     }
 
     /// <summary>
@@ -659,9 +674,17 @@ public class SegmentedButton : Control
                 // three looks, so the centring stays the same across states.
                 System.Drawing.SizeF s = focusedG.MeasureString(item.Item.Text, Font);
 
-                focusedG.DrawString(item.Item.Text, Font, new System.Drawing.SolidBrush(System.Drawing.Color.White), (focused.Width - s.Width) / 2, (focused.Height - s.Height) / 2);
-                idleG.DrawString(item.Item.Text, Font, new System.Drawing.SolidBrush(System.Drawing.Color.Black), (idle.Width - s.Width) / 2, (idle.Height - s.Height) / 2);
-                disabledG.DrawString(item.Item.Text, Font, new System.Drawing.SolidBrush(DisabledColor), (disabled.Width - s.Width) / 2, (disabled.Height - s.Height) / 2);
+                using (System.Drawing.SolidBrush brush = new System.Drawing.SolidBrush(System.Drawing.Color.White)) focusedG.DrawString(item.Item.Text, Font, brush, (focused.Width - s.Width) / 2, (focused.Height - s.Height) / 2);
+                using (System.Drawing.SolidBrush brush = new System.Drawing.SolidBrush(System.Drawing.Color.Black)) idleG.DrawString(item.Item.Text, Font, brush, (idle.Width - s.Width) / 2, (idle.Height - s.Height) / 2);
+                using (System.Drawing.SolidBrush brush = new System.Drawing.SolidBrush(DisabledColor)) disabledG.DrawString(item.Item.Text, Font, brush, (disabled.Width - s.Width) / 2, (disabled.Height - s.Height) / 2);
+
+                disabledG.Dispose();
+                focusedG.Dispose();
+                idleG.Dispose();
+
+                if (item.Disabled != null) item.Disabled.Dispose();
+                if (item.Focused != null) item.Focused.Dispose();
+                if (item.Idle != null) item.Idle.Dispose();
 
                 item.Disabled = disabled;
                 item.Focused = focused;
@@ -769,9 +792,17 @@ public class SegmentedButton : Control
 
                 System.Drawing.SizeF s = focusedG.MeasureString(item.Item.Text, Font);
 
-                focusedG.DrawString(item.Item.Text, Font, new System.Drawing.SolidBrush(System.Drawing.Color.White), (focused.Width - s.Width) / 2, (focused.Height - s.Height) / 2);
-                idleG.DrawString(item.Item.Text, Font, new System.Drawing.SolidBrush(System.Drawing.Color.Black), (idle.Width - s.Width) / 2, (idle.Height - s.Height) / 2);
-                disabledG.DrawString(item.Item.Text, Font, new System.Drawing.SolidBrush(DisabledColor), (disabled.Width - s.Width) / 2, (disabled.Height - s.Height) / 2);
+                using (System.Drawing.SolidBrush brush = new System.Drawing.SolidBrush(System.Drawing.Color.White)) focusedG.DrawString(item.Item.Text, Font, brush, (focused.Width - s.Width) / 2, (focused.Height - s.Height) / 2);
+                using (System.Drawing.SolidBrush brush = new System.Drawing.SolidBrush(System.Drawing.Color.Black)) idleG.DrawString(item.Item.Text, Font, brush, (idle.Width - s.Width) / 2, (idle.Height - s.Height) / 2);
+                using (System.Drawing.SolidBrush brush = new System.Drawing.SolidBrush(DisabledColor)) disabledG.DrawString(item.Item.Text, Font, brush, (disabled.Width - s.Width) / 2, (disabled.Height - s.Height) / 2);
+
+                disabledG.Dispose();
+                focusedG.Dispose();
+                idleG.Dispose();
+
+                if (item.Disabled != null) item.Disabled.Dispose();
+                if (item.Focused != null) item.Focused.Dispose();
+                if (item.Idle != null) item.Idle.Dispose();
 
                 item.Disabled = disabled;
                 item.Focused = focused;
@@ -791,6 +822,15 @@ public class SegmentedButton : Control
     protected override void Dispose(bool disposing)
     {
         if (disposing && (components != null)) components.Dispose();
+        if (disposing)
+        {
+            foreach (GraphicsCache item in _Items)
+            {
+                if (item.Disabled != null) item.Disabled.Dispose();
+                if (item.Focused != null) item.Focused.Dispose();
+                if (item.Idle != null) item.Idle.Dispose();
+            }
+        }
         base.Dispose(disposing);
     }
 
