@@ -236,10 +236,9 @@ namespace System.Windows.Forms
             {
                 CustomControls.TRIVERTEX[] vertex = new CustomControls.TRIVERTEX[2];
                 double scaleF = 1.7;
-                // Each channel is scaled by 1.7 and packed as 0x00BBGGRR, and the result has no
-                // alpha. A channel above 150 overflows into the next byte, e.g. R = 200 gives 340,
-                // which spills into G.
-                int tempColor = (int)(this.BackColor.R * scaleF) | ((int)(this.BackColor.G * scaleF) << 8) | ((int)(this.BackColor.B * scaleF) << 16);
+                // Each channel is scaled by 1.7, capped at 255 and packed as an opaque ARGB
+                // value.
+                int tempColor = Color.FromArgb(Math.Min(255, (int)(this.BackColor.R * scaleF)), Math.Min(255, (int)(this.BackColor.G * scaleF)), Math.Min(255, (int)(this.BackColor.B * scaleF))).ToArgb();
                 var tcol = Color.FromArgb(tempColor);
                 vertex[0] = new CustomControls.TRIVERTEX(0, (int)(r.Y + penLine.Width), tcol);
                 vertex[1] = new CustomControls.TRIVERTEX(r.Right, (int)(r.Bottom - penLine.Width), this.BackColor);
@@ -404,11 +403,15 @@ namespace System.Windows.Forms
                                 // 226 = 29, which is below 105.
                                 Color c = ((255 - res) < d) ? Color.Black : Color.White;
 
-                                CustomControls.GDIHelper.FillRoundedRectangle(e.Graphics, new Pen(tag.TagColor),
-                                        tag.TagColor, r2, new Size(4, 4));
+                                using (Pen tagPen = new Pen(tag.TagColor))
+                                using (SolidBrush textBrush = new SolidBrush(c))
+                                {
+                                    CustomControls.GDIHelper.FillRoundedRectangle(e.Graphics, tagPen,
+                                            tag.TagColor, r2, new Size(4, 4));
 
-                                e.Graphics.DrawString(tag.Text, tag.Font,
-                                    new SolidBrush(c), r2, s);
+                                    e.Graphics.DrawString(tag.Text, tag.Font,
+                                        textBrush, r2, s);
+                                }
                                 xoff += tempwidth + 4;
 
                             }
@@ -446,11 +449,15 @@ namespace System.Windows.Forms
                             Color c = ((255 - res) < d) ? Color.Black : Color.White;
 
 
-                            CustomControls.GDIHelper.FillRoundedRectangle(e.Graphics, new Pen(tag.TagColor),
-                                tag.TagColor, r2, new Size(4, 4));
+                            using (Pen tagPen = new Pen(tag.TagColor))
+                            using (SolidBrush textBrush = new SolidBrush(c))
+                            {
+                                CustomControls.GDIHelper.FillRoundedRectangle(e.Graphics, tagPen,
+                                    tag.TagColor, r2, new Size(4, 4));
 
-                            e.Graphics.DrawString(tag.Text, tag.Font,
-                                new SolidBrush(c), r2, s);
+                                e.Graphics.DrawString(tag.Text, tag.Font,
+                                    textBrush, r2, s);
+                            }
                         }
                     }
                 }
@@ -492,7 +499,7 @@ namespace System.Windows.Forms
                 lineHeight -= 4;
             }
             // The space left below the tags. Unwrapped text is centred in it when it fits and
-            // otherwise is top aligned.
+            // nothing is drawn below it, and otherwise is top aligned.
             int tLineHeight = r.Bottom - lineHeight;
             if (item.SecondaryText == null)
             {
@@ -507,9 +514,15 @@ namespace System.Windows.Forms
                 else
                 {
                     int temp_y = (PrimaryTextSize.Height > tLineHeight) ? 
-                        lineHeight : lineHeight + (tLineHeight - (int)PrimaryTextSize.Height) / 2;
+                        lineHeight : lineHeight + (TagsWontDraw ? 0 : (tLineHeight - (int)PrimaryTextSize.Height) / 2);
                     e.Graphics.DrawString(item.PrimaryText.Text, item.PrimaryText.Font, brush, 4, temp_y);
                     lineHeight += (int)PrimaryTextSize.Height + 2;
+                }
+                if (TagsWontDraw)
+                {
+                    e.Graphics.DrawString(item.AuxText.HeaderText + ":", item.AuxText.Font,
+                                value, 4, lineHeight);
+                    e.Graphics.DrawString(item.AuxText.Text, item.AuxText.Font, value, 4+headersize.Width+4, lineHeight);
                 }
             }
             else
@@ -517,9 +530,9 @@ namespace System.Windows.Forms
                 int PrimaryTempHeight = ((int)PrimaryTextSize.Height + 2) * PrimaryTextLines.Length;
                 int SecondaryTempHeight = ((int)SecondaryTextSize.Height + 2) * SecondaryTextLines.Length;
                 // Primary and secondary blocks are centred together as one block. The aux header
-                // height is part of the centring term but not of the fit test.
+                // height, when drawn below, is part of the centring term but not of the fit test.
                 lineHeight = (PrimaryTempHeight + SecondaryTempHeight > tLineHeight) ? 
-                    lineHeight : lineHeight + (tLineHeight- (PrimaryTempHeight + SecondaryTempHeight + (int)headersize.Height)) / 2;
+                    lineHeight : lineHeight + (tLineHeight- (PrimaryTempHeight + SecondaryTempHeight + (TagsWontDraw ? (int)headersize.Height : 0))) / 2;
                 if (WrapPrimaryText)
                 {
                     foreach (string str in PrimaryTextLines)
@@ -548,8 +561,7 @@ namespace System.Windows.Forms
                     lineHeight += (int)SecondaryTextSize.Height + 2;
                 }
                 // When the header/value pair is too wide to sit on the right, it is drawn as
-                // "Header: value" below the secondary line. This only happens when SecondaryText
-                // is set.
+                // "Header: value" below the secondary line.
                 if (TagsWontDraw)
                 {
                     e.Graphics.DrawString(item.AuxText.HeaderText + ":", item.AuxText.Font,
@@ -594,7 +606,7 @@ namespace System.Windows.Forms
                 // When WrapText is set, two text lines are reserved.
                 if (wrapText)
                 {
-                    return 2 * Math.Max((int)g.MeasureString("A", Font).Height, ItemHeight);
+                    return 2 * (int)g.MeasureString("A", Font).Height;
                 }
                 return Math.Max((int)g.MeasureString("A", Font).Height, ItemHeight);
             }
@@ -602,14 +614,14 @@ namespace System.Windows.Forms
 
         /// <summary>
         /// Each bound row becomes a new item, using the DisplayMember property's value when one is
-        /// set and the row's ToString otherwise. A null property value would throw on ToString.
+        /// set and the row's ToString otherwise. A null property value gives empty text.
         /// </summary>
         protected override object BuildItemForRow(object row)
         {
             string text = "";
             if (DisplayMember != null && DisplayMember != "")
             {
-                text = m_properties[DisplayMember].GetValue(row).ToString();
+                text = Convert.ToString(m_properties[DisplayMember].GetValue(row));
             }
             else
             {
@@ -733,9 +745,8 @@ namespace System.Windows.Forms
             {
                 SizeF s1 = Graphics.MeasureString(string.Join(" ", currentLine.ToArray(), 0, currentLine.Count) + " ", Font);
                 SizeF s2 = Graphics.MeasureString(item, Font);
-                // If the first word alone is too wide, an empty line is emitted before it, and a
-                // word wider than MaxWidth is never broken.
-                if ((s1.Width + s2.Width) > MaxWidth - 13)
+                // A word wider than MaxWidth is never broken; it is placed on a line of its own.
+                if (currentLine.Count > 0 && (s1.Width + s2.Width) > MaxWidth - 13)
                 {
                     lines.Add(string.Join(" ", currentLine.ToArray(), 0, currentLine.Count));
                     currentLine = new List<string>();
@@ -798,6 +809,7 @@ namespace System.Windows.Forms
                     SizeF MeasuredSize = g.MeasureString(tag.Text, tag.Font);
                     TagItemOffX += (int)MeasuredSize.Width + 4 + TagItemSpace;
                 }
+                g.Dispose();
                 if (TagItemOffX > (Width-8-maxWidth))
                     return true;
                 else
@@ -805,6 +817,7 @@ namespace System.Windows.Forms
             }
             else
             {
+                g.Dispose();
                 return false;
             }
         }
@@ -967,6 +980,7 @@ namespace System.Windows.Forms
                     height = 4 + PrimaryTextHeight + 4;
                 }
             }
+            g.Dispose();
             // Short rows are padded to 40 px, so a single 14 px line still gets 40 px instead of
             // 22.
             if (height >= MinHeight)
