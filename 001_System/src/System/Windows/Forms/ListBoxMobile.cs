@@ -242,11 +242,11 @@ namespace System.Windows.Forms
             // In single selection the highlight follows SelectedIndex and Checked is ignored; in
             // multiple selection it follows each item's Checked flag.
             if (!MultiSelect && SelectedIndex == e.Index)
-                e.Graphics.DrawImage(_currentItem.Cache.Selected, _rect, 0, 0, _currentItem.Cache.Normal.Width, _currentItem.Cache.Normal.Height, System.Drawing.GraphicsUnit.Pixel, new ImageAttributes());
+                e.Graphics.DrawImage(_currentItem.Cache.Selected, _rect, 0, 0, _currentItem.Cache.Normal.Width, _currentItem.Cache.Normal.Height, System.Drawing.GraphicsUnit.Pixel, imageAttr);
             else if (!MultiSelect && SelectedIndex != e.Index)
-                e.Graphics.DrawImage(_currentItem.Cache.Normal, _rect, 0, 0, _currentItem.Cache.Normal.Width, _currentItem.Cache.Normal.Height, System.Drawing.GraphicsUnit.Pixel, new ImageAttributes());
+                e.Graphics.DrawImage(_currentItem.Cache.Normal, _rect, 0, 0, _currentItem.Cache.Normal.Width, _currentItem.Cache.Normal.Height, System.Drawing.GraphicsUnit.Pixel, imageAttr);
             else if (MultiSelect)
-                e.Graphics.DrawImage(_currentItem.Checked ? _currentItem.Cache.Selected : _currentItem.Cache.Normal, _rect, 0, 0, _currentItem.Cache.Normal.Width, _currentItem.Cache.Normal.Height, System.Drawing.GraphicsUnit.Pixel, new ImageAttributes());
+                e.Graphics.DrawImage(_currentItem.Checked ? _currentItem.Cache.Selected : _currentItem.Cache.Normal, _rect, 0, 0, _currentItem.Cache.Normal.Width, _currentItem.Cache.Normal.Height, System.Drawing.GraphicsUnit.Pixel, imageAttr);
 
 
             base.OnDrawItem(sender, e);
@@ -288,7 +288,7 @@ namespace System.Windows.Forms
             string _displayValue = "";
 
             if ((DisplayMember != null) && (DisplayMember != ""))
-                _displayValue = this.m_properties[DisplayMember].GetValue(row).ToString();
+                _displayValue = Convert.ToString(this.m_properties[DisplayMember].GetValue(row));
             else
                 _displayValue = row.ToString();
 
