@@ -128,7 +128,7 @@ namespace System.Windows.Forms
 
                 // The 13 px margin leaves space so measured text does not touch the right edge of
                 // the row.
-                if ((size.Width + size2.Width) > (MaxWidth - 13)) // breaks at "(MaxWidth - 13) to prevent anything going past the textbox"
+                if (tempWords.Count > 0 && (size.Width + size2.Width) > (MaxWidth - 13)) // breaks at "(MaxWidth - 13) to prevent anything going past the textbox"
                 {
                     strings.Add(string.Join(" ", tempWords.ToArray(), 0, tempWords.Count));
                     tempWords = new List<string>();
@@ -162,13 +162,13 @@ namespace System.Windows.Forms
                 Bitmap _temp = new Bitmap(Width, Height); // Creates a temporary bitmap for the item
                 Graphics _graphics = Graphics.FromImage(_temp);
                 _graphics.Clear(Color.White);
-                _graphics.DrawLine(new Pen(LineColor, 0.5f), _dotOffset, _temp.Height - 1, _temp.Width, _temp.Height - 1); // Draws a bottom line
+                using (Pen _linePen = new Pen(LineColor, 0.5f)) _graphics.DrawLine(_linePen, _dotOffset, _temp.Height - 1, _temp.Width, _temp.Height - 1); // Draws a bottom line
 
                 SizeF _primarySize = _graphics.MeasureString(Text, PrimaryFont); // Measuers and draws the primary text
                 string[] _lines = WrapText(Text, PrimaryFont, _graphics, Width - _dotOffset - 6);
                 // Only the first wrapped line of the title is drawn, and "..." is added when there
                 // is more.
-                _graphics.DrawString(_lines[0] + (_lines.Length > 1 ? "..." : string.Empty), PrimaryFont, new SolidBrush(PrimaryColor), _dotOffset, 6);
+                using (SolidBrush _primaryBrush = new SolidBrush(PrimaryColor)) _graphics.DrawString(_lines[0] + (_lines.Length > 1 ? "..." : string.Empty), PrimaryFont, _primaryBrush, _dotOffset, 6);
 
                 if (!string.IsNullOrEmpty(SecondText))     // If there is secondary text to be drawn, it will be drawn
                 {
@@ -179,17 +179,17 @@ namespace System.Windows.Forms
                         for (int i = 0; i < 2; i++)
                         {
                             SizeF _stringSize = _graphics.MeasureString(_wrap[i], SecondaryFont);
-                            _graphics.DrawString(_wrap[i] + (i == 1 && _wrap.Length > 2 ? "..." : string.Empty), SecondaryFont, new SolidBrush(SecondaryColor), _dotOffset, _primarySize.Height + 6 + 4 + _stringSize.Height * i);
+                            using (SolidBrush _secondaryBrush = new SolidBrush(SecondaryColor)) _graphics.DrawString(_wrap[i] + (i == 1 && _wrap.Length > 2 ? "..." : string.Empty), SecondaryFont, _secondaryBrush, _dotOffset, _primarySize.Height + 6 + 4 + _stringSize.Height * i);
                         }
                     else
-                        _graphics.DrawString(_wrap[0], SecondaryFont, new SolidBrush(SecondaryColor), _dotOffset, _primarySize.Height + 6 + 4);
+                        using (SolidBrush _secondaryBrush = new SolidBrush(SecondaryColor)) _graphics.DrawString(_wrap[0], SecondaryFont, _secondaryBrush, _dotOffset, _primarySize.Height + 6 + 4);
 
                 }
 
                 if (!string.IsNullOrEmpty(SecondTitle)) // If there is a second title to be drawn, it will be drawn
                 {
                     SizeF _secondTitleSize = _graphics.MeasureString(SecondTitle, SecondaryFont);
-                    _graphics.DrawString(SecondTitle, SecondaryFont, new SolidBrush(SecondaryColor), _dotOffset, _temp.Height - _secondTitleSize.Height - 4);
+                    using (SolidBrush _titleBrush = new SolidBrush(SecondaryColor)) _graphics.DrawString(SecondTitle, SecondaryFont, _titleBrush, _dotOffset, _temp.Height - _secondTitleSize.Height - 4);
                 }
 
                 _graphics.DrawImage(Arrow, _temp.Width - 20, (_temp.Height - Arrow.Height) / 2);
@@ -212,6 +212,7 @@ namespace System.Windows.Forms
                     }
                 }
                 Cache.Selected = _selected;
+                _graphics2.Dispose();
 
                 if (Parent.HasCheck)
                 {
@@ -225,6 +226,7 @@ namespace System.Windows.Forms
                     }
                 }
                 Cache.Normal = _temp;
+                _graphics.Dispose();
             }
         }
 
