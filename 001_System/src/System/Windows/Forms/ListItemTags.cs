@@ -22,11 +22,11 @@ namespace System.Windows.Forms
                 Bitmap _temp = new Bitmap(Width, Height); // Creates a temporary bitmap for the item
                 Graphics _graphics = Graphics.FromImage(_temp);
                 _graphics.Clear(Color.White);
-                _graphics.DrawLine(new Pen(LineColor, 0.5f), _dotOffset, _temp.Height - 1, _temp.Width, _temp.Height - 1); // Draws a bottom line
+                using (Pen _linePen = new Pen(LineColor, 0.5f)) _graphics.DrawLine(_linePen, _dotOffset, _temp.Height - 1, _temp.Width, _temp.Height - 1); // Draws a bottom line
 
                 SizeF _primarySize = _graphics.MeasureString(Text, PrimaryFont); // Measuers and draws the primary text
                 string[] _lines = WrapText(Text, PrimaryFont, _graphics, Width - _dotOffset - 6);
-                _graphics.DrawString(_lines[0] + (_lines.Length > 1 ? "..." : string.Empty), PrimaryFont, new SolidBrush(PrimaryColor), _dotOffset, 6);
+                using (SolidBrush _primaryBrush = new SolidBrush(PrimaryColor)) _graphics.DrawString(_lines[0] + (_lines.Length > 1 ? "..." : string.Empty), PrimaryFont, _primaryBrush, _dotOffset, 6);
                 
 
                 // Tags are laid out left to right with 3 px gaps (6 / 2), and stop at the first
@@ -59,6 +59,7 @@ namespace System.Windows.Forms
                         _graphics2.DrawImage(Radio, 2, (_selected.Height - 24) / 2);
                     }
                 }
+                _graphics2.Dispose();
                 Cache.Selected = _selected;
                 if (this.Parent.HasCheck)
                 {
@@ -71,6 +72,7 @@ namespace System.Windows.Forms
                         _graphics.DrawImage(RadioEmpty, 2, (_selected.Height - 24) / 2);
                     }
                 }
+                _graphics.Dispose();
                 Cache.Normal = _temp;
             }
         }
