@@ -176,6 +176,8 @@ namespace System.Windows.Forms {
 
 				if(this.m_bmpOffscreen!=null) {this.m_bmpOffscreen.Dispose();}
 				m_bmpOffscreen=new Bitmap(Width, Height);
+				if(this.gxOff!=null) {this.gxOff.Dispose();}
+				this.gxOff=Graphics.FromImage(this.m_bmpOffscreen);
 			} else {
 				// Rounds the height down to a whole number of rows, using ItemHeight; for example
 				// 100 with 12-pixel rows becomes 96.
@@ -209,6 +211,7 @@ namespace System.Windows.Forms {
 
         protected override void OnResize(EventArgs e)
         {
+            base.OnResize(e);
             // A bitmap cannot be made with a zero dimension, so resizing to nothing keeps the old
             // buffers.
             if (Width == 0 || Height == 0)
@@ -220,6 +223,8 @@ namespace System.Windows.Forms {
 
                 // OnPaint draws through gxOff, so it has to be created again along with the
                 // bitmap.
+                if (this.m_bmpOffscreen != null)
+                    this.m_bmpOffscreen.Dispose();
                 m_bmpOffscreen = new Bitmap(Width, Height);
 
                 if (this.gxOff != null)
@@ -455,7 +460,10 @@ namespace System.Windows.Forms {
             Rectangle rc = ClientRectangle;
             rc.Height -= 1;
             rc.Width -= 1;
-            gr.DrawRectangle(new Pen(Color.Black), rc);
+            using (Pen pen = new Pen(Color.Black))
+            {
+                gr.DrawRectangle(pen, rc);
+            }
         }
 		private void PaintItem( Graphics graphics, int Index ) {
 			// Indexes past the end, such as -1 after a click below the rows, and rows above
@@ -528,6 +536,14 @@ namespace System.Windows.Forms {
 					m_dataSource = value;
 					// Setting null unbinds, empties the rows and clears DisplayMember.
 					if ( m_dataSource==null ) {  
+						if ( m_currencyManager!=null ) {
+							m_currencyManager.PositionChanged -= new System.EventHandler(this.currencyManager_PositionChanged);
+							m_currencyManager.ItemChanged -= new ItemChangedEventHandler(this.currencyManager_ItemChanged);
+						}
+						if ( m_bindingList!=null ) {
+							m_bindingList.ListChanged -= new ListChangedEventHandler(this.bindingList_ListChanged);
+							m_bindingList = null;
+						}
 						m_currencyManager = null;
 						m_DataMember="";
 						BaseItems.Clear(); 
@@ -701,7 +717,11 @@ namespace System.Windows.Forms {
                         this.BeginUpdate();
                         // BaseItems is replaced at the same index, so the row order stays in step
                         // with the source list.
-                        this.BaseItems[e.NewIndex] = this.BuildItemForRow(row);
+                        int countBefore = this.BaseItems.Count;
+                        object item = this.BuildItemForRow(row);
+                        if (this.BaseItems.Count > countBefore)
+                            this.BaseItems.RemoveAt(this.BaseItems.Count - 1);
+                        this.BaseItems[e.NewIndex] = item;
                         this.EndUpdate();
                     }
                     break;
@@ -778,11 +798,12 @@ namespace System.Windows.Forms {
             // different list object.
             if (e.Index == -1)
             {
-                if (!m_bindingList.Equals(m_currencyManager.List))
+                if (m_bindingList == null || !m_bindingList.Equals(m_currencyManager.List))
                 {
                     // unhook from old
-                    m_bindingList.ListChanged -= new ListChangedEventHandler(
-                        this.bindingList_ListChanged);
+                    if (m_bindingList != null)
+                        m_bindingList.ListChanged -= new ListChangedEventHandler(
+                            this.bindingList_ListChanged);
 
                     // hook to new list
                     m_bindingList = m_currencyManager.List as IBindingList;
@@ -825,8 +846,8 @@ namespace System.Windows.Forms {
 		//for begin and end updates
 		private bool bStopDrawing=false;
 		/// <summary>
-		/// Drawing surface for m_bmpOffscreen, created again in OnResize whenever the bitmap
-		/// changes.
+		/// Drawing surface for m_bmpOffscreen, created again in OnResize and RefreshItems whenever
+		/// the bitmap changes.
 		/// </summary>
 		Graphics gxOff;
 
