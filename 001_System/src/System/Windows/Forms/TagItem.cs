@@ -52,8 +52,13 @@ namespace System.Windows.Forms
             int _brightness = Convert.ToInt32((Color.R * 0.299) + (Color.G * 0.587) + (Color.B * 0.114));
             Color _targetColor = (255 - _brightness < _boundary) ? Color.Black : Color.White;
 
-            CustomControls.GDIHelper.FillRoundedRectangle(graphics, new Pen(Color), Color, _fillRect, new Size(HorizontalMargin, HorizontalMargin));
-            graphics.DrawString(this.Text, Font, new SolidBrush(_targetColor), (_tag.Width - _size_of_string.Width) / 2, (_tag.Height - _size_of_string.Height) / 2);
+            using (Pen _pen = new Pen(Color))
+            using (SolidBrush _brush = new SolidBrush(_targetColor))
+            {
+                CustomControls.GDIHelper.FillRoundedRectangle(graphics, _pen, Color, _fillRect, new Size(HorizontalMargin, HorizontalMargin));
+                graphics.DrawString(this.Text, Font, _brush, (_tag.Width - _size_of_string.Width) / 2, (_tag.Height - _size_of_string.Height) / 2);
+            }
+            graphics.Dispose();
 
             return _tag;
         }
