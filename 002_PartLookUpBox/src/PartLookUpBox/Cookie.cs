@@ -17,15 +17,15 @@ namespace PartLookUpBox {
 		public Cookie(String cookie, DateTime serverDate) {
 			// Default lifetime, kept when no expires attribute parses.
 			Expires = DateTime.Now.AddHours(5);
-			var culInfo = new CultureInfo("es-ES", true);
+			var culInfo = CultureInfo.InvariantCulture;
 			// Local clock minus server clock. Adding it moves a server-time expiry onto the local
 			// clock: with local 10:02 and server 10:00, an expiry of 12:00 becomes 12:02.
 			var min_diff = (DateTime.Now - serverDate);
 			var sb = new StringBuilder();
 
-			// Inside brackets "$" is a literal, so a pair is matched only when a ";" or "$"
+			// A pair is matched when a ";" or the end of the string
 			// follows it.
-			foreach (Match match in Regex.Matches(cookie, "([^;=]+)=([^;]*)[;$]")) {
+			foreach (Match match in Regex.Matches(cookie, "([^;=]+)=([^;]*)(?:;|$)")) {
 				if (match.Groups.Count == 3) {
 					String key = match.Groups[1].Value;
 					String value = match.Groups[2].Value;
