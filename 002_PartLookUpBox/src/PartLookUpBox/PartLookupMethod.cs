@@ -223,6 +223,10 @@ namespace PartLookUpBox
 			{
 				MessageBox.Show(exc.ToString());
 			}
+			finally
+			{
+				ignoreListChange = false;
+			}
 		}
 
 		/// <summary>
@@ -380,10 +384,9 @@ namespace PartLookUpBox
 			}
 			catch (System.Exception ex) 
 			{
-				// Errors are shown in a message box and null is returned, so the caller gets no
-				// response in place of an exception.
+				// Errors are shown in a message box and then passed on to the caller.
 				Interaction.MsgBox(ex.Message,Constants.vbCritical, "Error");
-				return null;
+				throw;
 			}
 		}
 		protected override System.Net.WebRequest GetWebRequest(Uri uri) 
