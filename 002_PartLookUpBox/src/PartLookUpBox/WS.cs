@@ -58,6 +58,7 @@ namespace PartLookUpBox
                 {
                     strUsername = (string)rk.GetValue("username");
                     strPassword = (string)rk.GetValue("password");
+                    rk.Close();
                 }
                 // A key without a username value is treated the same as a missing key.
                 if (strUsername == null)
@@ -89,6 +90,7 @@ namespace PartLookUpBox
                 else
                 {
                     strHost = (string)rk.GetValue("hostoverride");
+                    rk.Close();
                     if (strHost == null)
                     {
                         strHost = "ws.parts-host.example";
