@@ -514,10 +514,16 @@ namespace System.Windows.Forms
 				
 					// Draw our image				
 					grOut.DrawImage(bm, rct, 0, 0, WidthImg, HeightImg, GraphicsUnit.Pixel, ia);
+					grOut.Dispose();
+					brush.Dispose();
+					pen.Dispose();
+					ia.Dispose();
+					bm.Dispose();
 				
 					bm = bOut;
 
 					picPartLookup.Image = new Bitmap(bm);
+					bOut.Dispose();
 				}
 			}
 		}		
