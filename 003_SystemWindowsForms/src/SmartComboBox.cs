@@ -220,6 +220,9 @@ namespace System.Windows.Forms {
 
         private void DrawXRefMessage() {
             if (lbl == null) {
+                if (this.Parent == null) {
+                    return;
+                }
                 lbl = new Label();
                 lbl.Font = new System.Drawing.Font("Tahoma", 7F, System.Drawing.FontStyle.Regular);
                 lbl.Location = new System.Drawing.Point(this.Left + 2, this.Top - 5);
@@ -315,7 +318,7 @@ namespace System.Windows.Forms {
                 System.Drawing.Graphics gPaint = e.Graphics;
                 System.Drawing.SolidBrush b = new System.Drawing.SolidBrush(this.ForeColor);
                 gPaint.DrawString(this.Text, this.Font, b, 1, 1);
-                gPaint.Dispose();
+                b.Dispose();
             }
         }
     }
