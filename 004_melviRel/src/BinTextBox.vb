@@ -52,20 +52,21 @@ Public Class BinTextBox
         End If
         ' The label is added to the parent, not to the box, so its offset is moved into parent
         ' coordinates. A box at Left 10, Top 20, Width 100 puts the label at (50, 20).
-        Dim oLoc As Point = lblMessage.Location
-        oLoc.X += Me.Left
-        oLoc.Y += Me.Top
-        lblMessage.Location = oLoc
+        If lblMessage.Parent Is Nothing Then
+            Dim oLoc As Point = lblMessage.Location
+            oLoc.X += Me.Left
+            oLoc.Y += Me.Top
+            lblMessage.Location = oLoc
 
-        ' A box with no parent here never gets its label placed anywhere, so its warning cannot
-        ' appear.
-        If Me.Parent IsNot Nothing Then
-            Me.Parent.Controls.Add(lblMessage)
+            ' A box with no parent here gets its label when it is placed on one.
+            If Me.Parent IsNot Nothing Then
+                Me.Parent.Controls.Add(lblMessage)
+            End If
         End If
     End Sub
     '----------------------------------------------------------------------------------
     Public Sub New()
-        ' The blank TextBox has no parent, so this path never adds the label.
+        ' The blank TextBox has no parent, so the label is added later, in OnParentChanged.
         MyClass.New(New TextBox)
     End Sub
 
@@ -140,9 +141,20 @@ Public Class BinTextBox
 
     ' Sent when the control is resized.
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
+        MyBase.OnResize(e)
         ' relocate the label based on the textBox size
         lblMessage.Size = New Size(ErrorLabelWidth, Me.Height)
         lblMessage.Location = New Point(Me.Left + Me.Width - ErrorLabelWidth, Me.Top)
+    End Sub
+
+    ' place the label on the first parent the box is given
+    Protected Overrides Sub OnParentChanged(ByVal e As System.EventArgs)
+        MyBase.OnParentChanged(e)
+
+        If Me.Parent IsNot Nothing AndAlso lblMessage.Parent Is Nothing Then
+            lblMessage.Location = New Point(Me.Left + Me.Width - ErrorLabelWidth, Me.Top)
+            Me.Parent.Controls.Add(lblMessage)
+        End If
     End Sub
 
     '----------------------------------------------------------------------------------
@@ -266,7 +278,7 @@ Public Class BinTextBox
 
                     g.DrawString(Me.Text, drawFont, solidBrush, textRect)
                 End If
-                g.Dispose()
+                solidBrush.Dispose()
             End If
         End Sub
 
