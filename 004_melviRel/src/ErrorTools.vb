@@ -80,9 +80,13 @@ Public Class ErrorTools
                         msg += "ResponceUri:" + wex.Response.ResponseUri.AbsoluteUri
                         ' The body is always decoded as UTF-8, whatever charset the response
                         ' declares.
-                        Dim sr As New StreamReader(wex.Response.GetResponseStream(), Encoding.GetEncoding("utf-8"))
-                        msg += "Response:" + sr.ReadToEnd + vbNewLine + "**************************" + vbNewLine
-                        sr.Close()
+                        Try
+                            Using sr As New StreamReader(wex.Response.GetResponseStream(), Encoding.GetEncoding("utf-8"))
+                                msg += "Response:" + sr.ReadToEnd + vbNewLine + "**************************" + vbNewLine
+                            End Using
+                        Finally
+                            wex.Response.Close()
+                        End Try
                     End If
                     msg += "Message:" + wex.Message + vbNewLine
                     WelmetecDiagnostics.RecordError(wex, msg, bExit)
@@ -109,9 +113,14 @@ Public Class ErrorTools
 
 
         Catch ex As Exception
-            ' Any failure while building or recording the message ends up here and is only logged.
-            ' In that case RecordError is not reached.
+            ' Any failure while building or recording the message ends up here and is logged.
+            ' The original error is then passed to RecordError with whatever message was built.
             Log.Error("Failed To Log TopShelf Error", ex)
+            Try
+                WelmetecDiagnostics.RecordError(_ex, msg, bExit)
+            Catch ex2 As Exception
+                Log.Error("Failed To Log TopShelf Error", ex2)
+            End Try
         End Try
     End Sub
 
