@@ -509,7 +509,9 @@ Public NotInheritable Class RegistryKey
                     Dim temp As String = System.Text.Encoding.Unicode.GetString(data, 0, cbData)
                     ' The text is cut at the first null character, so anything after an embedded
                     ' null is dropped.
-                    Return temp.Substring(0, temp.IndexOf(ChrW(0)))
+                    Dim nullIndex As Integer = temp.IndexOf(ChrW(0))
+                    If nullIndex < 0 Then Return temp
+                    Return temp.Substring(0, nullIndex)
 
                 Case Native.RegistryValueKind.MultiString
                     Dim temp As String = System.Text.Encoding.Unicode.GetString(data, 0, cbData)
@@ -776,8 +778,9 @@ Public Class PictureBoxEx
     Public Sub LoadImage(ByVal file As String)
         ' Draws over the current strokes at the top-left. Anything beyond the control's bitmap is
         ' cut off.
-        Dim bmp As New System.Drawing.Bitmap(file)
-        Me.gr.DrawImage(bmp, 0, 0)
+        Using bmp As New System.Drawing.Bitmap(file)
+            Me.gr.DrawImage(bmp, 0, 0)
+        End Using
         Me.Invalidate()
     End Sub
 
@@ -826,13 +829,18 @@ Public Class PictureBoxEx
     Public Shared Function GetDC(ByVal hWnd As IntPtr) As IntPtr
     End Function
 
+    <DllImport("coredll.dll", EntryPoint:="ReleaseDC")> _
+    Private Shared Function ReleaseDC(ByVal hWnd As IntPtr, ByVal hDC As IntPtr) As Integer
+    End Function
+
     <DllImport("coredll.dll", EntryPoint:="CreateDIBSection")> _
     Public Shared Function CreateDIBSection(ByVal hdc As IntPtr, ByVal hdr() As Byte, ByVal colors As UInt32, ByRef pBits As IntPtr, ByVal hFile As IntPtr, ByVal offset As UInt32) As IntPtr
     End Function
 
 
     Public Function GetBits() As Byte()
-        Dim hDesk As IntPtr = GetDC(GetHwnd())
+        Dim hWndDesk As IntPtr = GetHwnd()
+        Dim hDesk As IntPtr = GetDC(hWndDesk)
         Dim hDest As IntPtr = CreateCompatibleDC(hDesk)
 
         Dim header As OpenNETCF.Win32.BitmapInfoHeader = Me.GetInfoHeader()
@@ -855,14 +863,14 @@ Public Class PictureBoxEx
         ' pixel to one of the two palette entries.
         Dim res As Integer = BitBlt(hDest, 0, 0, Me.bmp.Width, Me.bmp.Height, hDesk, 0, 0, UInt32.Parse("13369376"))
 
-        Dim bits(Me.bitsSize + 8) As Byte
+        Dim bits(Me.bitsSize - 1) As Byte
         System.Runtime.InteropServices.Marshal.Copy(pBits, bits, 0, bits.Length)
         ' The DIB is selected out again before it is deleted, because a bitmap still selected into
         ' a DC should not be deleted.
         SelectObject(hDest, hOld)
         DeleteObject(hDib)
-        DeleteObject(hDest)
-        DeleteObject(hDesk)
+        DeleteDC(hDest)
+        ReleaseDC(hWndDesk, hDesk)
 
         Return bits
     End Function
