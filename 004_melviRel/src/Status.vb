@@ -9,7 +9,7 @@ Public Class Status
         Set(ByVal value As Integer)
             ' ProgressBar throws on values outside Minimum to Maximum (default 0 to 100), so
             ' readings must be clamped first; Battery has the same limit.
-            pbSignal.Value = value
+            pbSignal.Value = Math.Min(Math.Max(value, pbSignal.Minimum), pbSignal.Maximum)
         End Set
     End Property
     Public Property Battery() As Integer
@@ -17,7 +17,7 @@ Public Class Status
             Return pbBattery.Value
         End Get
         Set(ByVal value As Integer)
-            pbBattery.Value = value
+            pbBattery.Value = Math.Min(Math.Max(value, pbBattery.Minimum), pbBattery.Maximum)
         End Set
     End Property
 
