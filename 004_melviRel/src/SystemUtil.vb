@@ -381,6 +381,7 @@ Public Class SystemUtil
 
             Dim fs As New FileStream(hostFile, FileMode.Open)
             Dim sr As New StreamReader(fs)
+            Try
 
             Dim line As String
             Do
@@ -414,6 +415,10 @@ Public Class SystemUtil
                     End Select
                 End If
             Loop
+            Finally
+                sr.Close()
+                key.Close()
+            End Try
         End If
         ' This is set even when neither file exists.
         WS.bHasReadSettings = True
@@ -603,7 +608,9 @@ Public Class SystemUtil
                 ' If the taskbar is taller than 10 px, shell autohide is turned on in the
                 ' registry.
                 If w.Height > 10 Then
-                    Native.Registry.LocalMachine.SetValue("SOFTWARE\Microsoft\Shell\Autohide", 1)
+                    Dim shellKey As Native.RegistryKey = Native.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Shell", False)
+                    shellKey.SetValue("Autohide", 1)
+                    shellKey.Close()
                 End If
 
                 ' change groupbox/panel color
@@ -832,9 +839,10 @@ Public Class SystemUtil
                                                 ColWidth = defaultWidth
                                             Else
                                                 ' With no width and no defaultWidth, the header
-                                                ' length in characters is used as the pixel width. A
-                                                ' header "Qty" gives width 3.
-                                                ColWidth = headerText.Length
+                                                ' text is measured in the grid font and 6 px added.
+                                                Using gr As Drawing.Graphics = dg.CreateGraphics
+                                                    ColWidth = CInt(gr.MeasureString(headerText, dg.Font).Width + 6)
+                                                End Using
                                             End If
                                         End If
 
@@ -953,6 +961,8 @@ Public Class SystemUtil
             End If
         Next
 
+        gr.Dispose()
+        fntHead.Dispose()
         dgt.MappingName = dt.TableName
         dg.TableStyles.Clear()
         dg.TableStyles.Add(dgt)
