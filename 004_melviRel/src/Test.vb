@@ -86,6 +86,7 @@ Public Class Test
         ' The old box is removed first, so repeated clicks leave only one on the form.
         If Not lookupBox Is Nothing Then
             Controls.Remove(lookupBox)
+            lookupBox.Dispose()
         End If
 
         lookupBox = New GenericLookupBox(New UserBinFilter.BinLookupMethod())
