@@ -107,9 +107,12 @@ Public Class TopMenu
         ' The title is drawn into the bar image at the label's position (24, 0), and the label is
         ' hidden so the text is not shown twice.
         Dim Top As Image = Common.DrawTopMenu
-        Dim g As Graphics = Graphics.FromImage(Top)
-        g.DrawString(Title, New Font("Arial", 12, FontStyle.Bold), New SolidBrush(Color.White), 24, 0)
+        Using g As Graphics = Graphics.FromImage(Top), titleFont As New Font("Arial", 12, FontStyle.Bold), titleBrush As New SolidBrush(Color.White)
+            g.DrawString(Title, titleFont, titleBrush, 24, 0)
+        End Using
+        Dim OldImage As Image = PictureBox1.Image
         PictureBox1.Image = Top
+        If OldImage IsNot Nothing AndAlso OldImage IsNot Top Then OldImage.Dispose()
     End Sub
 
     ''' <summary>
