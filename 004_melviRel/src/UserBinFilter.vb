@@ -84,21 +84,27 @@ Public Class UserBinFilter
 
         oWarehouse = WS.Warehouse()
 
-        ' This must be set before the Begin call, because the callback reads UserLocationID
-        ' instead of the argument.
+        ' This must be set before the Begin call, because the callback compares its own
+        ' location with UserLocationID.
         UserLocationID = LocationID
 
-        oWarehouse.BeginWarehouseByLocationArrayHashcode(CStr(LocationID), AddressOf LoadBinsForLocation_HashcodeResponce, Nothing)
+        oWarehouse.BeginWarehouseByLocationArrayHashcode(CStr(LocationID), AddressOf LoadBinsForLocation_HashcodeResponce, LocationID)
     End Sub
 
     Private Shared Sub LoadBinsForLocation_HashcodeResponce(ByVal result As IAsyncResult)
         Log.Info("Loading Bins For Location Asyncronous Callback For Hashcheck.......")
 
+        Try
+        Dim LocationID As Integer = CInt(result.AsyncState)
         Dim CurrentHash As Long = oWarehouse.EndWarehouseByLocationArrayHashcode(result)
+
+        If LocationID <> UserLocationID Then
+            Return
+        End If
 
         'Local device cache will be a file named binlist_<location>_<hash>.dat located in the root
         'of the storage directory.
-        Dim Cache() As String = System.IO.Directory.GetFiles(GetStorageDirectory, String.Format("binlist_{0}_*.dat", UserLocationID))
+        Dim Cache() As String = System.IO.Directory.GetFiles(GetStorageDirectory, String.Format("binlist_{0}_*.dat", LocationID))
 
         ' With more than one cache file it is unclear which is current, so all are deleted and
         ' a fresh load follows.
@@ -121,7 +127,7 @@ Public Class UserBinFilter
                 If CacheHash = CurrentHash Then
                     ' This returns without touching ValidBins, relying on the list still held
                     ' in memory from the previous login.
-                    If LastUserLocationID = UserLocationID Then
+                    If LastUserLocationID = LocationID Then
                         Log.Info("Loading Bins For Location: COMPLETE Using Data From Last Login")
                         Return
                     Else
@@ -129,7 +135,7 @@ Public Class UserBinFilter
 
                         ''Read In Valid Bins From Cache
                         Dim oList As New ArrayList
-                        Dim oText As New System.IO.StreamReader(GetStorageDirectory() & String.Format("binlist_{0}_{1}.dat", UserLocationID, CacheHash))
+                        Dim oText As New System.IO.StreamReader(GetStorageDirectory() & String.Format("binlist_{0}_{1}.dat", LocationID, CacheHash))
                         Dim sBin As String = oText.ReadLine
 
                         While sBin IsNot Nothing
@@ -163,25 +169,38 @@ Public Class UserBinFilter
 
         'If we have determined that we need to reload the list of bins for a location
         'the reload our cache.
-        ValidBins = oWarehouse.WarehouseByLocationArray(CStr(UserLocationID))
+        ValidBins = oWarehouse.WarehouseByLocationArray(CStr(LocationID))
 
         Log.Info("Loading Bins For Location: Loaded, Saving Fresh Data.......")
 
         ' The file name carries the hash read before the fetch, so a list changed in between
         ' is fetched again next time.
-        Dim writer As New System.IO.StreamWriter(GetStorageDirectory() & String.Format("binlist_{0}_{1}.dat", UserLocationID, CurrentHash))
+        Dim CachePath As String = GetStorageDirectory() & String.Format("binlist_{0}_{1}.dat", LocationID, CurrentHash)
+        Dim writer As New System.IO.StreamWriter(CachePath)
 
-        For Each sBin As String In ValidBins
-            writer.WriteLine(sBin)
-        Next
+        Try
+            For Each sBin As String In ValidBins
+                writer.WriteLine(sBin)
+            Next
 
-        Log.Info("Loading Bins For Location: COMPLETE")
+            Log.Info("Loading Bins For Location: COMPLETE")
 
-        writer.Close()
+            writer.Close()
+        Catch ex As Exception
+            Try
+                writer.Close()
+            Catch
+            End Try
+            System.IO.File.Delete(CachePath)
+            Throw
+        End Try
 
         If ValidBins.Length = 0 Then
             DisplayEmptyBinListError()
         End If
+        Catch ex As Exception
+            Log.Info("Loading Bins For Location: FAILED " & ex.Message)
+        End Try
     End Sub
 
     Public Shared Function PreValidateBin(ByVal bin As String, Optional ByVal ShowMessage As Boolean = True) As Boolean
