@@ -11,8 +11,8 @@ Public Class WS
         Const RESPONSEHEADER_SESSIONCOOKIE As String = "Set-Cookie"
 
         ''' <summary>
-        ''' Any failure shows a message box and returns Nothing, so callers get Nothing instead of
-        ''' an exception.
+        ''' Any failure shows a message box and is then rethrown, so callers get the original
+        ''' exception.
         ''' </summary>
         Protected Overrides Function GetWebResponse(ByVal request As System.Net.WebRequest) As System.Net.WebResponse
             Try
@@ -23,6 +23,7 @@ Public Class WS
                 Return res
             Catch ex As Exception
                 MsgBox(Err.Number & "=" & Err.Description, MsgBoxStyle.Critical)
+                Throw
             End Try
             Return Nothing
         End Function
@@ -30,6 +31,10 @@ Public Class WS
 
         Protected Overrides Function GetWebRequest(ByVal uri As System.Uri) As System.Net.WebRequest
             Dim req As System.Net.HttpWebRequest = CType(MyBase.GetWebRequest(uri), System.Net.HttpWebRequest)
+
+            If Not cookieObject Is Nothing AndAlso Not cookieObject.Expired Then
+                req.Headers(REQUESTHEADER_SESSIONCOOKIE) = cookieObject.CookieResponce
+            End If
 
             ' Builds the header on the first request instead of waiting for a 401 challenge.
             If PreAuthenticate Then
@@ -91,14 +96,14 @@ Public Class WS
         Public Sub New(ByVal cookie As String, ByVal serverDate As DateTime)
             ' Used when no expires attribute parses.
             Me.Expires = Now.AddHours(5)
-            Dim Info As New Globalization.CultureInfo("es-ES", True)
+            Dim Info As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
             ' Device clock minus server clock. For example, device 10:05 and server 10:00 give +5
             ' minutes, so a server expiry of 12:00 is stored as 12:05.
             Dim OffSet As TimeSpan = Now.Subtract(serverDate)
             Dim Builder As New Text.StringBuilder()
-            ' A pair matches only when ';' or a literal '$' follows it. In "a=1; path=/", only a=1
-            ' is captured.
-            For Each match As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(cookie, "([^;=]+)=([^;]*)[;$]")
+            ' A pair matches only when ';' or the end of the text follows it. In "a=1; path=/",
+            ' both pairs are captured.
+            For Each match As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(cookie, "([^;=]+)=([^;]*)(?:;|$)")
                 If match.Groups.Count = 3 Then
                     Dim key As String = match.Groups(1).Value
                     Dim value As String = match.Groups(2).Value
@@ -181,6 +186,7 @@ Public Class WS
             Else
                 strUsername = CStr(rk.GetValue("username"))
                 strPassword = CStr(rk.GetValue("password"))
+                rk.Close()
 
                 ' The password is cleared too, so a password without a user name is ignored.
                 If strUsername Is Nothing Then strUsername = "" : strPassword = ""
