@@ -205,7 +205,7 @@ Public Class dynGridLookup
                 End If
                 If noResult.Length > 0 Then
                     externalFormInput_searchNoResult = noResult
-                ElseIf externalFormInput_searchNoResult.Length = 0 Then
+                ElseIf String.IsNullOrEmpty(externalFormInput_searchNoResult) Then
                     If bUsePartialSearch Then
                         externalFormInput_searchNoResult = "Invalid search. No Results found."
                     Else
@@ -215,7 +215,7 @@ Public Class dynGridLookup
 
                 ' With the grid hidden there is no row to pick, so Open is hidden too and Enter in
                 ' the search box accepts row 0.
-                If externalFormInput_HideGridSetting.Length > 0 AndAlso _
+                If Not String.IsNullOrEmpty(externalFormInput_HideGridSetting) AndAlso _
                    Settings(externalFormInput_HideGridSetting).ToLower = "true" Then
                     Me.dgLookup.Visible = False
                     Me.btnOpen.Visible = False
@@ -284,6 +284,20 @@ Public Class dynGridLookup
             Return 75
         End Get
     End Property
+    Private Shared Function EscapeLikeValue(ByVal value As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In value
+            Select Case c
+                Case "["c, "]"c, "%"c, "*"c
+                    sb.Append("[").Append(c).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString()
+    End Function
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
@@ -297,11 +311,11 @@ Public Class dynGridLookup
                 For Each sSearchField As String In externalFormInput_searchFields
                     If originalGridDT.Columns.Contains(sSearchField) Then
                         If bUsePartialSearch Then
-                            ' "%" is escaped as "[%]" and quotes are doubled, e.g. 50% becomes
-                            ' LIKE '%50[%]%'. Field names go into the expression unquoted.
-                            CriteriaList.Add(sSearchField & " LIKE '%" & Me.txtSearch.Text.Replace("%", "[%]").Replace("'", "''") & "%'")
+                            ' "%", "*" and brackets are wrapped in brackets and quotes are doubled, e.g. 50% becomes
+                            ' LIKE '%50[%]%'. Field names are wrapped in brackets.
+                            CriteriaList.Add("[" & sSearchField & "] LIKE '%" & EscapeLikeValue(Me.txtSearch.Text) & "%'")
                         Else
-                            CriteriaList.Add(sSearchField & " = '" & Me.txtSearch.Text.Replace("'", "''") & "'")
+                            CriteriaList.Add("[" & sSearchField & "] = '" & Me.txtSearch.Text.Replace("'", "''") & "'")
                         End If
                     End If
                 Next
@@ -320,10 +334,10 @@ Public Class dynGridLookup
                 Next
                 'Assign the filtered table to be passed to the Grid
                 externalFormInput_GridDT = filteredDT
-                ' A hidden grid or a single match accepts straight away: row 0 is returned and the
-                ' dialog closes with OK.
-                If Not Me.dgLookup.Visible OrElse _
-                   externalFormInput_GridDT.Rows.Count = 1 Then
+                ' A hidden grid with any match, or a single match, accepts straight away: row 0 is
+                ' returned and the dialog closes with OK.
+                If externalFormInput_GridDT.Rows.Count = 1 OrElse _
+                   (Not Me.dgLookup.Visible AndAlso externalFormInput_GridDT.Rows.Count > 0) Then
                     btnOpen_Click(Nothing, Nothing)
                 Else
                     If Me.dgLookup.Visible Then
@@ -333,6 +347,8 @@ Public Class dynGridLookup
                     If externalFormInput_GridDT.Rows.Count = 0 Then
                         SystemUtil.PlaySound(BAD_SOUND)
                         Me.lblSearchError.Text = externalFormInput_searchNoResult
+                    Else
+                        Me.lblSearchError.Text = String.Empty
                     End If
                     ' Refocusing and selecting the text lets the next term overwrite this one.
                     txtSearch.Focus()
