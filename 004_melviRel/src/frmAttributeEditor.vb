@@ -248,7 +248,7 @@ Public Class frmAttributeEditor
                     strNewValue = txtAttribute.Text
                 End If
             Else
-                intNewValue = ddAttribute.SelectedValue
+                If ddAttribute.SelectedValue IsNot Nothing Then intNewValue = ddAttribute.SelectedValue
             End If
 
             'Now save to the current AttributeValueID, if it exists
@@ -273,11 +273,12 @@ Public Class frmAttributeEditor
         Catch ex As Exception
             SystemUtil.PlaySound(BAD_SOUND)
             MsgBox(ex.Message)
+            Exit Sub
         Finally
             Cursor.Current = Cursors.Default
         End Try
-        ' Runs after the Try block, so the form closes even when the save call throws. Only the
-        ' validation exits above leave it open.
+        ' Runs after the Try block, so the form closes only when the save succeeds. The
+        ' validation exits and a failed save leave it open.
         Me.Close()
     End Sub
 
