@@ -59,7 +59,9 @@ Public Class frmAttributeFindWave
                     'Don't ask again
                     bMoveOn = False
                 End If
+                f2.Dispose()
             End If
+            f.Dispose()
 
             'If they aren't exiting the apploop here, definitely don't get stuck in it
             iQuitLoopCounter += 1
@@ -89,7 +91,7 @@ Public Class frmAttributeFindWave
         Dim iCurrentRow As Integer = dgSearch_Waves.CurrentCell.RowNumber
         ' RowNumber is -1 when no cell is current, so the selected row index is tried next.
         If iCurrentRow < 0 Then iCurrentRow = dgSearch_Waves.CurrentRowIndex
-        If iCurrentRow < 0 Then
+        If iCurrentRow < 0 OrElse dtFindWaves Is Nothing Then
             PlayBadSound()
             MsgBox("Please select a cell or row first!")
             Exit Sub
@@ -227,6 +229,7 @@ Public Class frmAttributeFindWave
         Dim AdapterForm = New frmAttributeViewer
         AdapterForm.WavePick_Load_Values(Me.drTask_TaskGUID, Me.drTask_TaskName)
         AdapterForm.ShowDialog()
+        AdapterForm.Dispose()
     End Sub
 
     'Accessors to drTask
