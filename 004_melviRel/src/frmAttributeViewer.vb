@@ -200,17 +200,22 @@ Public Class frmAttributeViewer
         If String.IsNullOrEmpty(myDetailRecordID) Then
             Dim frmTest As New frmAttributeEditor(txtWhat.Text, mySelectedObjectType, myAttributeID, myRecordID)
             frmTest.ShowDialog()
+            frmTest.Dispose()
         Else
             If mySelectedObjectType = AttributeReference.ObjectType.Wave Then
                 Dim frmTest As New frmAttributeEditor(txtWhat.Text, mySelectedObjectType, myAttributeID, myRecordID, myDetailRecordID, myAlternativeName)
                 frmTest.ShowDialog()
+                frmTest.Dispose()
             Else
                 Dim frmTest As New frmAttributeEditor(txtWhat.Text, mySelectedObjectType, myAttributeID, myRecordID, myDetailRecordID)
                 frmTest.ShowDialog()
+                frmTest.Dispose()
             End If
         End If
         ' The attributes are reloaded after the editor closes so the grid shows the saved value.
+        RemoveHandler dgAttributes.CurrentCellChanged, AddressOf dgAttributes_CurrentCellChanged
         cmdLoad_Click(Nothing, Nothing)
+        AddHandler dgAttributes.CurrentCellChanged, AddressOf dgAttributes_CurrentCellChanged
     End Sub
 
     Private Sub menTop_CloseOnly() Handles menTop.CloseOnly
