@@ -55,7 +55,9 @@ Partial Public Class frmBinMove
                     If frmdi.DialogResult = Windows.Forms.DialogResult.OK Then
                         ClientLocationID = Convert.ToInt32(frmdi.DynamicInputValue)
                     End If
+                    frmdi.Dispose()
                 End If
+                fdi.Dispose()
             End If
             If ClientLocationID > 0 Then
                 UserBinFilter.Enable(ClientLocationID)
@@ -248,7 +250,7 @@ Partial Public Class frmBinMove
                 If Not IsNumeric(Me.txtQtySN.Text) Then
                     SystemUtil.PlaySound(BAD_SOUND)
                     Me.SetMessage("Qty must be a number.", MessageColor.Bad_RED)
-                    Me.lblQtySN.ForeColor = Color.Black
+                    Me.lblQtySN.ForeColor = Color.Red
                     Me.txtQtySN.Focus()
                     Me.txtQtySN.SelectAll()
                     Cursor.Current = Cursors.Default
@@ -436,8 +438,7 @@ Partial Public Class frmBinMove
                             Me.txtToBin.Focus()
                             Me.txtToBin.SelectAll()
 
-                        Case WELMETEC_Warehouse.ResultType.NoInventoryLeft
-                        Case WELMETEC_Warehouse.ResultType.NotFound
+                        Case WELMETEC_Warehouse.ResultType.NoInventoryLeft, WELMETEC_Warehouse.ResultType.NotFound
                             SystemUtil.PlaySound(BAD_SOUND)
                             modCommonVariables.MsgBox(.resultMessage)
                             SetMessage(.resultMessage, MessageColor.Bad_RED)
