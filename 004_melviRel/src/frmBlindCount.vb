@@ -56,7 +56,9 @@ Public Class frmBlindCount
                     If fli.DialogResult = Windows.Forms.DialogResult.OK Then
                         ClientLocationID = Convert.ToInt32(fli.DynamicInputValue)
                     End If
+                    fli.Dispose()
                 End If
+                fci.Dispose()
             End If
 
             If ClientLocationID > 0 Then
@@ -83,15 +85,15 @@ Public Class frmBlindCount
                 If (Not IsNumeric(txtQty.Text)) Then
                     txtQty.Text = 0
                 End If
-                txtQty.Text = Integer.Parse(txtQty.Text) + 1
+                txtQty.Text = CDbl(txtQty.Text) + 1
                 e.Handled = True
             Case Keys.Down
                 If (Not IsNumeric(txtQty.Text)) Then
                     txtQty.Text = 0
                 End If
-                txtQty.Text = Integer.Parse(txtQty.Text) - 1
+                txtQty.Text = CDbl(txtQty.Text) - 1
                 ' Down stops at 0. When the step would go below 0, the key is left unhandled.
-                If (Integer.Parse(txtQty.Text) < 0) Then
+                If (CDbl(txtQty.Text) < 0) Then
                     txtQty.Text = 0
                     e.Handled = False
                 Else
