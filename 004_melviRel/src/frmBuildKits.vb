@@ -102,7 +102,9 @@ Partial Public Class frmBuildKits
                         ' is used for location-filtered calls.
                         ClientLocationID = Convert.ToDouble(frmLocation.DynamicInputValue)
                     End If
+                    frmLocation.Dispose()
                 End If
+                frmClient.Dispose()
             End If
         End If
 
@@ -452,9 +454,10 @@ Partial Public Class frmBuildKits
                 ' matches position i of the qty list after the joins, e.g. "12,15" with "10,3".
                 For Each iPartID In htDynamicPartQTYs.Keys
                     dAPartIDQTY(i) = iPartID
-                    ' The stored value is multiplied by the build count before it is sent: 2.5
-                    ' with a build of 4 sends 10 for that part.
-                    dAPartQTY(i) = CType(htDynamicPartQTYs.Item(iPartID), Decimal) * dBuildQty
+                    ' For item and lot kits the stored value is multiplied by the build count
+                    ' before it is sent: 2.5 with a build of 4 sends 10 for that part. Serialized
+                    ' kits are built one per call, so they send the stored value.
+                    dAPartQTY(i) = CType(htDynamicPartQTYs.Item(iPartID), Decimal) * If(_kitPartType = WELMETEC_Parts.PartType.Asset, 1D, dBuildQty)
                     i += 1
                 Next
 
@@ -571,21 +574,19 @@ Partial Public Class frmBuildKits
 
                         Loop While bHasLotIssue = True
 
+                        ' A lot number of "." is replaced by the server's lot number for
+                        ' this LotID before it is printed and used for the child-bin move.
+                        If _frmLotAdd.LotNumber = "." Then _frmLotAdd.LotNumber = ps.LotNumberByLotID(result.LotID)
                         Try
                             If chkPrint.Checked = True Then
                                 Dim objPrint As New cPrint(SystemConstants.PrinterIP)
-                                ' A lot number of "." is replaced by the server's lot number for
-                                ' this LotID before it is printed and used for the child-bin move.
-                                If _frmLotAdd.LotNumber = "." Then _frmLotAdd.LotNumber = ps.LotNumberByLotID(result.LotID)
                                 Dim strPrint As String = objPrint.LotLabel(lblKitPN.Text, _frmLotAdd.LotNumber, _frmLotAdd.LotQTY, lblReqNum.Text, dsACTIVE_USER.Tables(0).Rows(0).Item("username"), cmbWipLoc.Text, cPrint.PrinterType.PORTABLE)
                                 objPrint.PrintLabel(objPrint.PORT_PRINT_ADDRESS, strPrint, cPrint.PrinterType.PORTABLE, Not bHideLabelQty, -1, "Label QTY")
-                                ' For lot kits the child-bin move is reached only when Print is
-                                ' checked, and its exceptions land in the same catch as the label.
-                                DoBuildToChildBinLot(cmbWipLoc.Text, lblKitPN.Text, CType(dBuildQty, Double), _frmLotAdd.LotNumber)
                             End If
                         Catch ex As Exception
                             MsgBox(ex.Message)
                         End Try
+                        DoBuildToChildBinLot(cmbWipLoc.Text, lblKitPN.Text, CType(dBuildQty, Double), _frmLotAdd.LotNumber)
 
 
                     Case WELMETEC_Parts.PartType.Item
