@@ -33,7 +33,9 @@ Public Class frmChildBinMove
 					If frmDepot.DialogResult = Windows.Forms.DialogResult.OK Then
 						ClientLocationID = Convert.ToInt32(frmDepot.DynamicInputValue)
 					End If
+					frmDepot.Dispose()
 				End If
+				frmClient.Dispose()
 			End If
         End If
         SystemUtil.FormatWindow(Me)
@@ -43,21 +45,24 @@ Public Class frmChildBinMove
         If e.KeyChar = ChrW(Keys.Enter) Then
             txtNewParentBin.Focus()
             e.Handled = True
+        Else
+            e.Handled = False
         End If
-        e.Handled = False
     End Sub
     Private Sub txtNewParentBin_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNewParentBin.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Then
             Save()
             e.Handled = True
+        Else
+            e.Handled = False
         End If
-        e.Handled = False
     End Sub
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Save()
     End Sub
     Private Sub Save()
         Dim strOldParent As String = ""
+        Try
         ' Trimming back into the box means the lookups, the move and the status message all use
         ' the same value.
         txtChildBinName.Text = txtChildBinName.Text.Trim
@@ -163,6 +168,11 @@ Public Class frmChildBinMove
                 End If
             End If
         End If
+        Catch ex As Exception
+            lblStatus.ForeColor = LabelColor.RED
+            lblStatus.Text = ex.Message
+            modCommonVariables.MsgBox("Error: " & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
 	End Sub
     Protected Sub frm_KeyPress( _
             ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Me.KeyPress
