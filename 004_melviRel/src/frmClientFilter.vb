@@ -77,6 +77,7 @@ Public Class frmClientFilter
         If txtFilter.Text = "" Then
             labErrorMsg.Text = "Enter a Filter String"
             txtFilter.Focus()
+            Cursor.Current = Cursors.Default
         Else
             labErrorMsg.Text = ""
             Cursor.Current = Cursors.WaitCursor
