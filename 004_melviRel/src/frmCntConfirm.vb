@@ -61,8 +61,8 @@ Public Class frmCntConfirm
         file = New System.IO.FileInfo("temp.bmp")
 
         fsr = file.OpenRead
-        ' The upper bound is the file length, so a 1000-byte file gives 1001 elements.
-        ReDim Me.bytes(CInt(file.Length))
+        ' The upper bound is one less than the file length, so a 1000-byte file gives 1000 elements.
+        ReDim Me.bytes(CInt(file.Length) - 1)
         fsr.Read(Me.bytes, 0, CInt(file.Length))
         fsr.Close()
 
