@@ -13,6 +13,27 @@ Public Class frmCreateChildBin
         If (Not oWH.WarehouseLocationExists(txtParentBin.Text)) Then
             MsgBox("Parent Bin Does Not Exist. Create Child Bin Aborted.", MsgBoxStyle.Exclamation)
         Else
+            'Validate The Label Qty Before Creating The Bin.
+            Dim qty As String = txtLabelQty.Text
+            If cbPrint.Checked Then
+
+                'If the Label Qty Field is Visible, Need To Validate Present Quantity in field
+                If txtLabelQty.Visible Then
+                    Dim labelQty As Integer
+                    ' IsNumeric alone would accept "2.5", and TryParse requires a whole Int32.
+                    ' Zero and negative values still pass this check.
+                    If Not (IsNumeric(qty) AndAlso Integer.TryParse(qty, labelQty)) Then
+                        PlaySound(BAD_SOUND)
+                        MsgBox("Invalid Label Qty", MsgBoxStyle.Exclamation)
+                        txtLabelQty.Focus()
+                        txtLabelQty.SelectAll()
+                        ' No bin has been created yet at this point, so leaving here keeps
+                        ' the form open with nothing created and no label printed.
+                        Exit Sub
+                    End If
+                End If
+            End If
+
             Dim warehouselocation As DataSet
 
             'Create Either a Pallet or Child Bin
@@ -33,24 +54,7 @@ Public Class frmCreateChildBin
             End If
 
             'Print The Bin Label If Checked.
-            Dim qty As String = txtLabelQty.Text
             If cbPrint.Checked Then
-
-                'If the Label Qty Field is Visible, Need To Validate Present Quantity in field
-                If txtLabelQty.Visible Then
-                    Dim labelQty As Integer
-                    ' IsNumeric alone would accept "2.5", and TryParse requires a whole Int32.
-                    ' Zero and negative values still pass this check.
-                    If Not (IsNumeric(qty) AndAlso Integer.TryParse(qty, labelQty)) Then
-                        PlaySound(BAD_SOUND)
-                        MsgBox("Invalid Label Qty", MsgBoxStyle.Exclamation)
-                        txtLabelQty.Focus()
-                        txtLabelQty.SelectAll()
-                        ' The bin has already been created by this point, so leaving here keeps
-                        ' the form open with no label printed.
-                        Exit Sub
-                    End If
-                End If
 
                 'Send The Print To Printer 
                 Dim oPrint As New cPrint(PrinterIP)
