@@ -419,6 +419,7 @@ Public Class frmCreateShipment : Inherits System.Windows.Forms.Form : Implements
                             ' CreateChildShipmentRequest shows its own errors and returns Nothing
                             ' when building the request throws.
                             Dim requestChild As Ship_FedEx.ProcessShipmentRequest = CreateChildShipmentRequest(replyMaster, ppl, intChildNumber)
+                            If requestChild Is Nothing Then Continue For
 
                             Dim replyChild As Ship_FedEx.ProcessShipmentReply = shipService.processShipment(requestChild)
                             ' Failed child replies are kept too. The print loop below skips them
@@ -460,7 +461,7 @@ Public Class frmCreateShipment : Inherits System.Windows.Forms.Form : Implements
                         'Print all the other labels (without inserting them into ShipBOSS)
                         Dim reply As Ship_FedEx.ProcessShipmentReply
                         For Each reply In replyCollection
-                            If (reply.HighestSeverity <> Ship_FedEx.NotificationSeverityType.ERROR) And (reply.HighestSeverity <> Ship_FedEx.NotificationSeverityType.FAILURE) Then
+                            If (reply IsNot Nothing) AndAlso ((reply.HighestSeverity <> Ship_FedEx.NotificationSeverityType.ERROR) And (reply.HighestSeverity <> Ship_FedEx.NotificationSeverityType.FAILURE)) Then
                                 Dim pack As Ship_FedEx.CompletedPackageDetail
                                 For Each pack In reply.CompletedShipmentDetail.CompletedPackageDetails
 
@@ -723,6 +724,7 @@ Public Class frmCreateShipment : Inherits System.Windows.Forms.Form : Implements
         If request.RequestedShipment.CustomsClearanceDetail.Commodities Is Nothing Then
             'first time in here
             request.RequestedShipment.CustomsClearanceDetail.Commodities = New Ship_FedEx.Commodity(0) {New Ship_FedEx.Commodity()}
+            request.RequestedShipment.CustomsClearanceDetail.CustomsValue.Amount = iTotalValue
         Else
             'get current length of array, and redim preserve it (+1 elem)
             iCurrentItemIndex = request.RequestedShipment.CustomsClearanceDetail.Commodities.Length
@@ -731,6 +733,7 @@ Public Class frmCreateShipment : Inherits System.Windows.Forms.Form : Implements
             ' is always taken.
             ReDim Preserve request.RequestedShipment.CustomsClearanceDetail.Commodities(iCurrentItemIndex)
             request.RequestedShipment.CustomsClearanceDetail.Commodities(iCurrentItemIndex) = New Ship_FedEx.Commodity
+            request.RequestedShipment.CustomsClearanceDetail.CustomsValue.Amount = request.RequestedShipment.CustomsClearanceDetail.CustomsValue.Amount + iTotalValue
         End If
         ' iQty is a string here and in Quantity, so the number is converted when assigned. A
         ' non-numeric quantity throws at this point.
@@ -782,7 +785,7 @@ Public Class frmCreateShipment : Inherits System.Windows.Forms.Form : Implements
 
             request.RequestedShipment.MasterTrackingId = New Ship_FedEx.TrackingId()
             request.RequestedShipment.MasterTrackingId.TrackingNumber = masterReply.CompletedShipmentDetail.CompletedPackageDetails(0).TrackingIds(0).TrackingNumber
-            SetPackageLineItems(request, iChildNumber, isCodShipment)
+            SetPackageLineItems(request, CStr(iChildNumber + 1), isCodShipment)
 
             Return request
 
@@ -845,9 +848,9 @@ Public Class frmCreateShipment : Inherits System.Windows.Forms.Form : Implements
 
                 request.RequestedShipment.RequestedPackageLineItems(0).SpecialServicesRequested.DangerousGoodsDetail = New melviRel.Ship_FedEx.DangerousGoodsDetail()
                 If sGeneralDetails = "ACCESSIBLE" Then
-                    request.RequestedShipment.RequestedPackageLineItems(0).SpecialServicesRequested.DangerousGoodsDetail.Accessibility = melviRel.Ship_FedEx.DangerousGoodsAccessibilityType.INACCESSIBLE
-                Else
                     request.RequestedShipment.RequestedPackageLineItems(0).SpecialServicesRequested.DangerousGoodsDetail.Accessibility = melviRel.Ship_FedEx.DangerousGoodsAccessibilityType.ACCESSIBLE
+                Else
+                    request.RequestedShipment.RequestedPackageLineItems(0).SpecialServicesRequested.DangerousGoodsDetail.Accessibility = melviRel.Ship_FedEx.DangerousGoodsAccessibilityType.INACCESSIBLE
                 End If
                 request.RequestedShipment.RequestedPackageLineItems(0).SpecialServicesRequested.DangerousGoodsDetail.AccessibilitySpecified = True
                 request.RequestedShipment.RequestedPackageLineItems(0).SpecialServicesRequested.DangerousGoodsDetail.Options = New Ship_FedEx.HazardousCommodityOptionType(0) {Ship_FedEx.HazardousCommodityOptionType.HAZARDOUS_MATERIALS}
@@ -881,8 +884,8 @@ Public Class frmCreateShipment : Inherits System.Windows.Forms.Form : Implements
             request.RequestedShipment.RequestedPackageLineItems(0).CustomerReferences(2).CustomerReferenceType = Ship_FedEx.CustomerReferenceType.P_O_NUMBER
             request.RequestedShipment.RequestedPackageLineItems(0).CustomerReferences(2).Value = "PO4567892"
 
-            ' SetCOD assigns a new SpecialServicesRequested, so on a COD package it replaces the
-            ' dangerous-goods settings built above. Keep this call after that block, or the COD
+            ' SetCOD adds COD to any SpecialServicesRequested built above, keeping the
+            ' dangerous-goods settings. Keep this call after that block, or the COD
             ' detail would be overwritten instead.
             If (isCodShipment) Then
                 SetCOD(request)
@@ -901,8 +904,18 @@ Public Class frmCreateShipment : Inherits System.Windows.Forms.Form : Implements
     Public Sub SetCOD(ByRef request As Ship_FedEx.ProcessShipmentRequest)
 
         Try
-            request.RequestedShipment.RequestedPackageLineItems(0).SpecialServicesRequested = New melviRel.Ship_FedEx.PackageSpecialServicesRequested()
-            request.RequestedShipment.RequestedPackageLineItems(0).SpecialServicesRequested.SpecialServiceTypes = New Ship_FedEx.PackageSpecialServiceType(0) {Ship_FedEx.PackageSpecialServiceType.COD}
+            Dim ssr As melviRel.Ship_FedEx.PackageSpecialServicesRequested = request.RequestedShipment.RequestedPackageLineItems(0).SpecialServicesRequested
+            If ssr Is Nothing OrElse ssr.SpecialServiceTypes Is Nothing Then
+                If ssr Is Nothing Then
+                    ssr = New melviRel.Ship_FedEx.PackageSpecialServicesRequested()
+                    request.RequestedShipment.RequestedPackageLineItems(0).SpecialServicesRequested = ssr
+                End If
+                ssr.SpecialServiceTypes = New Ship_FedEx.PackageSpecialServiceType(0) {Ship_FedEx.PackageSpecialServiceType.COD}
+            Else
+                Dim iTypeCount As Integer = ssr.SpecialServiceTypes.Length
+                ReDim Preserve ssr.SpecialServiceTypes(iTypeCount)
+                ssr.SpecialServiceTypes(iTypeCount) = Ship_FedEx.PackageSpecialServiceType.COD
+            End If
 
             request.RequestedShipment.RequestedPackageLineItems(0).SpecialServicesRequested.CodDetail = New melviRel.Ship_FedEx.CodDetail()
             request.RequestedShipment.RequestedPackageLineItems(0).SpecialServicesRequested.CodDetail.CollectionType = melviRel.Ship_FedEx.CodCollectionType.GUARANTEED_FUNDS
