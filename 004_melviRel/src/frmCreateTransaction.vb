@@ -14,6 +14,8 @@ Public Class frmCreateTransaction
     ''' the prompt.
     ''' </summary>
     Dim dblActiveTransactionID As Double = -1
+    Dim dblHeaderID As Double = -1
+    Dim intDetailsSent As Int32 = 0
     Dim intActivePanel As Int16
     Dim dsDetail As New DataSet
     Dim Debug As Boolean = True
@@ -84,25 +86,31 @@ Public Class frmCreateTransaction
             End If
 
             'create document
-            dblActiveTransactionID = oTransaction.CreateTransactionDocument( _
-                "", _
-                cmbTOLocation.SelectedValue, _
-                txtCustomerPO.Text, _
-                cmbDocType.SelectedValue, _
-                cmbVendor.SelectedValue, _
-                cmbFROMLocation.SelectedValue _
-            )
+            If dblHeaderID = -1 Then
+                dblHeaderID = oTransaction.CreateTransactionDocument( _
+                    "", _
+                    cmbTOLocation.SelectedValue, _
+                    txtCustomerPO.Text, _
+                    cmbDocType.SelectedValue, _
+                    cmbVendor.SelectedValue, _
+                    cmbFROMLocation.SelectedValue _
+                )
+            End If
 
             'add detail records
             Dim dr As DataRow
             ' There is one web call per detail line. If a call fails partway, the catch reports
-            ' it, but the header already exists and the ID is no longer -1, so closing will not
-            ' prompt.
-            For Each dr In dsDetail.Tables(0).Rows
+            ' it; the header and the lines already sent are kept for the next Finish press, and
+            ' the ID stays -1 so closing still prompts.
+            For intRow As Int32 = intDetailsSent To dsDetail.Tables(0).Rows.Count - 1
 
-                dblPartID = oTransaction.AddTransactionDetail(dblActiveTransactionID, dr("PartID"), dr("QTY"))
+                dr = dsDetail.Tables(0).Rows(intRow)
+                dblPartID = oTransaction.AddTransactionDetail(dblHeaderID, dr("PartID"), dr("QTY"))
+                intDetailsSent = intRow + 1
 
             Next
+
+            dblActiveTransactionID = dblHeaderID
 
             'Load the PO
             Dim strPONum As String
@@ -170,7 +178,8 @@ Public Class frmCreateTransaction
         ' An unknown client opens the lookup instead of loading locations. The lookup fills the
         ' textbox itself.
         If oClient.IsClient(txtFROMClient.Text) = 0 Then
-            txtFROMClient.Text = LoadClientFROMFilter()
+            LoadClientFROMFilter()
+            Cursor.Current = Cursors.Default
             Exit Sub
         End If
 
@@ -208,7 +217,8 @@ Public Class frmCreateTransaction
         End If
 
         If oClient.IsClient(txtTOClient.Text) = 0 Then
-            txtTOClient.Text = LoadClientTOFilter()
+            LoadClientTOFilter()
+            Cursor.Current = Cursors.Default
             Exit Sub
         End If
 
