@@ -155,6 +155,7 @@ Public Class frmDiscrepancy2
         Dim Desc As String = ""
         ' An empty description hides the info button. Added parts start with a quantity of 1.
         AddDiscrepancyRow(DocumentID, cmbPart.SelectedValue, cmbPart.Text, Desc, 1, dsCodes.Tables(0), alDiscrepancyRows.Count, pnlRows, Nothing)
+        bChangeMade = True
     End Sub
 #End Region
 
@@ -247,7 +248,7 @@ Public Class frmDiscrepancy2
     End Sub
 
     ''' <summary>
-    ''' Saves without asking. Nothing is sent when no reason was changed.
+    ''' Saves without asking. Nothing is sent when nothing was changed.
     ''' </summary>
     Private Sub menTop_SaveAndClose() Handles menTop.SaveAndClose
         If bChangeMade Then
@@ -260,13 +261,14 @@ Public Class frmDiscrepancy2
         UpdateRowPositions()
     End Sub
     Private Sub pnlRows_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlRows.Paint
-        Dim pen As New Pen(Color.Black)
+        Using pen As New Pen(Color.Black)
         For i As Integer = 1 To alDiscrepancyRows.Count - 1
             ' These are two 1 px separator lines above each row after the first, e.g. y 46 and 47
             ' above row 1. They are drawn at fixed positions and ignore the scroll offset.
             e.Graphics.DrawLine(pen, 0, 49 * i - 3, Me.pnlRows.Width, 49 * i - 3)
             e.Graphics.DrawLine(pen, 0, 49 * i - 2, Me.pnlRows.Width, 49 * i - 2)
         Next
+        End Using
     End Sub
 
 #End Region
@@ -421,17 +423,21 @@ Public Class frmDiscrepancy2
         End Sub
 
         Public Sub VerticalMove(ByVal offset As Integer)
+            cmbReason.Top = cmbReason.Top - btnInfo.Top + ((iIndex * DiscrepancyRow.Height) + _InfoOffsetY) + (offset * DiscrepancyRow.Height)
             btnInfo.Top = ((iIndex * DiscrepancyRow.Height) + _InfoOffsetY) + (offset * DiscrepancyRow.Height)
             nudQty.Top = ((iIndex * DiscrepancyRow.Height) + _QTYOffsetY) + (offset * DiscrepancyRow.Height)
             lblPart.Top = ((iIndex * DiscrepancyRow.Height) + _PartOffsetY) + (offset * DiscrepancyRow.Height)
             lblDesc.Top = ((iIndex * DiscrepancyRow.Height) + _DescOffsetY) + (offset * DiscrepancyRow.Height)
-            cmbReason.Top = ((iIndex * DiscrepancyRow.Height) + _ReasonOffsetY) + (offset * DiscrepancyRow.Height)
         End Sub
 
 #Region "Combo Box Controls"
         Private Sub cmbReason_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbReason.SelectedValueChanged
-            ' This is the only place Changed is raised, so only a reason change marks the form
-            ' changed. The selection made in New happens before the form attaches its handler.
+            ' A reason or quantity change marks the form changed. The selection made in New
+            ' happens before the form attaches its handler.
+            RaiseEvent Changed()
+        End Sub
+
+        Private Sub nudQty_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudQty.TextChanged
             RaiseEvent Changed()
         End Sub
 #End Region
