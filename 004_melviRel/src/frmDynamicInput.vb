@@ -38,6 +38,7 @@ Public Class frmDynamicInput
         lblPrompt.Text = Prompt
         bRequiredEntry = EntryRequired
         MyInputMode = Mode
+        _cmbDefault = DefaultValue
         ' Control.Visible reads False while the form is not yet shown, so Load uses these flags to
         ' choose which entry gets focus.
         txtEntryVisible = False
@@ -327,6 +328,7 @@ Public Class frmDynamicInput
     Private oWSWhs As WELMETEC_Warehouse.warehouse
     Private MyInputMode As InputMode
     Private bRequiredEntry As Boolean
+    Private _cmbDefault As Object
     Public Enum InputMode
         WPTote
         WPBinType
@@ -422,9 +424,13 @@ Public Class frmDynamicInput
         Select Case MyInputMode
             Case InputMode.QueueSelection
                     Try
-                        ' Both placeholder rows from LoadDD carry -1, so choosing either " Select
-                        ' One " or "Leave Current Queue" exits the current queue, returns an empty
-                        ' value and shows the not-assigned message.
+                        ' Both placeholder rows from LoadDD carry -1; " Select One " is rejected by
+                        ' its text, while "Leave Current Queue" exits the current queue, returns an
+                        ' empty value and shows the not-assigned message.
+                        If cmbEntry.Text = " Select One " Then
+                            MsgBox("You must select a value!")
+                            Exit Sub
+                        End If
                         If cmbEntry.SelectedValue < 0 Then
                             Try
                                 Dim oExitForm As frmWavePick2 = New frmWavePick2()
@@ -462,6 +468,7 @@ Public Class frmDynamicInput
                                 End If
                             Catch ex As Exception
                                 SystemUtil.LogError(Me, ex, True, "")
+                                Exit Sub
                             End Try
                         Else
                             MsgBox("You are not assigned to a queue.")
@@ -677,7 +684,7 @@ Public Class frmDynamicInput
 
                         Dim dr As DataRow
                         ' The two placeholder rows are appended after the server rows and share
-                        ' the value -1, so validateOk cannot tell them apart.
+                        ' the value -1, so validateOk tells them apart by their text.
                         dr = ds.Tables(0).NewRow
                         dr("GroupName") = " Select One "
                         dr("TSGroupID") = "-1"
@@ -781,6 +788,16 @@ Public Class frmDynamicInput
                 LoadDD() 'This is called because when called in the onFocus is too late. This will render bindings correctly by this point.
             Case InputMode.UserTaskStatus
                 LoadDD() 'This is called because when called in the onFocus is too late. This will render bindings correctly by this point.
+        End Select
+        ' Lists bound in Load take their default once bound.
+        Select Case MyInputMode
+            Case InputMode.BinSelect, InputMode.DepotClientSelect, InputMode.DepotLocationSelect, InputMode.UserTaskStatus
+                If Not _cmbDefault Is Nothing AndAlso _cmbDefault.ToString <> String.Empty Then
+                    Try
+                        cmbEntry.SelectedValue = _cmbDefault
+                    Catch
+                    End Try
+                End If
         End Select
     End Sub
     Public Property DynamicInputValue() As String
