@@ -126,6 +126,7 @@ Public Class frmDynamicMassLabelPrint
             Dim inputValues() As String
             inputValues = CType(New ArrayList(inputMap.Values).ToArray(GetType(String)), String())
 
+            Try
             Dim notifyService As melviRel.WELMETEC_Notification.notification = WS.Notification()
 
             Dim printer As New cPrint(SystemConstants.PrinterIP)
@@ -151,11 +152,11 @@ Public Class frmDynamicMassLabelPrint
 
                         ' Errors stay hidden during early attempts so a failed try does not stop
                         ' the batch with a prompt.
-                        printer.bDisplayErrorOnPrintFail = False
+                        printer.bDisplayErrorOnPrintFail = (MASS_PRINT_MAX_RETRY < 1)
                         While Not (printer.PrintLabel(printer.PORT_PRINT_ADDRESS, label, cPrint.PrinterType.PORTABLE, False, -1, "Label QTY")) And (retry <= MASS_PRINT_MAX_RETRY)
                             retry += 1
                             ' Only attempts after retry reaches the maximum may show an error.
-                            If retry = MASS_PRINT_MAX_RETRY Then
+                            If retry >= MASS_PRINT_MAX_RETRY Then
                                 printer.bDisplayErrorOnPrintFail = True
                             End If
                         End While
@@ -180,6 +181,10 @@ Public Class frmDynamicMassLabelPrint
                 lblErrorSuccess.Text = "There were no labels to print"
                 lblErrorSuccess.ForeColor = Color.Red
             End If
+            Catch ex As Exception
+                lblErrorSuccess.Text = "The labels could not be printed"
+                lblErrorSuccess.ForeColor = Color.Red
+            End Try
 
             ' Focus returns to the first visible field so the next batch can be entered at once.
             If bCustom1Enabled Then
