@@ -54,7 +54,9 @@ Partial Public Class frmKitBreakDown
                     If locationInput.DialogResult = Windows.Forms.DialogResult.OK Then
                         ClientLocationID = Convert.ToInt32(locationInput.DynamicInputValue)
                     End If
+                    locationInput.Dispose()
                 End If
+                clientInput.Dispose()
             End If
 
             If ClientLocationID > 0 Then
@@ -217,11 +219,12 @@ Partial Public Class frmKitBreakDown
                 Dim labels As New List(Of String)
                 Select Case oPart.PartRequires(childID)
                     Case WELMETEC_Parts.PartType.Lot
-                        Dim frmLot As New frmDynamicInput("Enter LotNumber", "Enter LotNumber of " & childName & ":", True, frmDynamicInput.InputMode.GenericText, "", Nothing)
-                        If frmLot.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
-                        Dim info As WELMETEC_Receiving.LotReceiveInformation = GetLotInfo(childID, childName, destBin, frmLot.DynamicInputValue, childQty)
-                        If info Is Nothing OrElse Not SaveLotInventory(childID, destBin, frmLot.DynamicInputValue, info) Then Return
-                        If bPrint Then labels.Add(oPrint.LotLabel(childName, frmLot.DynamicInputValue, childQty, "", Username, destBin, cPrint.PrinterType.PORTABLE))
+                        Using frmLot As New frmDynamicInput("Enter LotNumber", "Enter LotNumber of " & childName & ":", True, frmDynamicInput.InputMode.GenericText, "", Nothing)
+                            If frmLot.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+                            Dim info As WELMETEC_Receiving.LotReceiveInformation = GetLotInfo(childID, childName, destBin, frmLot.DynamicInputValue, childQty)
+                            If info Is Nothing OrElse Not SaveLotInventory(childID, destBin, frmLot.DynamicInputValue, info) Then Return
+                            If bPrint Then labels.Add(oPrint.LotLabel(childName, frmLot.DynamicInputValue, childQty, "", Username, destBin, cPrint.PrinterType.PORTABLE))
+                        End Using
                     Case WELMETEC_Parts.PartType.Asset
                         For i As Integer = 1 To CInt(childQty)
                             Dim frmSN As New frmDynamicInput("Enter SerialNumber", String.Format("Enter SerialNumber of {0} ({1} of {2}):", childName, i, CInt(childQty)), True, frmDynamicInput.InputMode.GenericText, "", Nothing)
@@ -316,11 +319,15 @@ Partial Public Class frmKitBreakDown
             oLotForm.CustomLotNumberLabelText = childPartName
 
             ' Any result other than OK returns Nothing.
-            If oLotForm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
-                Return Nothing
-            Else
-                Return oLotForm.LotReceiveInformation
-            End If
+            Try
+                If oLotForm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                    Return Nothing
+                Else
+                    Return oLotForm.LotReceiveInformation
+                End If
+            Finally
+                oLotForm.Dispose()
+            End Try
         End If
     End Function
 
