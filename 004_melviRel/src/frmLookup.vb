@@ -204,16 +204,18 @@ Public Class frmLookup
                 Dim oDataColumn As DataColumn
                 ' The match ignores case and finds "image" anywhere in the name, e.g.
                 ' "ProductImage"; if several columns match, the last one wins.
-                For Each oDataColumn In oResult.Tables(0).Columns
-                    If oDataColumn.ColumnName.ToLower.IndexOf("image") >= 0 Then
-                        bHasPicture = True
-                        strImageColumnName = oDataColumn.ColumnName
-                    End If
-                Next
+                If oResult.Tables.Count > 0 Then
+                    For Each oDataColumn In oResult.Tables(0).Columns
+                        If oDataColumn.ColumnName.ToLower.IndexOf("image") >= 0 Then
+                            bHasPicture = True
+                            strImageColumnName = oDataColumn.ColumnName
+                        End If
+                    Next
+                End If
 
                 Dim strImageBase64 As String = ""
                 ' generate first image
-                If bHasPicture = True And oResult.Tables.Count > 0 And oResult.Tables(0).Rows.Count > 0 Then
+                If bHasPicture = True AndAlso oResult.Tables.Count > 0 AndAlso oResult.Tables(0).Rows.Count > 0 Then
                     ' Only the first row's image is sent to the result form.
                     strImageBase64 = oResult.Tables(0).Rows.Item(0)(strImageColumnName).ToString
                 End If
