@@ -98,7 +98,11 @@ Public Class frmLookupTransaction
             End If
             Windows.Forms.Cursor.Current = Cursors.Default
         Catch oEx As Exception
-            MsgBox(oEx.Message & ":" & oEx.InnerException.Message)
+            If oEx.InnerException Is Nothing Then
+                MsgBox(oEx.Message)
+            Else
+                MsgBox(oEx.Message & ":" & oEx.InnerException.Message)
+            End If
         End Try
     End Sub
 
@@ -154,7 +158,7 @@ Public Class frmLookupTransaction
                 sLine &= ":Received"
             ElseIf dcTmp.ColumnName.ToLower().IndexOf("qty") <> -1 Then
                 sLine &= ":Ordered"
-            ElseIf dcTmp.DataType.Name = "Integer" Then
+            ElseIf dcTmp.DataType.Name = "Int32" Then
                 sLine &= "::20"
             End If
 
@@ -223,7 +227,7 @@ Public Class frmLookupTransaction
                 sLine &= ":Received"
             ElseIf dcTmp.ColumnName.ToLower().IndexOf("qty") <> -1 Then
                 sLine &= ":Ordered"
-            ElseIf dcTmp.DataType.Name = "Integer" Then
+            ElseIf dcTmp.DataType.Name = "Int32" Then
                 sLine &= "::20"
             End If
 
@@ -286,7 +290,7 @@ Public Class frmLookupTransaction
                 sLine &= ":Received"
             ElseIf dcTmp.ColumnName.ToLower().IndexOf("qty") <> -1 Then
                 sLine &= ":Ordered"
-            ElseIf dcTmp.DataType.Name = "Integer" Then
+            ElseIf dcTmp.DataType.Name = "Int32" Then
                 sLine &= "::20"
             End If
 
@@ -329,9 +333,9 @@ Public Class frmLookupTransaction
 
 
             Dim dsLook As DataSet
-            ' Date.Parse reads the text with the device culture, while ValidateDate has already
-            ' checked it as MM/dd/yyyy in the invariant culture.
-            dsLook = oTransaction.GetOpenTransactions4(Date.Parse(DateTimePicker1.Text), isReceiving, openDate, Locationid, True)
+            ' The text is read as MM/dd/yyyy in the invariant culture, the same way ValidateDate
+            ' has already checked it.
+            dsLook = oTransaction.GetOpenTransactions4(DateTime.ParseExact(DateTimePicker1.Text, "MM/dd/yyyy", CultureInfo.InvariantCulture), isReceiving, openDate, Locationid, True)
             Dim arCols As New ArrayList
             arCols.Add("Doc")
 
@@ -366,7 +370,7 @@ Public Class frmLookupTransaction
                         sLine &= "::60"
                     ElseIf dcTmp.ColumnName.ToLower().IndexOf("name") <> -1 Then
                         sLine &= "::60"
-                    ElseIf dcTmp.DataType.Name = "Integer" Then
+                    ElseIf dcTmp.DataType.Name = "Int32" Then
                         sLine &= "::20"
                     End If
 
@@ -409,7 +413,7 @@ Public Class frmLookupTransaction
             cs.HeaderText = oCol.ColumnName
             cs.MappingName = oCol.ColumnName
             cs.Width = 50
-            If oCol.DataType.Name = "Integer" Then
+            If oCol.DataType.Name = "Int32" Then
                 cs.Width = 20
             End If
             If oCol.ColumnName.ToLower().IndexOf("part") <> -1 Then
@@ -470,7 +474,7 @@ Public Class frmLookupTransaction
             End If
             ' Checked last, so an Integer column is 20 wide even if its name matched an earlier
             ' rule.
-            If oCol.DataType.Name = "Integer" Then
+            If oCol.DataType.Name = "Int32" Then
                 cs.Width = 20
             End If
             If oCol.ColumnName.ToLower().IndexOf("documentid") = -1 Then
@@ -550,7 +554,7 @@ ErrorHandler:
         End Select
     End Sub
 
-    Private Sub cmbPart_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbClient.KeyPress
+    Private Sub cmbPart_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbPart.KeyPress
         If e.KeyChar = vbCr Then
             btnPartLookup_Click(Nothing, Nothing)
             e.Handled = True
