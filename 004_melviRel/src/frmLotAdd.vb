@@ -298,6 +298,7 @@ Public Class frmLotAdd
                 receiveInfo.dtExpires = Nothing
             End If
         End Try
+        If Not dateTimeControl.Visible Then receiveInfo.dtExpires = Nothing
 
         'Assign custom values-- no special processing
         If txtCust1.Visible Then receiveInfo.Custom1 = txtCust1.Text Else receiveInfo.Custom1 = Nothing
@@ -488,7 +489,6 @@ Public Class frmLotAdd
             oCtrl.Visible = True
             oLbl.Text = sPrompt
             visibledFields.Add(oCtrl)
-            oCtrl.Enabled = Not bReadOnly
             If sValue IsNot Nothing Then
                 If oCtrl.Equals(dateTimeControl) Then
                     Me.SetDateTimeValue(sValue)
@@ -496,6 +496,7 @@ Public Class frmLotAdd
                     CType(oCtrl, TextBox).Text = sValue
                 End If
             End If
+            oCtrl.Enabled = Not bReadOnly
         End If
     End Sub
     Private Sub SetMessage(ByVal strMessage As String, ByVal iColor As MessageColor)
@@ -516,52 +517,52 @@ Public Class frmLotAdd
             'Following fields need to be visible AND have enabled=TRUE
             If dateTimeControl.Visible And dateTimeControl.Enabled Then
                 dateTimeControl.Focus()
-            ElseIf txtCust1.Visible And Not txtCust1.ReadOnly Then
+            ElseIf txtCust1.Visible And txtCust1.Enabled Then
                 txtCust1.Focus() : txtCust1.SelectAll()
-            ElseIf txtCust2.Visible And Not txtCust2.ReadOnly Then
+            ElseIf txtCust2.Visible And txtCust2.Enabled Then
                 txtCust2.Focus() : txtCust2.SelectAll()
-            ElseIf txtCust3.Visible And Not txtCust3.ReadOnly Then
+            ElseIf txtCust3.Visible And txtCust3.Enabled Then
                 txtCust3.Focus() : txtCust3.SelectAll()
-            ElseIf txtCust4.Visible And Not txtCust4.ReadOnly Then
+            ElseIf txtCust4.Visible And txtCust4.Enabled Then
                 txtCust4.Focus() : txtCust4.SelectAll()
             Else
                 Process()
             End If
         ElseIf dateTimeControl.Focused Then
-            If txtCust1.Visible And Not txtCust1.ReadOnly Then
+            If txtCust1.Visible And txtCust1.Enabled Then
                 txtCust1.Focus() : txtCust1.SelectAll()
-            ElseIf txtCust2.Visible And Not txtCust2.ReadOnly Then
+            ElseIf txtCust2.Visible And txtCust2.Enabled Then
                 txtCust2.Focus() : txtCust2.SelectAll()
-            ElseIf txtCust3.Visible And Not txtCust3.ReadOnly Then
+            ElseIf txtCust3.Visible And txtCust3.Enabled Then
                 txtCust3.Focus() : txtCust3.SelectAll()
-            ElseIf txtCust4.Visible And Not txtCust4.ReadOnly Then
+            ElseIf txtCust4.Visible And txtCust4.Enabled Then
                 txtCust4.Focus() : txtCust4.SelectAll()
             Else
                 Process()
             End If
         ElseIf txtCust1.Focused Then
             'Following fields need to be visible AND have enabled=TRUE
-            If txtCust2.Visible And Not txtCust2.ReadOnly Then
+            If txtCust2.Visible And txtCust2.Enabled Then
                 txtCust2.Focus() : txtCust2.SelectAll()
-            ElseIf txtCust3.Visible And Not txtCust3.ReadOnly Then
+            ElseIf txtCust3.Visible And txtCust3.Enabled Then
                 txtCust3.Focus() : txtCust3.SelectAll()
-            ElseIf txtCust4.Visible And Not txtCust4.ReadOnly Then
+            ElseIf txtCust4.Visible And txtCust4.Enabled Then
                 txtCust4.Focus() : txtCust4.SelectAll()
             Else
                 Process()
             End If
         ElseIf txtCust2.Focused Then
             'Following fields need to be visible AND have enabled=TRUE
-            If txtCust3.Visible And Not txtCust3.ReadOnly Then
+            If txtCust3.Visible And txtCust3.Enabled Then
                 txtCust3.Focus() : txtCust3.SelectAll()
-            ElseIf txtCust4.Visible And Not txtCust4.ReadOnly Then
+            ElseIf txtCust4.Visible And txtCust4.Enabled Then
                 txtCust4.Focus() : txtCust4.SelectAll()
             Else
                 Process()
             End If
         ElseIf txtCust3.Focused Then
             'Following fields need to be visible AND have enabled=TRUE
-            If txtCust4.Visible And Not txtCust4.ReadOnly Then
+            If txtCust4.Visible And txtCust4.Enabled Then
                 txtCust4.Focus() : txtCust4.SelectAll()
             Else
                 Process()
