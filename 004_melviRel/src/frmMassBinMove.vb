@@ -37,7 +37,9 @@ Public Class frmMassBinMove : Implements frmBaseInterface
                     If FormValueLocation.DialogResult = Windows.Forms.DialogResult.OK Then
                         ClientLocationID = Convert.ToInt32(FormValueLocation.DynamicInputValue)
                     End If
+                    FormValueLocation.Dispose()
                 End If
+                FormValue.Dispose()
             End If
         End If
         If Settings("ALLOW_CHILD_BIN_CREATE").ToLower <> "true" Then btnNewBin.Visible = False
@@ -47,16 +49,18 @@ Public Class frmMassBinMove : Implements frmBaseInterface
         If e.KeyChar = Chr(13) Then
             Me.txtToBinName.Focus()
             e.Handled = True
+        Else
+            e.Handled = False
         End If
-        e.Handled = False
     End Sub
 
     Private Sub txtToBinName_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtToBinName.KeyPress
         If e.KeyChar = Chr(13) Then
             Save()
             e.Handled = True
+        Else
+            e.Handled = False
         End If
-        e.Handled = False
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
@@ -141,6 +145,7 @@ Public Class frmMassBinMove : Implements frmBaseInterface
         'Add a new child bin to the corresponding parent bin.
         Dim FormValueLocation As New frmCreateChildBin
         FormValueLocation.ShowDialog()
+        FormValueLocation.Dispose()
         If sNewChildBinName.Length > 0 Then
             txtToBinName.Text = sNewChildBinName
             ' The shared name is reset so a later cancelled dialog does not fill in the old name
