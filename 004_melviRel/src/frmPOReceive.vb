@@ -492,7 +492,7 @@ Partial Public Class frmPOReceive
             If LookupPO() Then
                 ' The receipt XML starts with the header only. Line items are appended after each
                 ' successful save, and POReceiptEvent adds the closing tag.
-                Me.strLineItems = "<etrack><header><ponumber>" & txtPO.Text _
+                Me.strLineItems = "<etrack><header><ponumber>" & System.Security.SecurityElement.Escape(txtPO.Text) _
                     & "</ponumber><DocumentID>" & strDocumentID _
                     & "</DocumentID></header>"
                 ' A disabled txtPO is the "document open" flag. Closing, btnNew and menTop_Done
@@ -706,7 +706,7 @@ Partial Public Class frmPOReceive
                     SetMessage("Canceled - not saved", MessageColor.Bad_RED)
                 End If
 
-                If chkPrint.Checked Then
+                If chkPrint.Checked AndAlso fLotResult = Windows.Forms.DialogResult.OK Then
                     Dim p As New cPrint(SystemConstants.PrinterIP)
                     Dim sLine As String = p.LotLabel(Me.cmbPartNumber.Text, fLotAdd.LotNumber, fLotAdd.LotQTY, Me.txtPO.Text, "", Me.txtWHSLocation.Text, cPrint.PrinterType.PORTABLE)
                     p.PrintLabel(p.PORT_PRINT_ADDRESS, sLine, cPrint.PrinterType.PORTABLE, If(Not Settings("RECEIVELOT_HIDE_QTY_LABELS_FIELD").ToLower = "true", True, False), -1, "Label QTY")
@@ -1171,8 +1171,8 @@ Partial Public Class frmPOReceive
         Me.strLineItems &= "<QTYLine>" _
         & "<DocumentDetailID>" & Me.strDocumentDetailID & "</DocumentDetailID>" _
         & "<QTY>" & quantity & "</QTY>" _
-        & "<PartName>" & partName & "</PartName>" _
-        & "<WH>" & whName & "</WH>" _
+        & "<PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName>" _
+        & "<WH>" & System.Security.SecurityElement.Escape(whName) & "</WH>" _
         & "</QTYLine>"
     End Sub
 
@@ -1182,16 +1182,16 @@ Partial Public Class frmPOReceive
             aLineItem = "<QTYLine>" _
             & "<DocumentDetailID>" & Me.strDocumentDetailID & "</DocumentDetailID>" _
             & "<QTY>" & quantity & "</QTY>" _
-            & "<PartName>" & partName & "</PartName>" _
-            & "<WH>" & whName & "</WH>" _
+            & "<PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName>" _
+            & "<WH>" & System.Security.SecurityElement.Escape(whName) & "</WH>" _
             & "</QTYLine>"
         Else
             aLineItem = "<LotLine>" _
         & "<DocumentDetailID>" & Me.strDocumentDetailID & "</DocumentDetailID>" _
         & "<QTY>" & quantity & "</QTY>" _
-        & "<PartName>" & partName & "</PartName>" _
-        & "<WH>" & whName & "</WH>" _
-        & "<Lot>" & lot & "_" & Me.dblLastDocumentLineItem & "</Lot>" _
+        & "<PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName>" _
+        & "<WH>" & System.Security.SecurityElement.Escape(whName) & "</WH>" _
+        & "<Lot>" & System.Security.SecurityElement.Escape(lot) & "_" & Me.dblLastDocumentLineItem & "</Lot>" _
         & "</LotLine>"
         End If
 
@@ -1206,16 +1206,16 @@ Partial Public Class frmPOReceive
             aLineItem = "<QTYLine>" _
             & "<DocumentDetailID>" & Me.strDocumentDetailID & "</DocumentDetailID>" _
             & "<QTY>1</QTY>" _
-            & "<PartName>" & partName & "</PartName>" _
-            & "<WH>" & whName & "</WH>" _
+            & "<PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName>" _
+            & "<WH>" & System.Security.SecurityElement.Escape(whName) & "</WH>" _
             & "</QTYLine>"
         Else
             aLineItem = "<SerialLine>" _
           & "<DocumentDetailID>" & Me.strDocumentDetailID & "</DocumentDetailID>" _
           & "<QTY>1</QTY>" _
-          & "<PartName>" & partName & "</PartName>" _
-          & "<WH>" & whName & "</WH>" _
-          & "<Serial>" & serial & "</Serial>" _
+          & "<PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName>" _
+          & "<WH>" & System.Security.SecurityElement.Escape(whName) & "</WH>" _
+          & "<Serial>" & System.Security.SecurityElement.Escape(serial) & "</Serial>" _
           & "</SerialLine>"
         End If
 
@@ -1310,6 +1310,8 @@ Partial Public Class frmPOReceive
             ' The info picture is dropped so the next open builds a fresh one and attaches its
             ' Click handler once.
             Me.Controls.Remove(picInfo)
+            picInfo.Image.Dispose()
+            picInfo.Dispose()
             picInfo = Nothing
             ' LookupPO recreates this list before any serial can be saved.
             aSerialNumber = Nothing
