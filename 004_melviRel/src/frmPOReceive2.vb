@@ -150,7 +150,7 @@ Public Class frmPOReceive2
         ' Integration XML header. Each receipt appends a line element, and POReceiptEvent adds the
         ' closing tag.
         strLineItems = "<etrack><header>" & _
-                    "<ponumber>" & DocNumber & "</ponumber>" & _
+                    "<ponumber>" & System.Security.SecurityElement.Escape(DocNumber) & "</ponumber>" & _
                     "<DocumentID>" & strDocumentID & "</DocumentID>" & _
                     "</header>"
 
@@ -1410,15 +1410,15 @@ Public Class frmPOReceive2
                 Me.Qty = CDec(row("QTY"))
                 Me.QtyReceived = CDec(row("QTYReceived"))
                 Me.PartName = CStr(row("PartName"))
-                Me.Custom2 = CStr(row("Custom2"))
-                Me.Custom3 = CStr(row("Custom3"))
-                Me.Custom4 = CStr(row("Custom4"))
+                Me.Custom2 = row("Custom2").ToString()
+                Me.Custom3 = row("Custom3").ToString()
+                Me.Custom4 = row("Custom4").ToString()
                 Me.DisplayNames = New String() {Me.PartName, Me.Custom2, Me.Custom3, Me.Custom4}
                 Me.PartID = CDbl(row("PartID"))
                 ' A part needs a serial or lot only when the column value is exactly 1.
                 Me.RequiresSerialNumber = CInt(row("RequiresSerialNumber")) = 1
                 Me.RequiresLot = CInt(row("RequiresLot")) = 1
-                Me.PartDesc = CStr(row("PartDescription"))
+                Me.PartDesc = row("PartDescription").ToString()
 
 
             Catch ex As Exception
@@ -1468,8 +1468,8 @@ Public Class frmPOReceive2
         strLineItems = strLineItems & "<QTYLine>" & _
                        "<DocumentDetailID>" & atLine.DocDetailID.ToString & "</DocumentDetailID>" & _
                        "<QTY>" & quantity & "</QTY>" & _
-                       "<PartName>" & partName & "</PartName>" & _
-                       "<WH>" & whName & "</WH>" & _
+                       "<PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName>" & _
+                       "<WH>" & System.Security.SecurityElement.Escape(whName) & "</WH>" & _
                        "</QTYLine>"
 
     End Sub
@@ -1485,16 +1485,16 @@ Public Class frmPOReceive2
             strLineItems = strLineItems & "<QTYLine>" & _
                            "<DocumentDetailID>" & atLine.DocDetailID.ToString & "</DocumentDetailID>" & _
                            "<QTY>" & quantity & "</QTY>" & _
-                           "<PartName>" & partName & "</PartName>" & _
-                           "<WH>" & whName & "</WH>" & _
+                           "<PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName>" & _
+                           "<WH>" & System.Security.SecurityElement.Escape(whName) & "</WH>" & _
                            "</QTYLine>"
         Else
             strLineItems = strLineItems & "<LotLine>" & _
                            "<DocumentDetailID>" & atLine.DocDetailID.ToString & "</DocumentDetailID>" & _
                            "<QTY>" & quantity & "</QTY>" & _
-                           "<PartName>" & partName & "</PartName>" & _
-                           "<WH>" & whName & "</WH>" & _
-                           "<Lot>" & lot & "</Lot>" & _
+                           "<PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName>" & _
+                           "<WH>" & System.Security.SecurityElement.Escape(whName) & "</WH>" & _
+                           "<Lot>" & System.Security.SecurityElement.Escape(lot) & "</Lot>" & _
                            "</LotLine>"
         End If
 
@@ -1512,16 +1512,16 @@ Public Class frmPOReceive2
             strLineItems = strLineItems & "<QTYLine>" & _
                            "<DocumentDetailID>" & atLine.DocDetailID.ToString & "</DocumentDetailID>" & _
                            "<QTY>1</QTY>" & _
-                           "<PartName>" & partName & "</PartName>" & _
-                           "<WH>" & whName & "</WH>" & _
+                           "<PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName>" & _
+                           "<WH>" & System.Security.SecurityElement.Escape(whName) & "</WH>" & _
                            "</QTYLine>"
         Else
             strLineItems = strLineItems & "<SerialLine>" & _
                            "<DocumentDetailID>" & atLine.DocDetailID.ToString & "</DocumentDetailID>" & _
                            "<QTY>1</QTY>" & _
-                           "<PartName>" & partName & "</PartName>" & _
-                           "<WH>" & whName & "</WH>" & _
-                           "<Serial>" & serial & "</Serial>" & _
+                           "<PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName>" & _
+                           "<WH>" & System.Security.SecurityElement.Escape(whName) & "</WH>" & _
+                           "<Serial>" & System.Security.SecurityElement.Escape(serial) & "</Serial>" & _
                            "</SerialLine>"
         End If
 
