@@ -92,6 +92,13 @@ Public Class frmPartLookup : Inherits Form : Implements frmBaseInterface
             '****  no error passed back, so we have a result
             '***  fill and display part name
 
+            If dsResult.Tables(0).Rows.Count < 1 Then
+                SetMessage("No part found.", MessageColor.Bad_RED)
+                SystemUtil.PlaySound(modCommonVariables.BAD_SOUND)
+                txtRef.Focus()
+                Exit Sub
+            End If
+
             txtPartName.Text = dsResult.Tables(0).Rows(0)("PartName")
             SetMessage("Part Found", MessageColor.Good_GREEN)
             SystemUtil.PlaySound(modCommonVariables.GOOD_SOUND)
