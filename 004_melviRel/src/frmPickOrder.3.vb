@@ -11,7 +11,7 @@ Partial Public Class frmPickOrder
         If Me.ctlActiveControl Is txtORD Then
             If LookupSalesOrder(True, False) Then
                 'Set ORD to read only mode
-                strLineItems = "<etrack><header><ordnumber>" + Me.txtORD.Text + "</ordnumber></header>"
+                strLineItems = "<etrack><header><ordnumber>" + XmlText(Me.txtORD.Text) + "</ordnumber></header>"
                 Me.txtORD.Enabled = False
                 Me.picORDLookup.Visible = False
                 Me.btnNew.Text = "New"
@@ -28,6 +28,7 @@ Partial Public Class frmPickOrder
                     picInfo = New PictureBox
                 End If
 
+                If picInfo.Image IsNot Nothing Then picInfo.Image.Dispose()
                 picInfo.Image = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("melviRel.Info.gif"))
                 AddHandler picInfo.Click, AddressOf picInfo_Click
 
@@ -301,6 +302,7 @@ Partial Public Class frmPickOrder
 
                                 Try
                                     If (Convert.ToBoolean(forceVerification)) Then
+                                        Dim oldFrm As frmDynamicInput = frm
                                         frm = New frmDynamicInput(
                                         "Part Verification",
                                         "Please verify the part being picked",
@@ -308,6 +310,7 @@ Partial Public Class frmPickOrder
                                         frmDynamicInput.InputMode.ScanVerification,
                                         "",
                                         Nothing)
+                                        oldFrm.Dispose()
 
                                         ' Shared state on frmDynamicInput is reset before each
                                         ' forced-scan dialog, so an earlier attempt does not carry
@@ -394,9 +397,11 @@ Partial Public Class frmPickOrder
                                     End If
 
                                     Me.cmbPartNumber.Focus()
+                                    frm.Dispose()
                                     Exit Sub
                                 End If
                             End While
+                            frm.Dispose()
                         End If
                     End If
 
@@ -542,8 +547,7 @@ Partial Public Class frmPickOrder
                                 Me.txtWHSLocation.SelectAll()
 
                                 Exit Sub
-                            Case WELMETEC_Warehouse.ResultType.NotFound
-                            Case WELMETEC_Warehouse.ResultType.NoInventoryLeft
+                            Case WELMETEC_Warehouse.ResultType.NotFound, WELMETEC_Warehouse.ResultType.NoInventoryLeft
                                 SystemUtil.PlaySound(BAD_SOUND)
                                 MsgBox(slmgi.resultMessage)
                                 SetMessage(slmgi.resultMessage, MessageColor.Bad_RED)
@@ -704,7 +708,7 @@ Partial Public Class frmPickOrder
                         SystemUtil.PlaySound(BAD_SOUND)
                         SetMessage("Canceled - not saved", MessageColor.Bad_RED)
                     End If
-                    If Settings("PRINT_ON_ORDER_PICK").ToLower = "true" AndAlso Settings("PRINT_ON_ORDER_PICK_END").ToLower() <> "true" Then
+                    If results = DialogResult.OK AndAlso Settings("PRINT_ON_ORDER_PICK").ToLower = "true" AndAlso Settings("PRINT_ON_ORDER_PICK_END").ToLower() <> "true" Then
                         Dim lp As New cPrint(SystemConstants.PrinterIP)
                         Dim ZPLString As String
                         ' The label quantity comes from the lot dialog's quantity box, so that
