@@ -331,17 +331,22 @@ Partial Public Class frmPickOrder
     Private Sub AddLineItemsQty(ByVal quantity As String, ByVal partName As String, ByVal whName As String)
         ' Appends one fragment for the current strDocumentDetailID, which must be set before the
         ' call.
-        strLineItems &= "<QTYLine><DocumentDetailID>" & strDocumentDetailID & "</DocumentDetailID><QTY>" & quantity & "</QTY><PartName>" & partName & "</PartName><WH>" & whName & "</WH></QTYLine>"
+        strLineItems &= "<QTYLine><DocumentDetailID>" & strDocumentDetailID & "</DocumentDetailID><QTY>" & quantity & "</QTY><PartName>" & XmlText(partName) & "</PartName><WH>" & XmlText(whName) & "</WH></QTYLine>"
     End Sub
 
     Private Sub AddLineItemsLot(ByVal quantity As String, ByVal partName As String, ByVal whName As String, ByVal lot As String)
-        strLineItems &= "<LotLine><DocumentDetailID>" & strDocumentDetailID & "</DocumentDetailID><QTY>" & quantity & "</QTY><PartName>" & partName & "</PartName><WH>" & whName & "</WH><Lot>" & lot & "</Lot></LotLine>"
+        strLineItems &= "<LotLine><DocumentDetailID>" & strDocumentDetailID & "</DocumentDetailID><QTY>" & quantity & "</QTY><PartName>" & XmlText(partName) & "</PartName><WH>" & XmlText(whName) & "</WH><Lot>" & XmlText(lot) & "</Lot></LotLine>"
     End Sub
 
     Private Sub AddLineItemsSerial(ByVal partName As String, ByVal whName As String, ByVal serial As String)
         ' A serial line always counts as quantity 1.
-        strLineItems &= "<SerialLine><DocumentDetailID>" & strDocumentDetailID & "</DocumentDetailID><QTY>1</QTY><PartName>" & partName & "</PartName><WH>" & whName & "</WH><Serial>" & serial & "</Serial></SerialLine>"
+        strLineItems &= "<SerialLine><DocumentDetailID>" & strDocumentDetailID & "</DocumentDetailID><QTY>1</QTY><PartName>" & XmlText(partName) & "</PartName><WH>" & XmlText(whName) & "</WH><Serial>" & XmlText(serial) & "</Serial></SerialLine>"
     End Sub
+
+    Private Function XmlText(ByVal value As String) As String
+        If value Is Nothing Then Return String.Empty
+        Return value.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;")
+    End Function
 
     Private Sub SOTransactionEvent()
         ' The closing tag doubles as a sent marker. Once it is appended, later calls send nothing
