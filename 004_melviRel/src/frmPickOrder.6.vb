@@ -56,7 +56,7 @@ Partial Public Class frmPickOrder
                 Me.lblMessage.ForeColor = System.Drawing.Color.Black
             ElseIf Settings("SHOW_DOCDETAIL_CUSTOM2_ORDER_PICK_MESSAGE").ToLower = "true" Then
                 'message goes on line 2-bottom line
-                If Not String.IsNullOrEmpty(Settings("DOCDETAIL_CUSTOM2_ORDER_PICK_MESSAGE")) Then
+                If Not String.IsNullOrEmpty(Settings("DOCDETAIL_CUSTOM2_LABEL")) Then
                     Me.lblMessage.Text = Settings("DOCDETAIL_CUSTOM2_LABEL").ToString() & ": "
                 Else
                     Me.lblMessage.Text = ""
@@ -401,7 +401,7 @@ Partial Public Class frmPickOrder
                 If Settings("INVENTORY_REQUIRE_LOCATION").ToLower = "true" Then
                     frmList.ClientLocationID = FromLocationID
                 Else
-                    If Not dsACTIVE_USER.Tables(0).Rows(0).Item("LocationID") Is Nothing Then
+                    If Not dsACTIVE_USER.Tables(0).Rows(0).Item("LocationID") Is Nothing AndAlso dsACTIVE_USER.Tables(0).Rows(0).Item("LocationID") IsNot DBNull.Value Then
                         If CInt(dsACTIVE_USER.Tables(0).Rows(0).Item("LocationID")) >= 0 Then
                             frmList.ClientLocationID = dsACTIVE_USER.Tables(0).Rows(0).Item("LocationID")
                         End If
@@ -439,7 +439,7 @@ Partial Public Class frmPickOrder
                     If Settings("INVENTORY_REQUIRE_LOCATION").ToLower = "true" Then
                         frmList.ClientLocationID = FromLocationID
                     Else
-                        ' Unlike the pre-list branch, this also checks for DBNull before CInt,
+                        ' Like the pre-list branch, this also checks for DBNull before CInt,
                         ' which would throw on DBNull.
                         If Not dsACTIVE_USER.Tables(0).Rows(0).Item("LocationID") Is Nothing AndAlso dsACTIVE_USER.Tables(0).Rows(0).Item("LocationID") IsNot DBNull.Value AndAlso CInt(dsACTIVE_USER.Tables(0).Rows(0).Item("LocationID")) >= 0 Then
                             frmList.ClientLocationID = dsACTIVE_USER.Tables(0).Rows(0).Item("LocationID")
