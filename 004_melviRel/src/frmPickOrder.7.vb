@@ -38,6 +38,7 @@ Partial Public Class frmPickOrder
 
         Dim strInfo As String = ""
 
+        If dsLookup.Tables(0).Rows.Count > 0 Then
         For Each col As DataColumn In dsLookup.Tables(0).Columns
             ' Null columns still list their name, with a blank value.
             If dsLookup.Tables(0).Rows(0).Item(col.ColumnName) Is DBNull.Value Then
@@ -47,6 +48,7 @@ Partial Public Class frmPickOrder
                 ((dsLookup.Tables(0).Rows(0).Item(col.ColumnName)).ToString()) + vbCrLf + vbCrLf
             End If
         Next
+        End If
 
         Dim bHasImage As Boolean = False
 
@@ -245,7 +247,7 @@ Partial Public Class frmPickOrder
     Private Sub HideBins()
         Me.pnlBins.Visible = False
         Me.btnAddCarton.Enabled = True
-        Me.btnUoM.Enabled = True
+        Me.btnUoM.Enabled = Me.lblSN.Text.ToLower.IndexOf("qty") >= 0
         Me.btnSave.Enabled = True
         ' In lot-serialized mode with a required lot, the entry controls keep their current
         ' position.
@@ -335,7 +337,7 @@ Partial Public Class frmPickOrder
     End Sub
 
     Private Sub btnBinsClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBinsClose.Click
-        Me.pnlBins.Visible = False
+        HideBins()
     End Sub
 
     Protected Sub frm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
@@ -385,7 +387,7 @@ Partial Public Class frmPickOrder
                     alCartonIDs.Add(alCartonIDsRow.Item("CartonID"))
                 Next
             Else
-                alCartonIDs.Add(cmbActiveCarton.SelectedValue)
+                If cmbActiveCarton.SelectedValue IsNot Nothing Then alCartonIDs.Add(cmbActiveCarton.SelectedValue)
             End If
 
             For Each carton_id In alCartonIDs
@@ -410,7 +412,7 @@ Partial Public Class frmPickOrder
         ' on, a document is loaded and the server disallows cartons for it. With no document
         ' loaded they are shown.
         If Not (bALLOW_PICK_TO_CONTAINER) OrElse (bALLOW_CUSTOM_ALLOW_CARTONS _
-        AndAlso dsResult IsNot Nothing AndAlso dsResult.Tables.Count > 0 _
+        AndAlso dsResult IsNot Nothing AndAlso dsResult.Tables.Count > 0 AndAlso dsResult.Tables(0).Rows.Count > 0 _
         AndAlso (Not oSupport.OrderPickCustomizableAllowCartons(Convert.ToInt32(dsResult.Tables(0).Rows(0).Item("DocumentID"))))) Then
             Me.cbToCarton.Visible = False
             Me.cmbActiveCarton.Visible = False
