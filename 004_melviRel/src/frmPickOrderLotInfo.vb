@@ -292,9 +292,15 @@ Public Class frmPickOrderLotInfo
 
             Dim oLPResult As WELMETEC_WorkOrder.LotPickResult
 
-            ' The work order pick has no pre-picked matching, no location variant and no exception
-            ' handling, and it also passes the document ID.
-            oLPResult = oWOWSPick.PickLot2(iDocID, iDocLineID, iPartID, sBinName, sLotNumber, oQTYInfo)
+            ' The work order pick has no pre-picked matching and no location variant, and it also
+            ' passes the document ID.
+            Try
+                oLPResult = oWOWSPick.PickLot2(iDocID, iDocLineID, iPartID, sBinName, sLotNumber, oQTYInfo)
+            Catch ex As Exception
+                MsgBox(ex.Message)
+                Cursor.Current = System.Windows.Forms.Cursors.Default
+                Exit Sub
+            End Try
 
             bError = False
             Dim sInfo As String = ""
@@ -360,8 +366,9 @@ Public Class frmPickOrderLotInfo
     End Sub
 
     ''' <summary>
-    ''' A red message also sets DialogResult to No, so a caller reading the result after a failed
-    ''' pick gets No rather than Cancel.
+    ''' A red message leaves a modal form open after a failed pick, so the user can correct the
+    ''' entry. Without a dialog (ProcessSpecifiedQty) it sets DialogResult to No, so a caller
+    ''' reading the result after a failed pick gets No rather than Cancel.
     ''' </summary>
     Private Sub SetMessage(ByVal strMessage As String, ByVal iColor As MessageColor)
         lblStatus.Text = strMessage
@@ -369,7 +376,7 @@ Public Class frmPickOrderLotInfo
             lblStatus.ForeColor = LabelColor.GREEN
         Else
             lblStatus.ForeColor = LabelColor.RED
-            Me.DialogResult = System.Windows.Forms.DialogResult.No
+            If Not Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.No
         End If
     End Sub
 
