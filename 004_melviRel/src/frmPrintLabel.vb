@@ -52,11 +52,12 @@ Public Class frmPrintLabel
         PN = oParts.PartID(PartLookupBox1.Text)
         enumPartType = oParts.PartRequires(PN)
 
+        Dim iLabelQty As Integer
         sLabelQty = txtLabelQty.Text
         If txtLabelQty.Visible Then
-            ' OrElse stops the two Parse calls from running on text IsNumeric rejects. The same
+            ' OrElse stops the TryParse call from running on text IsNumeric rejects. The same
             ' check guards all four label-count boxes, and only while the box is visible.
-            If Not IsNumeric(sLabelQty) OrElse Not (Double.Parse(sLabelQty) = Integer.Parse(sLabelQty)) Then
+            If Not IsNumeric(sLabelQty) OrElse Not Integer.TryParse(sLabelQty, iLabelQty) Then
                 PlaySound(BAD_SOUND)
                 MsgBox("Invalid Label Qty", MsgBoxStyle.Exclamation)
                 txtLabelQty.Focus()
@@ -196,8 +197,9 @@ Public Class frmPrintLabel
         End If
 
         Dim sLabelQty As String = txtLabelQty2.Text
+        Dim iLabelQty As Integer
         If txtLabelQty2.Visible Then
-            If Not IsNumeric(sLabelQty) OrElse Not (Double.Parse(sLabelQty) = Integer.Parse(sLabelQty)) Then
+            If Not IsNumeric(sLabelQty) OrElse Not Integer.TryParse(sLabelQty, iLabelQty) Then
                 PlaySound(BAD_SOUND)
                 MsgBox("Invalid Label Qty", MsgBoxStyle.Exclamation)
                 txtLabelQty2.Focus()
@@ -229,8 +231,9 @@ Public Class frmPrintLabel
 
     Private Sub btnPrintPart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintPart.Click
         Dim sLabelQty As String = txtLabelQty3.Text
+        Dim iLabelQty As Integer
         If txtLabelQty3.Visible Then
-            If Not IsNumeric(sLabelQty) OrElse Not (Double.Parse(sLabelQty) = Integer.Parse(sLabelQty)) Then
+            If Not IsNumeric(sLabelQty) OrElse Not Integer.TryParse(sLabelQty, iLabelQty) Then
                 PlaySound(BAD_SOUND)
                 MsgBox("Invalid Label Qty", MsgBoxStyle.Exclamation)
                 txtLabelQty3.Focus()
@@ -324,8 +327,9 @@ Public Class frmPrintLabel
         Dim oPrint As New cPrint(PrinterIP)
         Dim sLabel As String
         Dim sLabelQty As String = txtLabelQty4.Text
+        Dim iLabelQty As Integer
         If txtLabelQty4.Visible Then
-            If Not IsNumeric(sLabelQty) OrElse Not (Double.Parse(sLabelQty) = Integer.Parse(sLabelQty)) Then
+            If Not IsNumeric(sLabelQty) OrElse Not Integer.TryParse(sLabelQty, iLabelQty) Then
                 PlaySound(BAD_SOUND)
                 MsgBox("Invalid Label Qty", MsgBoxStyle.Exclamation)
                 txtLabelQty4.Focus()
