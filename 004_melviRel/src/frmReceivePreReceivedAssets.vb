@@ -338,10 +338,10 @@ Public Class frmReceivePreReceivedAssets : Implements frmBaseInterface
 	Private Sub AddLineItemsSerial(ByVal strDocumentDetailID As String, ByVal partName As String, ByVal whName As String, ByVal serial As String)
 		If Settings("INTEGRATE_QTY_ONLY").ToLower = "true" Then
 			strLineItems &= "<QTYLine><DocumentDetailID>" & strDocumentDetailID & "</DocumentDetailID>" & _
-			"<QTY>1</QTY><PartName>" & partName & "</PartName><WH>" & whName & "</WH></QTYLine>"
+			"<QTY>1</QTY><PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName><WH>" & System.Security.SecurityElement.Escape(whName) & "</WH></QTYLine>"
 		Else
 			strLineItems &= "<SerialLine><DocumentDetailID>" & strDocumentDetailID & "</DocumentDetailID>" & _
-			"<QTY>1</QTY><PartName>" & partName & "</PartName><WH>" & whName & "</WH><Serial>" & serial & "</Serial></SerialLine>"
+			"<QTY>1</QTY><PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName><WH>" & System.Security.SecurityElement.Escape(whName) & "</WH><Serial>" & System.Security.SecurityElement.Escape(serial) & "</Serial></SerialLine>"
 		End If
 	End Sub
 
@@ -544,6 +544,8 @@ Public Class frmReceivePreReceivedAssets : Implements frmBaseInterface
     Private Sub frmReceivePreReceivedAssets_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SystemUtil.FormatWindow(Me)
 
+		RECEIVE_PRE_ASSETS_SN_FIRST = (Settings("RECEIVE_PRE_ASSETS_SN_FIRST").ToLower = "true")
+
 		' Opens the transaction straight away when one was passed in, by acting as if Enter had
 		' been pressed in the document field.
 		If strTransactionNumber <> "" Then
@@ -569,8 +571,8 @@ Public Class frmReceivePreReceivedAssets : Implements frmBaseInterface
             txtPO.SelectAll()
         End If
 
-        ' This is read after the automatic lookup above, so that first lookup places focus as if
-        ' bin-first mode were set.
+        ' This is also read before the automatic lookup above, so that first lookup places focus
+        ' for the configured mode.
         RECEIVE_PRE_ASSETS_SN_FIRST = (Settings("RECEIVE_PRE_ASSETS_SN_FIRST").ToLower = "true")
         If RECEIVE_PRE_ASSETS_SN_FIRST Then
             ' Swaps the bin row and the serial row so the serial is entered first. The bin
