@@ -253,7 +253,7 @@ Public Class frmRemoveQty
 
             cmbPartNumber.Focus()
 
-            Cursor.Current = Cursors.WaitCursor
+            Cursor.Current = Cursors.Default
         End If
     End Sub
 
@@ -956,7 +956,7 @@ Public Class frmRemoveQty
 
             cmbPartNumberLots.Focus()
 
-            Cursor.Current = Cursors.WaitCursor
+            Cursor.Current = Cursors.Default
         End If
     End Sub
 
@@ -1048,6 +1048,7 @@ Public Class frmRemoveQty
         ' is returned.
         ReasonCodeID = oFrmReasonCode.Output_ReasonCodeID
         ReasonNotes = oFrmReasonCode.Output_ReasonNotes
+        oFrmReasonCode.Dispose()
 
         'Pass the response out.
         Return drResp = DialogResult.OK
