@@ -268,7 +268,7 @@ Partial Public Class frmReplenishmentsAdv
                     ' When the session has any carts, the quantity on this cart is shown.
                     ' Otherwise the outstanding session quantity is shown, which is picked minus
                     ' replenished. Example: 8 picked and 3 replenished shows 5.
-                    If Me.Session.Carts.Count > 0 Then
+                    If Me.Session.Carts.Count > 0 AndAlso Not String.IsNullOrEmpty(CartFromString) Then
                         AvailQuant = String.Format("QTY On Cart: {0}", _
                             Me.Session.Carts.Item(CartFromString.ToUpper).Parts.Item(PartToString.ToUpper).QTY)
                     Else
@@ -416,7 +416,7 @@ Partial Public Class frmReplenishmentsAdv
                                     Me.putAwayItemQTYTextBox.Text = ""
                                     Me.putAwayItemQTYTextBox.Focus()
                                     Dim AvailQuant As String = Nothing
-                                    If Me.Session.Carts.Count > 0 Then
+                                    If Me.Session.Carts.Count > 0 AndAlso Not String.IsNullOrEmpty(CartFromString) Then
                                         AvailQuant = String.Format("QTY On Cart: {0}", _
                                             Me.Session.Carts.Item(CartFromString.ToUpper).Parts.Item(PartToString.ToUpper).QTY)
                                     Else
