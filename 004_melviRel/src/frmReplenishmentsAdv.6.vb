@@ -53,7 +53,7 @@ Partial Public Class frmReplenishmentsAdv
                 For Each t In carttags
                     ' The colour is read as hex after dropping "#". For example, "#FF0000" becomes
                     ' 16711680 (&HFF0000) before it is passed to FromArgb.
-                    tags.Add(New TagItem() With {.Color = Color.FromArgb(Int32.Parse(t.tagColor.Replace("#", ""), Globalization.NumberStyles.AllowHexSpecifier)), _
+                    tags.Add(New TagItem() With {.Color = Color.FromArgb(255, Color.FromArgb(Int32.Parse(t.tagColor.Replace("#", ""), Globalization.NumberStyles.AllowHexSpecifier))), _
                                             .Text = t.tagName})
                 Next
             Catch ex As Exception
@@ -146,6 +146,7 @@ Partial Public Class frmReplenishmentsAdv
             MsgBox(ex.Message)
             ' A failed start returns to the replenishment list instead of opening a panel.
             Call ListReplenishments()
+            SetDefaultCursor()
             Exit Sub
         End Try
 
@@ -168,6 +169,7 @@ Partial Public Class frmReplenishmentsAdv
         Catch ex As Exception
             MsgBox(ex.Message)
             Call ListReplenishments()
+            SetDefaultCursor()
             Exit Sub
         End Try
 
