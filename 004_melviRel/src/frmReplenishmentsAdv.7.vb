@@ -132,7 +132,7 @@ Partial Public Class frmReplenishmentsAdv
                     ' bad colour stops the remaining tags for that bin without dropping the bin
                     ' row.
                     For Each binTag As Tag In Bin.Tags
-                        BinTags.Add(New TagItem With {.Color = Color.FromArgb(Int32.Parse(binTag.tagColor.Replace("#", ""), Globalization.NumberStyles.AllowHexSpecifier)), _
+                        BinTags.Add(New TagItem With {.Color = Color.FromArgb(255, Color.FromArgb(Int32.Parse(binTag.tagColor.Replace("#", ""), Globalization.NumberStyles.AllowHexSpecifier))), _
                                                       .Text = binTag.tagName})
                     Next
                 Catch ex As Exception
@@ -186,7 +186,7 @@ Partial Public Class frmReplenishmentsAdv
                 fromBinTags.Clear()
                 For Each binTag As Tag In GuidedFromBin.Tags
                     ' There is no Try here, so a malformed tag colour on the scanned bin throws.
-                    fromBinTags.Add(New TagItem With {.Color = Color.FromArgb(Int32.Parse(binTag.tagColor.Replace("#", ""), Globalization.NumberStyles.AllowHexSpecifier)), _
+                    fromBinTags.Add(New TagItem With {.Color = Color.FromArgb(255, Color.FromArgb(Int32.Parse(binTag.tagColor.Replace("#", ""), Globalization.NumberStyles.AllowHexSpecifier))), _
                                                       .Text = binTag.tagName})
                 Next
 
@@ -197,8 +197,9 @@ Partial Public Class frmReplenishmentsAdv
                     'lets find the best part they could scan for the item selected.
 
                     For Each FromBinRow As DataRow In Session.GuidedTable.Select("", "Number DESC, QTY DESC")
-                        ' This loop reassigns GuidedFromBin and walks every bin in guide order,
-                        ' not only the scanned one. The bin name shown above stays as scanned.
+                        ' This loop walks the guide rows but only uses the scanned bin's row.
+                        ' The bin name shown above stays as scanned.
+                        If Not String.Equals(FromBinRow("Bin").ToString, FromBin, StringComparison.OrdinalIgnoreCase) Then Continue For
                         GuidedFromBin = Session.FromBins(FromBinRow("Bin").ToString)
                         For Each FromBinPartInventory As BinInventory In GuidedFromBin.Inventory.Values
                             If Session.Parts(FromBinPartInventory.PartName.ToUpper).QTYNeeded > Session.Parts(FromBinPartInventory.PartName.ToUpper).QTYPicked Then
@@ -212,7 +213,9 @@ Partial Public Class frmReplenishmentsAdv
                     scanPartLabel.Text = String.Format("Scan Part: {0}", NextPartName)
                     ' The remaining quantity is needed minus picked, e.g. 10 needed and 4 picked
                     ' shows 6.
-                    qtyNeededLabel.Text = String.Format("QTY Needed: {0}", Session.Parts(NextPartName.ToUpper).QTYNeeded - Session.Parts(NextPartName.ToUpper).QTYPicked)
+                    If NextPartName IsNot Nothing Then
+                        qtyNeededLabel.Text = String.Format("QTY Needed: {0}", Session.Parts(NextPartName.ToUpper).QTYNeeded - Session.Parts(NextPartName.ToUpper).QTYPicked)
+                    End If
 
                     'I guess for now we don't need to pre-calculate the qty they will replenish because we already have 
                     'input textboxes that we can use for that
@@ -321,7 +324,7 @@ Partial Public Class frmReplenishmentsAdv
                 Dim BinTags As New List(Of TagItem)
                 Try
                     For Each binTag As Tag In putawaybin.Tags
-                        BinTags.Add(New TagItem With {.Color = Color.FromArgb(Int32.Parse(binTag.tagColor.Replace("#", ""), Globalization.NumberStyles.AllowHexSpecifier)), _
+                        BinTags.Add(New TagItem With {.Color = Color.FromArgb(255, Color.FromArgb(Int32.Parse(binTag.tagColor.Replace("#", ""), Globalization.NumberStyles.AllowHexSpecifier))), _
                                                       .Text = binTag.tagName})
                     Next
                 Catch ex As Exception
@@ -517,6 +520,9 @@ Partial Public Class frmReplenishmentsAdv
                 cartFromTextBox.Enabled = False
                 If Session.Carts.Count = 1 Then
                     'Just have them scan the part.
+                    For Each CartKey As String In Session.Carts.Keys
+                        FromCart = CartKey
+                    Next
                     cartFromTextBox.Text = Session.Carts(FromCart.ToUpper).BinName
                 Else
                     cartFromTextBox.Text = ""
@@ -528,13 +534,15 @@ Partial Public Class frmReplenishmentsAdv
 
                 'Load Next putaway part.
                 Dim NextPart As String = Nothing
-                For Each CartGuideRow As DataRow In Session.Carts(FromCart.ToUpper).GuideTable.Select("", "QTY DESC")
-                    Dim GuidePartName As String = CartGuideRow("Part").ToString
-                    If Session.Parts(GuidePartName.ToUpper).QTYReplenished < Session.Parts(GuidePartName.ToUpper).QTYPicked Then
-                        NextPart = GuidePartName
-                        Exit For
-                    End If
-                Next
+                If Not String.IsNullOrEmpty(FromCart) Then
+                    For Each CartGuideRow As DataRow In Session.Carts(FromCart.ToUpper).GuideTable.Select("", "QTY DESC")
+                        Dim GuidePartName As String = CartGuideRow("Part").ToString
+                        If Session.Parts(GuidePartName.ToUpper).QTYReplenished < Session.Parts(GuidePartName.ToUpper).QTYPicked Then
+                            NextPart = GuidePartName
+                            Exit For
+                        End If
+                    Next
+                End If
 
                 If Not String.IsNullOrEmpty(NextPart) Then
                     putAwayPartMessage.Text = String.Format("Scan Part: {0}", NextPart)
