@@ -49,6 +49,7 @@ Public Class frmShippingCartons
 
     Private Sub menTop_SaveAndClose() Handles menTop.SaveAndClose
         Save()
+        If txtTracking.Text.Trim = "" Then Exit Sub
         Me.Close()
     End Sub
 
@@ -183,8 +184,15 @@ Public Class frmShippingCartons
     Private Sub cmdAddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddAll.Click
         Cursor.Current = Cursors.WaitCursor
         Dim ds As DataSet = oShipping.InsertCartonLinesForRemainingParts(myContainerID)
-        lblStatus.Text = "All Picked Parts Added."
-        SystemUtil.PlaySound(GOOD_SOUND)
+        If Not ds Is Nothing AndAlso ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 AndAlso ds.Tables(0).Columns.Count > 0 AndAlso ds.Tables(0).Columns(0).ColumnName = "Error" Then
+            'Returned an error
+            Cursor.Current = Cursors.Default
+            SystemUtil.PlaySound(BAD_SOUND)
+            MsgBox(ds.Tables(0).Rows(0).Item("Error").ToString.Replace(".00000", ""))
+        Else
+            lblStatus.Text = "All Picked Parts Added."
+            SystemUtil.PlaySound(GOOD_SOUND)
+        End If
         Cursor.Current = Cursors.Default
 
         ' A full reload refreshes the carton header, the grid and the picked quantities after the
@@ -199,6 +207,8 @@ Public Class frmShippingCartons
     ''' </summary>
     Private Sub ddPart_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ddPart.SelectedIndexChanged
 
+        If nvcPartQtyOrdered Is Nothing OrElse ddPart.SelectedValue Is Nothing Then Exit Sub
+
         If Not nvcPartQtyOrdered(ddPart.SelectedValue.ToString) Is Nothing Then
             Dim sPartQty() As String = nvcPartQtyOrdered(ddPart.SelectedValue.ToString).Split("|")
             If sPartQty.Length >= 3 Then
@@ -209,9 +219,10 @@ Public Class frmShippingCartons
         End If
 
         Dim bIsInCarton As Boolean = False
-        If dgLines.VisibleRowCount > 0 Then
+        Dim dtGrid As DataTable = TryCast(dgLines.DataSource, DataTable)
+        If Not dtGrid Is Nothing AndAlso dtGrid.Rows.Count > 0 Then
             Dim i As Integer
-            For i = 0 To dgLines.VisibleRowCount - 1
+            For i = 0 To dtGrid.Rows.Count - 1
                 Dim ddi As DataRowView = Me.ddPart.SelectedItem
 
                 ' Column 6 of the sales order row is compared with the grid's PartName column, so
@@ -334,6 +345,13 @@ Public Class frmShippingCartons
             Exit Sub
         End If
 
+        If CDbl(txtQTY.Text) < 0 Then
+            Cursor.Current = Cursors.Default
+            SystemUtil.PlaySound(BAD_SOUND)
+            MsgBox("Qty cannot be Negative!")
+            Exit Sub
+        End If
+
         'Check that qty is less than or equal to what has been picked
         Dim sPartQty() As String = nvcPartQtyOrdered(ddPart.SelectedValue.ToString).Split("|")
         Dim PickedQty As Double = sPartQty(1).Trim
@@ -346,6 +364,19 @@ Public Class frmShippingCartons
         End If
 
         Dim iLineID As Integer = GetContainerLineID()
+        Dim ddSel As DataRowView = Me.ddPart.SelectedItem
+        Dim dtLines As DataTable = TryCast(dgLines.DataSource, DataTable)
+        ' The current grid row is kept when it holds the selected part, so one of several lines
+        ' of that part can be updated; otherwise the selected part's first carton line is used.
+        If Not ddSel Is Nothing AndAlso Not dtLines Is Nothing AndAlso Not (iLineID >= 0 AndAlso _
+            dgLines(dgLines.CurrentRowIndex, PartNameColumnIndex).ToString.Trim = ddSel.Item(6).ToString.Trim) Then
+            For i As Integer = 0 To dtLines.Rows.Count - 1
+                If dgLines(i, PartNameColumnIndex).ToString.Trim = ddSel.Item(6).ToString.Trim Then
+                    iLineID = CInt(dgLines(i, 0).ToString.Trim)
+                    Exit For
+                End If
+            Next
+        End If
         Cursor.Current = Cursors.WaitCursor
         Dim ds As DataSet = oShipping.UpdateCartonLine(iLineID, myContainerID, SelectedPartID, CDbl(txtQTY.Text), "", "")
 
@@ -477,6 +508,7 @@ Public Class frmShippingCartons
         'Open the UoM screen
         Dim ofrmUom As New frmUoMCalc(ddPart.Text, Nothing, -1, frmUoMCalc.UoMActions.OrderPick)
         ofrmUom.ShowDialog()
+        ofrmUom.Dispose()
         'Apply the value
         If dUOM_Qty > 0 Then
             txtQTY.Text = dUOM_Qty.ToString
