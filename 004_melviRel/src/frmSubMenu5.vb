@@ -35,8 +35,8 @@ Public Class frmSubMenu5
 
         ApplyScreenSecurity()
 
+        ' Only the return item is kept white; Pick Pre Assets stays gray when security grays it.
         ListItem1.ForeColor = Color.White
-        ListItem3.ForeColor = Color.White
 
     End Sub
 
