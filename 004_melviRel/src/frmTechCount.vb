@@ -151,7 +151,9 @@ Public Class frmTechCount
                         If locInput.DialogResult = DialogResult.OK Then
                             ClientLocationID = Convert.ToInt32(locInput.DynamicInputValue)
                         End If
+                        locInput.Dispose()
                     End If
+                    input.Dispose()
                 End If
                 If ClientLocationID > 0 Then
                     UserBinFilter.Enable(ClientLocationID)
@@ -394,7 +396,7 @@ Public Class frmTechCount
                 e.Cancel = False
             End If
         Else
-            Me.Close()
+            e.Cancel = False
         End If
     End Sub
 
@@ -820,10 +822,10 @@ Public Class frmTechCount
                         alCurrentSerialsExpected.Add(ln)
                         alCurrentLotQtysExpected.Add(0)
                     End If
-                    ' bLNFound is -1 here, so Not(bLNFound) is 0 and the quantity goes to the
-                    ' front of alCurrentLotQtysFound. The list view row below is appended at the
-                    ' end instead.
-                    alCurrentLotQtysFound.Insert(Not (bLNFound), qty)
+                    ' The lot and its quantity are appended to the found lists, in step with the
+                    ' list view row appended below.
+                    alCurrentSerialsFound.Add(ln)
+                    alCurrentLotQtysFound.Add(qty)
                     lvScanned.Items.Add(New ListViewItem({qty.ToString, ln}))
                 End If
 
@@ -838,10 +840,10 @@ Public Class frmTechCount
                         alCurrentLotQtysFound(bLNFound) = CDbl(alCurrentLotQtysFound(bLNFound)) + qty
                         lvScanned.Items(bLNFound) = New ListViewItem({alCurrentLotQtysFound(bLNFound).ToString, ln})
                     Else
-                        ' Same Not(-1) = 0 rule as above: the lot and its quantity are both
-                        ' inserted at index 0 of the found lists.
-                        alCurrentSerialsFound.Insert(Not (bLNFound), ln)
-                        alCurrentLotQtysFound.Insert(Not (bLNFound), qty)
+                        ' As above, the lot and its quantity are both appended to the found
+                        ' lists, in step with the list view row.
+                        alCurrentSerialsFound.Add(ln)
+                        alCurrentLotQtysFound.Add(qty)
                         lvScanned.Items.Add(New ListViewItem({qty.ToString, ln}))
                     End If
                     ' alCurrentLotQtysExpected holds what is still outstanding, because each
@@ -893,7 +895,7 @@ Public Class frmTechCount
                     ' first scan starts its found figure at 1.
                     Dim pickedLot = PickedPartEntity.GetEntity(pickedLots, ln)
                     If pickedLot Is Nothing Then
-                        pickedLot = New PickedPartEntity(ln, 1, 0)
+                        pickedLot = New PickedPartEntity(ln, 1, If(bLNExpected > -1, CDbl(alCurrentLotQtysExpected(bLNExpected)), 0))
                         pickedLots.Add(pickedLot)
                     Else
                         pickedLot.FoundQuantity += 1
@@ -1129,7 +1131,7 @@ Public Class frmTechCount
             SetupListViews(False)
             If Not alCurrentSerialsExpected Is Nothing AndAlso alCurrentSerialsExpected.Count > 0 Then
                 For Each sn In alCurrentSerialsExpected
-                    If Array.BinarySearch(sSNs, sn) > 0 Then
+                    If sSNs IsNot Nothing AndAlso Array.IndexOf(sSNs, sn) >= 0 Then
                     Else
                         lvScanNeeded.Items.Add(New ListViewItem(sn))
                     End If
@@ -1198,7 +1200,7 @@ Public Class frmTechCount
                         Case ScreenTypes.QtySet
                             ' The QtySet Found column starts from the quantity already saved on
                             ' the server. HandleLot later subtracts this value to get the delta.
-                            Dim savei As Integer = CaseInsensitiveIndexOf(New ArrayList(sSNs), alCurrentSerialsExpected(c).ToString)
+                            Dim savei As Integer = If(sSNs Is Nothing, -1, CaseInsensitiveIndexOf(New ArrayList(sSNs), alCurrentSerialsExpected(c).ToString))
                             Dim existingQty As Double = 0
                             If savei > -1 Then existingQty = Double.Parse(sQtysFound(savei))
                             lvi = New ListViewItem({"" & alCurrentLotQtysExpected.Item(c).ToString & "", "" & alCurrentSerialsExpected.Item(c).ToString & "", "" & existingQty})
