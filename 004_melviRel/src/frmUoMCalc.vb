@@ -147,7 +147,7 @@ Public Class frmUoMCalc
         If Me.dgUOMs.VisibleRowCount > 0 Then
             dUomMultiplier = CDec(Me.dgUOMs.Item(Me.dgUOMs.CurrentRowIndex, 2).ToString.Trim)
             'Get the correct amount of this part to pick
-            If iDocDetailID >= 0 Then
+            If iDocDetailID > 0 Then
                 If QuantityOrdered - QuantityPicked > 0 Then
                     ' Floor keeps the prefill within the remaining amount, e.g. 100 ordered, 30
                     ' picked, multiplier 12: 70 / 12 = 5.83, shown as 5.
