@@ -135,6 +135,7 @@ Public Class frmUserTaskList
             End Try
 
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub openButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles openButton.Click
