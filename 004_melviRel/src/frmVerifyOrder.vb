@@ -227,7 +227,7 @@ Public Class frmVerifyOrder
                 ' When the user answers Yes, the same call is repeated with the last argument True
                 ' to force it. The result goes back through this method, so the field reset at the
                 ' end runs again after the inner call returns.
-                result = oTran.VerifyOrder2(DocNumber, Carton, username, True)
+                result = oTran.VerifyOrder2(If(String.IsNullOrEmpty(DocNumber), txtDocNum_Cartons.Text, DocNumber), Carton, username, True)
                 Cursor.Current = Cursors.Default
 
                 'handle result
@@ -538,8 +538,8 @@ Public Class frmVerifyOrder
         ElseIf SkipDocNumberForCarton Then
             Me.lblDocNum_Cartons.Visible = False
             Me.txtDocNum_Cartons.Visible = False
-            Me.Label1.Location.Offset(0, -49)
-            Me.txtCarton_Cartons.Location.Offset(0, -49)
+            Me.Label1.Top = Me.Label1.Top - 49
+            Me.txtCarton_Cartons.Top = Me.txtCarton_Cartons.Top - 49
         End If
         ' Selects the cartons tab first. The "Documents" branch further down must stay after this
         ' line so it can override it.
