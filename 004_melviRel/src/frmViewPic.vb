@@ -11,6 +11,21 @@ Public Class frmViewPic
 
     Dim oCustom As WELMETEC_Custom.custom = WS.Custom
 
+    ' Picture currently shown and the stream it was read from.
+    Private picBmp As Bitmap
+    Private picStream As IO.MemoryStream
+
+    Private Sub frmViewPic_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If picBmp IsNot Nothing Then
+            picBmp.Dispose()
+            picBmp = Nothing
+        End If
+        If picStream IsNot Nothing Then
+            picStream.Dispose()
+            picStream = Nothing
+        End If
+    End Sub
+
     Private Sub frmViewPic_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
        
 
@@ -28,6 +43,10 @@ Public Class frmViewPic
                 Dim bmp As New Bitmap(ms)
 
                 picBox.Image = bmp
+                If picBmp IsNot Nothing Then picBmp.Dispose()
+                If picStream IsNot Nothing Then picStream.Dispose()
+                picBmp = bmp
+                picStream = ms
                 picBox.Visible = True
                 ErrorLabel.Visible = False
 
