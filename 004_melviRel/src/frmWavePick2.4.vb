@@ -339,6 +339,7 @@ Partial Public Class frmWavePick2
                 End If
                 MsgBox(oDataResult.message)
                 If oDataResult.bIsError Then
+                    drCurrentWavePick = Nothing
                     txtLoadWave_WaveNumber.Focus()
                     txtLoadWave_WaveNumber.SelectAll()
                     Exit Sub
@@ -424,9 +425,13 @@ Partial Public Class frmWavePick2
     Private Sub LoadNextWave()
         'Load the next wavepick task
         If bLetUserChooseQueue Then
-            Dim strNewWave = oSupport.Queues_NewWaveOnly(UserName, QueueName)
-            txtLoadWave_WaveNumber.Text = strNewWave
-            LoadWave()
+            Try
+                Dim strNewWave = oSupport.Queues_NewWaveOnly(UserName, QueueName)
+                txtLoadWave_WaveNumber.Text = strNewWave
+                LoadWave()
+            Catch ex As Exception
+                LogError(ex, True, False, "Error loading a new wave.")
+            End Try
             Exit Sub
         Else
             LoadFindWaveDataTable()
@@ -650,9 +655,17 @@ Partial Public Class frmWavePick2
             For Each item As ListViewItem In lvZones_SelectedZones.Items
                 Dim strNewBinZone As String = item.Text
                 ' DataTable.Select needs single quotes doubled inside the literal, so a zone named
-                ' O'Neil becomes 'O''Neil'. At least one row must match, or the (0) index throws;
+                ' O'Neil becomes 'O''Neil'. A name with no match stops the selection;
                 ' with duplicate names the first match is used.
-                drBinZone = dtZonesAvailable.Select("Name = '" & strNewBinZone.Replace("'", "''") & "'")(0)
+                Dim drFound() As DataRow = dtZonesAvailable.Select("Name = '" & strNewBinZone.Replace("'", "''") & "'")
+                If drFound.Length = 0 Then
+                    BinZoneIds = String.Empty
+                    PlayBadSound()
+                    MsgBox("Invalid zone: " & strNewBinZone)
+                    SetDefaultCursor()
+                    Exit Sub
+                End If
+                drBinZone = drFound(0)
 
                 'Separate binzones by commas
                 If Not String.IsNullOrEmpty(BinZoneIds) Then
@@ -693,9 +706,13 @@ Partial Public Class frmWavePick2
         Zones_FilterComboBox()
     End Sub
     Public Sub RemoveZone()
+        Dim indices As New List(Of Integer)
         For Each item As Object In lvZones_SelectedZones.SelectedIndices
-            Dim i As Integer = CType(item, Integer)
-            lvZones_SelectedZones.Items.RemoveAt(i)
+            indices.Add(CType(item, Integer))
+        Next
+        indices.Sort()
+        For n As Integer = indices.Count - 1 To 0 Step -1
+            lvZones_SelectedZones.Items.RemoveAt(indices(n))
         Next
         Zones_FilterComboBox()
     End Sub
