@@ -279,7 +279,10 @@ Partial Public Class frmWavePick2
                 If oResult.bIsError Then PlayBadSound()
                 MsgBox(oResult.message)
                 ' An error result also ends the wave and returns to wave loading.
-                If oResult.bIsError Then FinishWave(False, FinishWaveNextStepType.Load_LoadWave, False)
+                If oResult.bIsError Then
+                    FinishWave(False, FinishWaveNextStepType.Load_LoadWave, False)
+                    Exit Sub
+                End If
             End If
 
             'reload tote list
