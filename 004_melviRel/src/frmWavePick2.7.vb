@@ -166,6 +166,7 @@ Partial Public Class frmWavePick2
             Me.WavePickGuided_LoadExpectedValues()
             LoadWavePick(False)
         End If
+        chooseBin.Dispose()
     End Sub
     Private Sub pbWavePickGuided_BinButtons_Refresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbWavePickGuided_BinButtons_Refresh.Click
         pbWavePick_Refresh_Click(Nothing, Nothing)
@@ -447,7 +448,7 @@ Partial Public Class frmWavePick2
         Dim binTo As String = String.Empty
         ' The loop repeats until a bin is given or the dialog is cancelled. An OK with an empty
         ' value prompts again, and an exception is logged and prompts again. errorCount rises on
-        ' every pass, and the loop stops once it reaches 3.
+        ' every pass that gives no bin, and the loop stops once it reaches 3.
         While GettingInput AndAlso Not CanceledInput
 
             Try
@@ -468,11 +469,12 @@ Partial Public Class frmWavePick2
                         CanceledInput = True
 
                 End Select
+                FinputDialog.Dispose()
             Catch ex As Exception
                 LogError(ex, True, False, "Error selecting bin to move totes to: ")
                 GettingInput = True
             End Try
-            errorCount += 1
+            If GettingInput Then errorCount += 1
             If errorCount = 3 Then
                 GettingInput = False
             End If
