@@ -479,6 +479,7 @@ Partial Public Class frmWavePick2
         Dim frm As New frmAttributeViewer
         frm.WavePick_Load_Values(Me.drTask_TaskGUID, Me.drTask_TaskName)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnAttributeViewer_Find_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAttributeViewer_Find.Click
