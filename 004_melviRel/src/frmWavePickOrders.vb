@@ -45,8 +45,6 @@ Public Class frmWavePickOrders
         picORDLookup.Image = DrawLookup()
         picTaskLookup.Image = DrawLookup()
 
-        LoadCommonLocations()
-
         If (Settings("INVENTORY_REQUIRE_LOCATION") = "true") Then
             RequireLocationID = True
             ' A location stored on the active user takes priority. The client and location prompts
@@ -65,7 +63,9 @@ Public Class frmWavePickOrders
                     If (locationform.DialogResult = Windows.Forms.DialogResult.OK) Then
                         ClientLocationID = Convert.ToInt32(locationform.DynamicInputValue)
                     End If
+                    locationform.Dispose()
                 End If
+                clientform.Dispose()
             End If
 
             ' The bin filter is only applied once a location is known. If either prompt is
@@ -75,6 +75,8 @@ Public Class frmWavePickOrders
             End If
 
         End If
+
+        LoadCommonLocations()
     End Sub
 
     Private Sub picORDLookup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picORDLookup.Click
@@ -563,8 +565,9 @@ Public Class frmWavePickOrders
 
         If dgSalesDetail.VisibleRowCount > 0 Then
             ' Selecting the last row keeps the most recently added order in view.
-            dgSalesDetail.CurrentCell = New DataGridCell(dgSalesDetail.VisibleRowCount - 1, 1)
-            dgSalesDetail.Select(dgSalesDetail.VisibleRowCount - 1)
+            Dim iLastRow As Integer = CType(dgSalesDetail.DataSource, DataTable).DefaultView.Count - 1
+            dgSalesDetail.CurrentCell = New DataGridCell(iLastRow, 1)
+            dgSalesDetail.Select(iLastRow)
         End If
     End Sub
 
@@ -591,9 +594,9 @@ Public Class frmWavePickOrders
             location = cmbWHSLocation.Text
         End If
 
-        ' The branch depends on whether the order table exists, not on its row count. After Reset,
-        ' dsSelectedOrders has no tables, so a chosen task goes to the task branch.
-        If Not dsSelectedOrders Is Nothing AndAlso dsSelectedOrders.Tables.Count > 0 Then
+        ' The branch depends on whether the order table exists and holds orders. When no orders
+        ' are listed, a chosen task goes to the task branch.
+        If Not dsSelectedOrders Is Nothing AndAlso dsSelectedOrders.Tables.Count > 0 AndAlso dsSelectedOrders.Tables(0).Rows.Count > 0 Then
             If Not taskCtrl Is Nothing AndAlso taskCtrl.Text.Trim().Length > 0 Then
                 SetMessage("You must choose either a task or to create a list of transactions.  You may not choose both.", MessageColor.Bad_RED, BAD_SOUND)
             Else
@@ -642,7 +645,7 @@ Public Class frmWavePickOrders
         End If
 
         If MsgBox("Remove Selected Order from List?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            dsSelectedOrders.Tables(0).Rows(iRow).Delete()
+            dsSelectedOrders.Tables(0).DefaultView(iRowSelected).Row.Delete()
             SetMessage("Selection Removed.", MessageColor.Good_GREEN)
         End If
 
@@ -749,6 +752,7 @@ Public Class frmWavePickOrders
         dgSalesDetail.DataSource = Nothing
         btnNext.Enabled = False
         pnlDetail.Enabled = False
+        dgSalesDetail.Enabled = True
         txtORD.Enabled = True
 
         If Not taskCtrl Is Nothing Then
