@@ -953,9 +953,9 @@ Public Class frmWavePickProducts
                     dValue.ShowDialog()
                     If dValue.DialogResult = Windows.Forms.DialogResult.OK Then
                         If RequireLocationID Then
-                            ' With a location, the staging value is passed as a number and the
-                            ' location as text.
-                            oWSInt.ItemMassBinMoveAtLocation(sPickBinLocation, CStr(ClientLocationID), CDbl(dValue.DynamicInputValue))
+                            ' With a location, the staging bin is passed as text and the
+                            ' location as a number.
+                            oWSInt.ItemMassBinMoveAtLocation(sPickBinLocation, dValue.DynamicInputValue, ClientLocationID)
                         Else
                             oWSInt.ItemMassBinMove(sPickBinLocation, dValue.DynamicInputValue)
                         End If
@@ -1047,7 +1047,7 @@ Public Class frmWavePickProducts
             If (String.IsNullOrEmpty(empty)) Then
                 If (showDlg.ckPrint.Checked) Then
                     ' The label quantity must be a whole number; "3" prints three labels.
-                    If (Not IsNumeric(showDlg.txtLabelQty.Text) OrElse Double.Parse(showDlg.txtLabelQty.Text) <> Integer.Parse(showDlg.txtLabelQty.Text)) Then
+                    If (Not IsNumeric(showDlg.txtLabelQty.Text) OrElse Not Int32.TryParse(showDlg.txtLabelQty.Text, Nothing)) Then
                         SystemUtil.PlaySound(BAD_SOUND)
                         MsgBox("Invalid label quantity!", MsgBoxStyle.Exclamation)
                         Continue Do
