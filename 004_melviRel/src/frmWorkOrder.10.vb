@@ -432,6 +432,7 @@ Partial Public Class frmWorkOrder
         ' The ID must be set before ShowDialog so the verify form works on this order.
         oVerifyWO.WorkOrderID = WorkOrderID
         oVerifyWO.ShowDialog()
+        oVerifyWO.Dispose()
     End Sub
 
     Private Sub btnBuildGood_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuildGood.Click
@@ -484,6 +485,7 @@ Partial Public Class frmWorkOrder
                 btnBuildGood.Visible = False
             End If
         End If
+        invForm.Dispose()
     End Sub
 
     Private Sub printWorkOrder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles printWorkOrder.Click
