@@ -38,16 +38,27 @@ Partial Public Class frmWorkOrder
         txtCustom8.Text = "" : txtCustom8.Visible = False
         lblCustom9.Text = "" : lblCustom9.Visible = False
         txtCustom9.Text = "" : txtCustom9.Visible = False
+        lblCustom10.Text = "" : lblCustom10.Visible = False
         txtCustom10.Text = "" : txtCustom10.Visible = False
+        lblCustom11.Text = "" : lblCustom11.Visible = False
         txtCustom11.Text = "" : txtCustom11.Visible = False
+        lblCustom12.Text = "" : lblCustom12.Visible = False
         txtCustom12.Text = "" : txtCustom12.Visible = False
+        lblCustom13.Text = "" : lblCustom13.Visible = False
         txtCustom13.Text = "" : txtCustom13.Visible = False
+        lblCustom14.Text = "" : lblCustom14.Visible = False
         txtCustom14.Text = "" : txtCustom14.Visible = False
+        lblCustom15.Text = "" : lblCustom15.Visible = False
         txtCustom15.Text = "" : txtCustom15.Visible = False
+        lblCustom16.Text = "" : lblCustom16.Visible = False
         txtCustom16.Text = "" : txtCustom16.Visible = False
+        lblCustom17.Text = "" : lblCustom17.Visible = False
         txtCustom17.Text = "" : txtCustom17.Visible = False
+        lblCustom18.Text = "" : lblCustom18.Visible = False
         txtCustom18.Text = "" : txtCustom18.Visible = False
+        lblCustom19.Text = "" : lblCustom19.Visible = False
         txtCustom19.Text = "" : txtCustom19.Visible = False
+        lblCustom20.Text = "" : lblCustom20.Visible = False
         txtCustom20.Text = "" : txtCustom20.Visible = False
         'for the number customs
         lblCustomNumber1.Text = "" : lblCustomNumber1.Visible = False
@@ -287,7 +298,7 @@ Partial Public Class frmWorkOrder
             ' custom fields are handled. Adding or reordering loader calls moves it.
             btnSaveInfo.Top = ctrlTop
             ' The build button is considered only when the order names a finished-good part. If it
-            ' doesn't, the button's visibility is left as it already is. FinishedGoodsQtyCreated
+            ' doesn't, the button is hidden and the part name and needed quantity are cleared. FinishedGoodsQtyCreated
             ' and FinishedGoodQty must then be non-null, since Convert.ToDecimal fails on DBNull.
             If Not _WorkOrderData.Tables(0).Rows(0)("FinishedGoodPartID") Is DBNull.Value Then
                 Dim FinishedGoodQtyCreated As Decimal = Convert.ToDecimal(_WorkOrderData.Tables(0).Rows(0)("FinishedGoodsQtyCreated"))
@@ -298,6 +309,10 @@ Partial Public Class frmWorkOrder
                 ' and hides it.
                 _finishedGoodQtyNeeded = FinishedGoodQty - FinishedGoodQtyCreated
                 btnBuildGood.Visible = (_finishedGoodQtyNeeded > 0D)
+            Else
+                _finishedGoodPartName = String.Empty
+                _finishedGoodQtyNeeded = 0D
+                btnBuildGood.Visible = False
             End If
 
             ' The setting must be exactly the lowercase string "true" to turn this on.
@@ -335,7 +350,9 @@ Partial Public Class frmWorkOrder
                         If LocationDialog.DialogResult = DialogResult.OK Then
                             ClientLocationID = Convert.ToDouble(LocationDialog.DynamicInputValue)
                         End If
+                        LocationDialog.Dispose()
                     End If
+                    Dialog.Dispose()
                 End If
             End If
 
