@@ -167,6 +167,7 @@ Partial Public Class frmWorkOrder
                     ' lot can be scanned. OK and any other result fall through, which clears the
                     ' field and may return to the part.
                     Dim result As DialogResult = fPickOrderLotInfo.ShowDialog
+                    fPickOrderLotInfo.Dispose()
                     If result = DialogResult.OK Then
                         SetMessage("SAVED...", MessageColor.Good_GREEN)
                     ElseIf result = DialogResult.Retry Then
