@@ -45,10 +45,10 @@ Partial Public Class frmWorkOrder
             Dim sError As String = oWorkOrder.UpdateStatus(WorkOrderID, ddStatus.SelectedValue)
             ' ddStatus_SelectedIndexChanged compares each new selection with this value to decide
             ' whether the button is on.
-            iCurrentWorkOrderStatusID = ddStatus.SelectedValue
             If Not sError Is Nothing AndAlso sError.Length > 0 Then
                 MsgBox("Error Saving Process Notes. " & sError)
             Else
+                iCurrentWorkOrderStatusID = ddStatus.SelectedValue
                 ' The selection now equals the saved status, so the button stays off until a
                 ' different status is picked.
                 btnSetStatus.Enabled = False
@@ -157,7 +157,9 @@ Partial Public Class frmWorkOrder
                         If frmName.ShowDialog = Windows.Forms.DialogResult.OK Then
                             Dim sName As String = frmName.DynamicInputValue
                             frmName.Dispose()
-                            Dim sError As String = oWorkOrder.SetSignature2(WorkOrderID, bytes, sName)
+                            If Not oWorkOrder.SetSignature2(WorkOrderID, bytes, sName) Then
+                                MsgBox("Error Saving Signature.")
+                            End If
                         Else
                             frmName.Dispose()
                         End If
