@@ -67,7 +67,7 @@ Public Class frmWorkOrderConfirm
         pictureBox1.SaveImage("temp.bmp")
         Dim finfo As New System.IO.FileInfo("temp.bmp")
         Dim stmstr As IO.FileStream = finfo.OpenRead()
-        ReDim bytes(finfo.Length)
+        ReDim bytes(CInt(finfo.Length) - 1)
         stmstr.Read(bytes, 0, CInt(finfo.Length))
         stmstr.Close()
 
