@@ -105,7 +105,7 @@ Public Class frmWorkOrderNotes
 
         ' OK means the text changed and Ignore means it did not. The label is written in both
         ' cases.
-        If Me.txtNotes.Text.Replace(vbLf, vbCrLf) <> sInitialValue.Replace(vbLf, vbCrLf) Then
+        If Me.txtNotes.Text <> sInitialValue.Replace(vbLf, vbCrLf) Then
             'Value was changed, return OK
             Me.DialogResult = Windows.Forms.DialogResult.OK
 
