@@ -157,16 +157,16 @@ Public Class frmWorkOrderSearch : Implements frmBaseInterface
             ' than one check matches, the later one wins.
             oTextColumn.Width = 50
 
-            If dc.DataType.Name = ("Integer") Then
+            If dc.DataType.Name = ("Int32") Then
                 oTextColumn.Width = 20
             End If
-            If dc.ColumnName.ToLower.IndexOf("WO#") <> -1 Then
+            If dc.ColumnName.ToLower.IndexOf("wo#") <> -1 Then
                 oTextColumn.Width = 80
             End If
-            If dc.ColumnName.ToLower.IndexOf("Status") <> -1 Then
+            If dc.ColumnName.ToLower.IndexOf("status") <> -1 Then
                 oTextColumn.Width = 80
             End If
-            If dc.ColumnName.ToLower.IndexOf("Client") <> -1 Then
+            If dc.ColumnName.ToLower.IndexOf("client") <> -1 Then
                 oTextColumn.Width = 80
             End If
             If dc.ColumnName.ToLower.IndexOf("Location") <> -1 Then
