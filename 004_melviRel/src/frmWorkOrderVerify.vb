@@ -149,6 +149,7 @@ Public Class frmWorkOrderVerify
             If Me.WorkOrderID <= 0 Then
                 MsgBox("Invalid Work Order!")
                 Me.Close()
+                Return
             End If
 
             WOIndicators = WO_WS.GetWorkOrderIndicatorInfo(Me.WorkOrderID)
