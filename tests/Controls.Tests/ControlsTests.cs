@@ -34,6 +34,12 @@ namespace Controls.Tests
             OnMouseDown(e);
             OnMouseUp(e);
         }
+        // A press on one point and its release on another, as when the stylus slides off.
+        public void Drag(int fromX, int toX)
+        {
+            OnMouseDown(new MouseEventArgs(MouseButtons.Left, 1, fromX, 10, 0));
+            OnMouseUp(new MouseEventArgs(MouseButtons.Left, 1, toX, 10, 0));
+        }
     }
 
     class MobileList : ListBoxMobile
@@ -198,6 +204,23 @@ namespace Controls.Tests
 
             Assert.Equal(-1, seg.SelectedIndex);
             Assert.False(clicked);
+        }
+
+        [Fact]
+        public void ASegmentPressedAndReleasedOffTheButtonIsNotLeftHighlighted()
+        {
+            var seg = new Segments { Size = new Size(240, 25) };
+            var cancel = new SegmentedButtonItem { Text = "Cancel" };
+            var go = new SegmentedButtonItem { Text = "Continue" };
+            seg.Add(cancel);
+            seg.Add(go);
+            bool clicked = false;
+            cancel.Click += (s, e) => clicked = true;
+
+            seg.Drag(30, 300);
+
+            Assert.False(clicked);
+            Assert.False(cancel.Focused);
         }
 
         [Fact]

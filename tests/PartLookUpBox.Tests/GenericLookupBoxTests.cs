@@ -13,10 +13,16 @@ namespace PartLookUpBox.Tests
     {
         public static readonly string[] Bins = { "A-01", "A-02", "B-01" };
         public readonly List<string> Calls = new List<string>();
+        public bool FailNextLookup;
 
         protected override string[] LookupInternal(string prefix, int numb)
         {
             Calls.Add("lookup " + prefix);
+            if (FailNextLookup)
+            {
+                FailNextLookup = false;
+                throw new InvalidOperationException("service unreachable");
+            }
             return Bins.Where(b => b.StartsWith(prefix, StringComparison.OrdinalIgnoreCase)).Take(numb).ToArray();
         }
 
@@ -75,6 +81,23 @@ namespace PartLookUpBox.Tests
             box.Text = "B-01 ";
             Assert.Equal(3, box.Value);
             Assert.Equal(new[] { "lookup B", "value b-01" }, method.Calls);
+        }
+
+        [Fact]
+        public void AfterALookupFails_PickingFromTheListStillFillsTheBox()
+        {
+            box.Text = "a-";
+            box.RefreshData();
+            method.FailNextLookup = true;
+            box.Text = "b";
+            // The failure is shown in a message box; close it once it is up.
+            var closer = new Timer { Interval = 200 };
+            closer.Tick += (s, e) => { foreach (Form f in Application.OpenForms.Cast<Form>().ToArray()) if (f != form) f.Close(); };
+            closer.Start();
+            box.RefreshData();
+            closer.Dispose();
+            ((ListBox)box.Controls[0]).SelectedIndex = 1;
+            Assert.Equal("A-02", box.Text);
         }
     }
 }

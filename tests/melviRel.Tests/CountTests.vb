@@ -242,6 +242,9 @@ Public Class CountTests
         Assert.Equal({"Invalid part number 'NOPE-1'."}, Answer(Sub() Scan(blind, "txtQty", "2")).ToArray())
         Find(blind, "txtPN").Text = "GLV-100"
         Assert.Equal({"Invalid Qty"}, Answer(Sub() Scan(blind, "txtQty", "two")).ToArray())
+        Find(blind, "txtQty").Text = (2.5).ToString()       ' a decimal count steps by one with the Up key
+        Click(blind, "txtQty_KeyDown", New KeyEventArgs(Keys.Up))
+        Assert.Equal((3.5).ToString(), Find(blind, "txtQty").Text)
         Assert.Empty(CType(Find(blind, "lvDetail"), ListView).Items)
         Assert.Equal({"Would you like to save the current part count first?", "Count Confirmation"}, Answer(Sub() CType(Find(blind, "cmdDone"), Button).PerformClick(), "No", "Cancel").ToArray())
         Assert.True(Find(blind, "pnlDetail").Enabled)
