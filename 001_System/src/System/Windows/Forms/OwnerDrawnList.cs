@@ -353,6 +353,9 @@ namespace System.Windows.Forms
                 if (m_bmpOffscreen != null)
                     m_bmpOffscreen.Dispose();
                 m_bmpOffscreen = new Bitmap(Width, Height);
+                if (gxOff != null)
+                    gxOff.Dispose();
+                gxOff = Graphics.FromImage(m_bmpOffscreen);
 
             }
             else
@@ -388,12 +391,15 @@ namespace System.Windows.Forms
 
         protected override void OnResize(System.EventArgs e)
         {
+            base.OnResize(e);
             // A bitmap cannot be created with a zero dimension, so layout waits until the control
             // has an area.
             if ((this.Width == 0) || (this.Height == 0)) return;
             if (showScrollbar == false)
             {
                 vScroll.Visible = false;
+                if (m_bmpOffscreen != null)
+                    m_bmpOffscreen.Dispose();
                 m_bmpOffscreen = new Bitmap(Width, Height);
 
                 if (gxOff != null)
@@ -672,7 +678,8 @@ namespace System.Windows.Forms
                 // bottom edges would fall outside the control.
                 rect.Height = rect.Height - 1;
                 rect.Width = rect.Width - 1;
-                gr.DrawRectangle(new Pen(Color.Black), rect);
+                using (Pen pen = new Pen(Color.Black))
+                    gr.DrawRectangle(pen, rect);
             }
         }
 
@@ -758,6 +765,16 @@ namespace System.Windows.Forms
                     m_dataSource = value;
                     if ((m_dataSource == null))
                     {
+                        if (m_currencyManager != null)
+                        {
+                            m_currencyManager.PositionChanged -= new System.EventHandler(currencyManager_PositionChanged);
+                            m_currencyManager.ItemChanged -= new ItemChangedEventHandler(currencyManager_ItemChanged);
+                        }
+                        if (m_bindingList != null)
+                        {
+                            m_bindingList.ListChanged -= new System.ComponentModel.ListChangedEventHandler(bindingList_ListChanged);
+                            m_bindingList = null;
+                        }
                         m_currencyManager = null;
                         m_DataMember = "";
                         this.BaseItems.Clear();
@@ -933,7 +950,11 @@ namespace System.Windows.Forms
                 case System.ComponentModel.ListChangedType.ItemChanged:
                     object item = m_currencyManager.List[e.NewIndex];
                     BeginUpdate();
-                    this.BaseItems[e.NewIndex] = BuildItemForRow(item);
+                    int countBefore = this.BaseItems.Count;
+                    object built = BuildItemForRow(item);
+                    if (this.BaseItems.Count > countBefore)
+                        this.BaseItems.RemoveAt(this.BaseItems.Count - 1);
+                    this.BaseItems[e.NewIndex] = built;
                     this.EndUpdate();
                     break;
                 case System.ComponentModel.ListChangedType.ItemAdded:
