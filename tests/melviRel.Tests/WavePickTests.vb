@@ -252,6 +252,25 @@ Public Class WavePickTests
     End Sub
 
     <Fact>
+    Public Sub WavePick_LegacyOrderListRemovesTheOrderSelectedInTheSortedList()
+        Login("USE_LEGACY_WAVE_PICK_FORM=true;ENABLE_WAVE_PICK_TOTES=false")
+        Using subMenu As New frmSubMenu1()
+            Dim f As frmWavePickOrders = Nothing
+            Answering(Sub() f = CType(OpenWavePick(subMenu), frmWavePickOrders))
+            Scan(f, "txtORD", "SO-2006")
+            Scan(f, "txtORD", "SO-2007")
+            Dim grid As DataGrid = CType(Find(f, "dgSalesDetail"), DataGrid)
+            Dim orders As DataTable = CType(grid.DataSource, DataTable)
+            orders.DefaultView.Sort = "DocNumber DESC"    ' as a click on the column header sorts it
+            grid.UnSelect(1)
+            grid.Select(0)                                 ' SO-2007, first in the sorted list
+            Answering(Sub() Click(f, "pbRemoveOrder_Click"), AddressOf Yes)
+            Assert.Equal(New String() {"SO-2006"}, orders.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("DocNumber"))).ToArray())
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WavePick_QueueSelectionGivesTheQueuesWaveAndTotesSplitItsOrders()
         Login("EnforceQueueAssignment=true")
         Using subMenu As New frmSubMenu1()
