@@ -33,7 +33,6 @@ Partial Public Class frmSubMenu6
         Call Me.ApplyScreenSecurity()
 
         Me.ListItem1.ForeColor = Color.White
-        Me.ListItem3.ForeColor = Color.White
 
     End Sub
 
