@@ -134,7 +134,7 @@ Partial Public Class frmReplenishmentsAdv
                     For Each j As Tag In frombin.Tags
                         ' The tag color is a hex string with an optional leading '#'.
                         ' Integer.Parse throws on anything that is not hex.
-                        fromBinTags.Add(New TagItem() With {.Color = Color.FromArgb(Integer.Parse(j.tagColor.Replace("#", ""), System.Globalization.NumberStyles.AllowHexSpecifier)), .Text = j.tagName})
+                        fromBinTags.Add(New TagItem() With {.Color = Color.FromArgb(255, Color.FromArgb(Integer.Parse(j.tagColor.Replace("#", ""), System.Globalization.NumberStyles.AllowHexSpecifier))), .Text = j.tagName})
                     Next
 
                     ' The empty filter takes every row, sorted by QTY descending, so the part with
