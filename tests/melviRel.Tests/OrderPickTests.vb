@@ -215,7 +215,8 @@ Public Class OrderPickTests
                                                            If yes Then f.DialogResult = DialogResult.Yes
                                                            Return yes
                                                        End If
-                                                       If status IsNot Nothing OrElse Application.OpenForms.Cast(Of Form)().Any(Function(x) x.GetType().Name = "MessageBoxForm") Then Return True
+                                                       If Application.OpenForms.Cast(Of Form)().Any(Function(x) x.GetType().Name = "MessageBoxForm") Then Return True
+                                                       If status IsNot Nothing Then Return False ' the refused pick keeps the dialog open: closed, a cancel
                                                        Member(f, "txtQty").Text = CStr(before + 1)
                                                        Click(f, "btnOk_Click")
                                                        status = Member(f, "lblStatus").Text
@@ -231,6 +232,31 @@ Public Class OrderPickTests
             Dialogs.Run(Sub() pick.Close())
         End Using
         Assert.Equal(before, StockOf("2", "2", "2"))
+    End Sub
+
+    <Fact>
+    Public Sub OrderPick_ALotQuantityThatIsNoNumberKeepsTheLotDialogOpenToCorrectIt()
+        SignIn()
+        Using pick As New frmPickOrder
+            pick.Show()
+            WorkOrderTests.Scan(Member(pick, "txtORD"), "SO-1001")
+            WorkOrderTests.Scan(Member(pick, "cmbPartNumber"), "SYR-250")
+            WorkOrderTests.Scan(Member(pick, "txtWHSLocation"), "A-01-02")
+            Dim statuses As New List(Of String)
+            WithDialogs(Sub() WorkOrderTests.Scan(Member(pick, "txtSerialNumber"), "L2401"),
+                        Function(f)
+                            If TypeOf f IsNot frmPickOrderLotInfo Then Return False
+                            If statuses.Count = 0 Then
+                                Member(f, "txtQty").Text = "abc"
+                                Click(f, "btnOk_Click")
+                            End If
+                            statuses.Add(Member(f, "lblStatus").Text)
+                            Return statuses.Count < 2
+                        End Function)
+            Assert.Equal({"Qty must be a number.", "Qty must be a number."}, statuses.ToArray())
+            Assert.Equal("Canceled - not saved", Member(pick, "lblMessage").Text)
+            Dialogs.Run(Sub() pick.Close())
+        End Using
     End Sub
 
     <Fact>

@@ -38,6 +38,19 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub LabelPrinting_ALabelCountWithDecimalsIsRefused()
+        Using f As New frmPrintLabel()
+            f.Show()
+            CType(Find(f, "TabControl1"), TabControl).SelectedIndex = 3
+            Find(f, "txtOther").Text = "DOCK-8"
+            Find(f, "txtLabelQty4").Text = "1.5"
+            Assert.Equal({"Invalid Label Qty"}, Dialogs.Run(Sub() Click(f, "btnPrintOther_Click")).ToArray())
+            Assert.Empty(Server.Printed("^FDDOCK-8^FS", 0))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LabelPrinting_LotLabelNeedsALotOfThePart()
         Using f As New frmPrintLabel()
             f.Show()
