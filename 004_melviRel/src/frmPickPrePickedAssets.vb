@@ -141,7 +141,7 @@ Public Class frmPickPrePickedAssets
                             ' Opens the XML summary that each accepted serial appends a SerialLine
                             ' to. The root element is closed only in the Closing handler, so
                             ' nothing else should add to this string after that.
-                            strLineItems = "<etrack>" & "<header>" & "<ordnumber>" & DocNumber & "</ordnumber>" & "</header>"
+                            strLineItems = "<etrack>" & "<header>" & "<ordnumber>" & System.Security.SecurityElement.Escape(DocNumber) & "</ordnumber>" & "</header>"
 
                             txtSN.Focus()
                             txtSN.SelectAll()
@@ -338,9 +338,9 @@ Public Class frmPickPrePickedAssets
         strLineItems += "<SerialLine>" & _
                 "<DocumentDetailID>" & strDocumentDetailID & "</DocumentDetailID>" & _
                 "<QTY>1</QTY>" & _
-                "<PartName>" & partName & "</PartName>" & _
-                "<WH>" & whName & "</WH>" & _
-                "<Serial>" & serial & "</Serial>" & _
+                "<PartName>" & System.Security.SecurityElement.Escape(partName) & "</PartName>" & _
+                "<WH>" & System.Security.SecurityElement.Escape(whName) & "</WH>" & _
+                "<Serial>" & System.Security.SecurityElement.Escape(serial) & "</Serial>" & _
                 "</SerialLine>"
 
     End Sub
