@@ -417,6 +417,21 @@ Public Class BinMoveTests
     End Sub
 
     <Fact>
+    Public Sub CreateChildBin_AnInvalidLabelQtyIsRefusedBeforeTheBinIsMade()
+        ' Print checked with a label quantity that is not a whole number: no bin is made yet, so Create again
+        ' after fixing the quantity makes just the one bin.
+        Using d As New frmCreateChildBin()
+            d.Show()
+            CType(Member(d, "txtParentBin"), TextBox).Text = "A-01-02"
+            CType(Member(d, "txtChildBin"), TextBox).Text = "A-01-02-LQ"
+            CType(Member(d, "cbPrint"), CheckBox).Checked = True
+            CType(Member(d, "txtLabelQty"), TextBox).Text = "2.5"
+            Assert.Equal(New String() {"Invalid Label Qty"}, Modal(Sub() Click(d, "btnSave_Click")).ToArray())
+            Assert.DoesNotContain(Rows("Bins"), Function(b) b.Element("WHName").Value = "A-01-02-LQ")
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MassBinMove_MovesEverythingOfTheBinIntoANewPallet()
         ' A bin of this test's own, holding 2 GLV-100 and a child bin.
         Dim wh As WELMETEC_Warehouse.warehouse = WS.Warehouse()

@@ -274,6 +274,22 @@ Public Class ReceivingTests
     End Sub
 
     <Fact>
+    Public Sub Receiving_ADiscrepancyWithOnlyItsQuantityChangedIsSaved()
+        ' PO-1004's PMP-900 line is never received: closing asks for its discrepancy, the user changes only the
+        ' quantity and saves.
+        Dim rec As frmPOReceive2 = OpenReceiving("PO-1004", "PROMPT_FOR_DISCREPANCY=true")
+        Dim shown As List(Of String) = Drive(Sub() rec.Close(), Press("Yes"),
+                                             Sub(f)
+                                                 For Each r As frmDiscrepancy2.DiscrepancyRow In CType(Member(f, "alDiscrepancyRows"), ArrayList)
+                                                     If r.lblPart.Text = "PMP-900" Then r.nudQty.Text = "0"
+                                                 Next
+                                                 f.GetType().GetMethod("menTop_SaveAndClose", Flags).Invoke(f, Nothing)
+                                             End Sub)
+        Assert.Equal(New String() {"This receive order is not complete.  Are you sure you would like to close it?", "frmDiscrepancy2"}, shown.ToArray())
+        Assert.Equal("0", Row("Discrepancies", "DocumentDetailID", "108").Element("QTY").Value)
+    End Sub
+
+    <Fact>
     Public Sub Receiving_UnknownOrderIsAskedForAgain()
         Dim second As String = Nothing
         Dim rec As New frmPOReceive2()
