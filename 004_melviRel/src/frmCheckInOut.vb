@@ -82,7 +82,9 @@ Public Class frmCheckInOut
                     If frm2.DialogResult = Windows.Forms.DialogResult.OK Then
                         ClientLocationID = Convert.ToInt32(frm2.DynamicInputValue)
                     End If
+                    frm2.Dispose()
                 End If
+                frm.Dispose()
             End If
         End If
 #End Region
@@ -1381,6 +1383,7 @@ TrackOutSelIndex:
                 Dim frm As New frmDynamicInput("Client Select", "Select Client", True, frmDynamicInput.InputMode.DepotClientSelect, String.Empty, Nothing)
                 frm.ShowDialog()
                 ClientLocationID = Convert.ToInt32(frm.DynamicInputValue)
+                frm.Dispose()
             End If
 
             ' The location prompt runs only when a client was chosen and no location was found
@@ -1393,6 +1396,7 @@ TrackOutSelIndex:
                 If frm2.DialogResult = Windows.Forms.DialogResult.OK Then
                     iWarehouseLocationID = Convert.ToInt32(frm2.DynamicInputValue)
                 End If
+                frm2.Dispose()
             End If
             'Create the warehouselocation
             oWSWH.CreateWarehouseLocationDeviceHidden(UserBinName, iWarehouseLocationID)
