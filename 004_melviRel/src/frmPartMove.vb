@@ -62,7 +62,9 @@ Public Class frmPartMove
                     If NewDynamicInput2.DialogResult = Windows.Forms.DialogResult.OK Then
                         ClientLocationID = Convert.ToInt32(NewDynamicInput2.DynamicInputValue)
                     End If
+                    NewDynamicInput2.Dispose()
                 End If
+                NewDynamicInput.Dispose()
             End If
 
             ' If either dialog is cancelled, the ID stays at or below zero and the bin filter is
