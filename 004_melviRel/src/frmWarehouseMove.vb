@@ -242,8 +242,10 @@ Public Class frmWarehouseMove
                             Me.ClientLocationID = Convert.ToInt32(dlgLocationSelect.DynamicInputValue)
 
                         End If
+                        dlgLocationSelect.Dispose()
 
                     End If
+                    dlgClientSelect.Dispose()
                 End If
                 If Me.ClientLocationID > 0 Then
                     UserBinFilter.Enable(Me.ClientLocationID)
@@ -263,8 +265,10 @@ Public Class frmWarehouseMove
                             Me.ClientLocationID = Convert.ToInt32(dlgLocationSelect.DynamicInputValue)
 
                         End If
+                        dlgLocationSelect.Dispose()
 
                     End If
+                    dlgClientSelect.Dispose()
                 End If
                 If Me.ClientLocationID > 0 Then
                     UserBinFilter.Enable(Me.ClientLocationID)
