@@ -393,7 +393,7 @@ Public Class frmCreateShipment : Inherits System.Windows.Forms.Form : Implements
                 Me.SetPackageLineItems(FedExMasterRequest, "1", cbCOD.Checked)
 
                 ' The COD choice is captured once and passed to every child package.
-                Dim ppl As Boolean = (cbCOD.Checked)
+                Dim isCodShipment As Boolean = (cbCOD.Checked)
 
                 Dim shipService As New melviRel.Ship_FedEx.ShipService()
 
@@ -418,7 +418,7 @@ Public Class frmCreateShipment : Inherits System.Windows.Forms.Form : Implements
 
                             ' CreateChildShipmentRequest shows its own errors and returns Nothing
                             ' when building the request throws.
-                            Dim requestChild As Ship_FedEx.ProcessShipmentRequest = CreateChildShipmentRequest(replyMaster, ppl, intChildNumber)
+                            Dim requestChild As Ship_FedEx.ProcessShipmentRequest = CreateChildShipmentRequest(replyMaster, isCodShipment, intChildNumber)
                             If requestChild Is Nothing Then Continue For
 
                             Dim replyChild As Ship_FedEx.ProcessShipmentReply = shipService.processShipment(requestChild)

@@ -1461,8 +1461,8 @@ Partial Public Class frmPOReceive
         If partName.Length > 0 Then
 
             ' This flag tells the lookup form whether to return the bin name.
-            Dim bool As Object = False
-            If Settings("RETURN_BIN_NAME").ToLower = "true" Then bool = True
+            Dim bReturnBinName As Object = False
+            If Settings("RETURN_BIN_NAME").ToLower = "true" Then bReturnBinName = True
 
             ' Lines with pre-received entries show those entries. Other lines show general stock
             ' of the part.
@@ -1477,11 +1477,11 @@ Partial Public Class frmPOReceive
                 If Settings("INVENTORY_REQUIRE_LOCATION").ToLower = "true" Then frmPreList.ClientLocationID = Me.receiveToLocationID
 
                 frmPreList.ctlReturnFocus = Me.txtWHSLocation
-                frmPreList.bReturnValue = bool
+                frmPreList.bReturnValue = bReturnBinName
                 frmPreList.Show()
             Else
 
-                Dim frmLookupItem As New frmLookupItem(bool)
+                Dim frmLookupItem As New frmLookupItem(bReturnBinName)
                 Dim oParts As WELMETEC_Parts.parts = WS.Parts
                 frmLookupItem.partID = oParts.PartID(partName)
                 frmLookupItem.partName = partName

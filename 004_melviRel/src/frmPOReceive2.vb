@@ -537,20 +537,20 @@ Public Class frmPOReceive2
             End If
 
             ' Prompt for the line quantity
-            Dim relog As New frmAddQty()
-            relog.txtPartName.Text = partName
-            relog.txtPartName.ReadOnly = True
-            relog.txtLineQty.Focus()
-            relog.ShowDialog()
+            Dim addQtyDialog As New frmAddQty()
+            addQtyDialog.txtPartName.Text = partName
+            addQtyDialog.txtPartName.ReadOnly = True
+            addQtyDialog.txtLineQty.Focus()
+            addQtyDialog.ShowDialog()
 
             Dim partId As Double
             Dim lineQty As String
 
             ' Show if OK to proceed.
-            If relog.Result = Windows.Forms.DialogResult.OK Then
+            If addQtyDialog.Result = Windows.Forms.DialogResult.OK Then
                 ' The part name and quantity are taken from the dialog, not from the scanned text.
-                partName = relog.PartName
-                lineQty = relog.LineQty
+                partName = addQtyDialog.PartName
+                lineQty = addQtyDialog.LineQty
             Else
                 errorMsgOut = "Add line cancelled"
                 Return False

@@ -298,18 +298,18 @@ Public Class frmPreList : Implements frmBaseInterface
 
             Dim colList As New List(Of String)
             For Each dc As DataColumn In dataTable.Columns
-                Dim bTrue As Boolean = False
+                Dim bMatchesFilter As Boolean = False
                 For Each FilterText As String In RegExpColFilters
                     Dim r As New System.Text.RegularExpressions.Regex(FilterText)
                     If r.IsMatch(dc.ColumnName) Then
-                        bTrue = True
+                        bMatchesFilter = True
                     End If
                 Next
 
                 ' This is an exact, case-sensitive name match. "partname" would not remove
                 ' "PartName".
                 If MatchColFilters Is Nothing OrElse Not MatchColFilters.Contains(dc.ColumnName) Then    ' Only show columns not explicitly excluded
-                    If Not bTrue Then
+                    If Not bMatchesFilter Then
 
                         colList.Add(dc.ColumnName)
                     End If

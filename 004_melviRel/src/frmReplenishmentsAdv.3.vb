@@ -252,19 +252,17 @@ Partial Public Class frmReplenishmentsAdv
 
     Private Sub assetFromTextBox_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles assetFromTextBox.KeyUp
         If (e.KeyCode = Keys.Enter) Then
-            ' Despite its name, qty holds the scanned serial number, upper-cased before it is
-            ' matched against the bin's serial list.
-            Dim qty As String = assetFromTextBox.Text.ToUpper()
+            Dim serial As String = assetFromTextBox.Text.ToUpper()
             ' If the bin is not in the session, Enter on this field does nothing.
             If Session.FromBins.ContainsKey(fromBinTextBox.Text.ToUpper) Then
                 If Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory.ContainsKey(PartFromString.ToUpper) Then
                     ' Only serials recorded in this bin's stock for the part are accepted, and
                     ' each accepted serial transfers exactly one unit.
-                    If Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).SerialNumbers.Contains(qty) Then
+                    If Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).SerialNumbers.Contains(serial) Then
 
                         If CartsScanned.Count = 0 Then
                             Try
-                                TransferPartFrom(fromBinTextBox.Text, PartFromString, 1, Nothing, qty, Nothing)
+                                TransferPartFrom(fromBinTextBox.Text, PartFromString, 1, Nothing, serial, Nothing)
                                 If Session.Parts(PartFromString.ToUpper).QTYPicked < Session.Parts(PartFromString.ToUpper).QTYNeeded AndAlso Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory.ContainsKey(PartFromString.ToUpper) AndAlso Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY > 0 Then
                                     qtyNeededLabel.Text = String.Format("QTY Needed: {0}", Session.Parts(PartFromString.ToUpper).QTYNeeded - Session.Parts(PartFromString.ToUpper).QTYPicked)
                                     qtyInBinLabel2.Text = String.Format("QTY In Bin: {0}", Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY)
@@ -283,7 +281,7 @@ Partial Public Class frmReplenishmentsAdv
 
                         ElseIf CartsScanned.Count = 1 Then
                             Try
-                                TransferPartFrom(fromBinTextBox.Text, PartFromString, 1, Nothing, qty, CartsScanned(0))
+                                TransferPartFrom(fromBinTextBox.Text, PartFromString, 1, Nothing, serial, CartsScanned(0))
                                 If Session.Parts(PartFromString.ToUpper).QTYPicked < Session.Parts(PartFromString.ToUpper).QTYNeeded AndAlso Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory.ContainsKey(PartFromString.ToUpper) AndAlso Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY > 0 Then
                                     qtyNeededLabel.Text = String.Format("QTY Needed: {0}", Session.Parts(PartFromString.ToUpper).QTYNeeded - Session.Parts(PartFromString.ToUpper).QTYPicked)
                                     qtyInBinLabel2.Text = String.Format("QTY In Bin: {0}", Session.FromBins(fromBinTextBox.Text.ToUpper).Inventory(PartFromString.ToUpper).QTY)

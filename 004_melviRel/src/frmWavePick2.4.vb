@@ -182,14 +182,14 @@ Partial Public Class frmWavePick2
             bRequireLocationID = True
 
             'Do we have a locationID yet? If so get it.
-            Dim ulid As Boolean = True
+            Dim bNoUserLocation As Boolean = True
             If Not modCommonVariables.dsACTIVE_USER.Tables(0).Rows(0)("LocationID") Is DBNull.Value Then
                 LocationID = Convert.ToInt32(modCommonVariables.dsACTIVE_USER.Tables(0).Rows(0)("LocationID"))
-                ulid = False
+                bNoUserLocation = False
             End If
 
             'Request Location
-            If ulid Then
+            If bNoUserLocation Then
                 bUserDefinedLocationID = True
                 ' LocationID must be known before Load_LoadWave below, because the wave queries
                 ' filter by it when bRequireLocationID is set.

@@ -229,58 +229,58 @@ Partial Public Class frmWavePick2
                     qtyPickingDetail = qtyRequiredDetail
                 End If
 
-                Dim bvr As WELMETEC_Shipping.LotPickPrompt = oShipping.PickLotPrompt(dlid, locid, locBin, txtWavePick_Qty.Text)
+                Dim oLotPickPrompt As WELMETEC_Shipping.LotPickPrompt = oShipping.PickLotPrompt(dlid, locid, locBin, txtWavePick_Qty.Text)
                 ' Bin, lot and part errors end as ErrorNoRefresh. The caller then keeps the
                 ' current wave data, and focus goes to the field at fault.
-                If bvr.BinError IsNot Nothing Then
+                If oLotPickPrompt.BinError IsNot Nothing Then
                     SystemUtil.PlaySound(modCommonVariables.BAD_SOUND)
-                    SetWavePickMessage_Error(bvr.BinError)
-                    MsgBox(bvr.BinError)
+                    SetWavePickMessage_Error(oLotPickPrompt.BinError)
+                    MsgBox(oLotPickPrompt.BinError)
                     txtWavePick_Bin.Focus()
                     txtWavePick_Bin.SelectAll()
                     pickResult.lotResult = LotResultType.ErrorNoRefresh
                     Exit Function
                 End If
-                If bvr.LotError IsNot Nothing Then
+                If oLotPickPrompt.LotError IsNot Nothing Then
                     SystemUtil.PlaySound(modCommonVariables.BAD_SOUND)
-                    SetWavePickMessage_Error(bvr.LotError)
-                    MsgBox(bvr.LotError)
+                    SetWavePickMessage_Error(oLotPickPrompt.LotError)
+                    MsgBox(oLotPickPrompt.LotError)
                     txtWavePick_Qty.Focus()
                     txtWavePick_Qty.SelectAll()
                     pickResult.lotResult = LotResultType.ErrorNoRefresh
                     Exit Function
                 End If
-                If bvr.PartError IsNot Nothing Then
+                If oLotPickPrompt.PartError IsNot Nothing Then
                     SystemUtil.PlaySound(modCommonVariables.BAD_SOUND)
-                    SetWavePickMessage_Error(bvr.PartError)
-                    MsgBox(bvr.PartError)
+                    SetWavePickMessage_Error(oLotPickPrompt.PartError)
+                    MsgBox(oLotPickPrompt.PartError)
                     txtWavePick_Part.Focus()
                     pickResult.lotResult = LotResultType.ErrorNoRefresh
                     Exit Function
                 End If
                 ' A Cancel on any confirmation prompt ends the save as ErrorRefresh with the
                 ' prompt text as the message. OK lets the next check run.
-                If bvr.ErrorPrompt1 IsNot Nothing AndAlso MsgBox(bvr.ErrorPrompt1, MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
+                If oLotPickPrompt.ErrorPrompt1 IsNot Nothing AndAlso MsgBox(oLotPickPrompt.ErrorPrompt1, MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
                     SystemUtil.PlaySound(modCommonVariables.BAD_SOUND)
-                    pickResult.Message = bvr.ErrorPrompt1
+                    pickResult.Message = oLotPickPrompt.ErrorPrompt1
                     pickResult.lotResult = LotResultType.ErrorRefresh
                     Exit Function
                 End If
-                If bvr.ErrorPrompt2 IsNot Nothing AndAlso MsgBox(bvr.ErrorPrompt2, MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
+                If oLotPickPrompt.ErrorPrompt2 IsNot Nothing AndAlso MsgBox(oLotPickPrompt.ErrorPrompt2, MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
                     SystemUtil.PlaySound(modCommonVariables.BAD_SOUND)
-                    pickResult.Message = bvr.ErrorPrompt2
+                    pickResult.Message = oLotPickPrompt.ErrorPrompt2
                     pickResult.lotResult = LotResultType.ErrorRefresh
                     Exit Function
                 End If
-                If bvr.ErrorPrompt3 IsNot Nothing AndAlso MsgBox(bvr.ErrorPrompt3, MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
+                If oLotPickPrompt.ErrorPrompt3 IsNot Nothing AndAlso MsgBox(oLotPickPrompt.ErrorPrompt3, MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
                     SystemUtil.PlaySound(modCommonVariables.BAD_SOUND)
-                    pickResult.Message = bvr.ErrorPrompt3
+                    pickResult.Message = oLotPickPrompt.ErrorPrompt3
                     pickResult.lotResult = LotResultType.ErrorRefresh
                     Exit Function
                 End If
 
                 SetDefaultCursor()
-                Dim lotInfo As New frmPickOrderLotInfo(bvr, txtWavePick_Qty.Text, ddid, dlid, locid, locBin, False, -1)
+                Dim lotInfo As New frmPickOrderLotInfo(oLotPickPrompt, txtWavePick_Qty.Text, ddid, dlid, locid, locBin, False, -1)
                 If bRequireLocationID Then
                     lotInfo.FromLocationID = LocationID
                 End If

@@ -179,8 +179,8 @@ Public Class frmWavePickOrders
 
     Private Sub AddTransactionToList()
 
-        'fields we don't want to add to the detail table.
-        Dim arrFieldsToSkip() As String = {"DocNumber", "ClientName", "LocationName", "PONumber"}
+        'fields copied to the detail table.
+        Dim arrFieldsToKeep() As String = {"DocNumber", "ClientName", "LocationName", "PONumber"}
 
         Dim bSkip As Boolean = False
         Dim bConfirmLocationByUser As Boolean = False
@@ -191,14 +191,11 @@ Public Class frmWavePickOrders
             dsSelectedOrders = dsResult.Clone
             strColumnsInTable = "" 'reset our column accumulator
 
-            ' Despite its name, arrFieldsToSkip lists the only columns kept. Every column not
-            ' named there is queued for removal, so the wave table holds just DocNumber,
-            ' ClientName, LocationName and PONumber.
             For Each col As DataColumn In dsSelectedOrders.Tables(0).Columns
 
                 bSkip = True
 
-                For Each col2 As String In arrFieldsToSkip
+                For Each col2 As String In arrFieldsToKeep
                     If col.ColumnName = col2 Then
                         bSkip = False
                         Exit For
@@ -250,7 +247,7 @@ Public Class frmWavePickOrders
         ' drops the order.
         Dim iCurrentRow As Integer = dsSelectedOrders.Tables(0).Rows.Count - 1
 
-        For Each colName As String In arrFieldsToSkip
+        For Each colName As String In arrFieldsToKeep
 
             dsSelectedOrders.Tables(0).Rows(iCurrentRow).Item(colName) = dsResult.Tables(0).Rows(0).Item(colName)
 
@@ -366,8 +363,8 @@ Public Class frmWavePickOrders
         ' in the btnNext_click as to allow the initial creation of the "Pick" task to set the bin location
 
 
-        'fields we don't want to add to the detail table.
-        Dim arrFieldsToSkip() As String = {"DocNumber", "ClientName", "LocationName", "PONumber"}
+        'fields copied to the detail table.
+        Dim arrFieldsToKeep() As String = {"DocNumber", "ClientName", "LocationName", "PONumber"}
 
         Dim bSkip As Boolean = False
         Dim strColumnsInTable As String
@@ -380,7 +377,7 @@ Public Class frmWavePickOrders
 
                 bSkip = True
 
-                For Each col2 As String In arrFieldsToSkip
+                For Each col2 As String In arrFieldsToKeep
                     If col.ColumnName = col2 Then
                         bSkip = False
                         Exit For
@@ -420,7 +417,7 @@ Public Class frmWavePickOrders
         dsSelectedOrders.Tables(0).Rows.Add(NewRow)
 
         Dim iCurrentRow As Integer = dsSelectedOrders.Tables(0).Rows.Count - 1
-        For Each colName As String In arrFieldsToSkip
+        For Each colName As String In arrFieldsToKeep
 
             dsSelectedOrders.Tables(0).Rows(iCurrentRow).Item(colName) = dsResult.Tables(0).Rows(0).Item(colName)
         Next
@@ -704,13 +701,13 @@ Public Class frmWavePickOrders
         ' name as its text. That placeholder must not be sent to the warehouse service as a bin
         ' name.
         If cmbWHSLocation.Text.Trim.Length > 0 And cmbWHSLocation.Text <> "System.Data.DataRowView" Then
-            Dim bersult As Boolean = False
+            Dim bBinExists As Boolean = False
             If RequireLocationID Then
-                bersult = warehouseService.WarehouseLocationInLocationExists(cmbWHSLocation.Text, CInt(ClientLocationID))
+                bBinExists = warehouseService.WarehouseLocationInLocationExists(cmbWHSLocation.Text, CInt(ClientLocationID))
             Else
-                bersult = warehouseService.WarehouseLocationExists(cmbWHSLocation.Text)
+                bBinExists = warehouseService.WarehouseLocationExists(cmbWHSLocation.Text)
             End If
-            If bersult = True Then
+            If bBinExists = True Then
 
                 bPickBinExists = True
 

@@ -909,9 +909,9 @@ Public Class frmWavePickProducts
         ' and restored afterwards.
         If String.IsNullOrEmpty(Settings("ENABLE_WAVE_PICK_BIN_TYPE_FILTERING")) OrElse Settings("ENABLE_WAVE_PICK_BIN_TYPE_FILTERING").ToLower = "true" Then
             Cursor.Current = Cursors.Default
-            Dim dtBin As frmDynamicInput = New frmDynamicInput("Select BinType", "Please select a BinType to wave pick from.", True, frmDynamicInput.InputMode.WPBinType, "", Nothing)
-            dtBin.ShowDialog()
-            sSelectedBinTypeID = dtBin.DynamicInputValue
+            Dim binTypeDialog As frmDynamicInput = New frmDynamicInput("Select BinType", "Please select a BinType to wave pick from.", True, frmDynamicInput.InputMode.WPBinType, "", Nothing)
+            binTypeDialog.ShowDialog()
+            sSelectedBinTypeID = binTypeDialog.DynamicInputValue
             Cursor.Current = Cursors.WaitCursor
         End If
     End Sub
@@ -1030,21 +1030,21 @@ Public Class frmWavePickProducts
             End If
 
             'Check bin is not in use by another order.
-            Dim empty As String = oShip.ValidateOrderBin(showDlg.DynamicInputValue)
-            If (Not String.IsNullOrEmpty(empty) AndAlso empty.ToLower() = docNumber.ToLower()) Then
+            Dim assignedOrder As String = oShip.ValidateOrderBin(showDlg.DynamicInputValue)
+            If (Not String.IsNullOrEmpty(assignedOrder) AndAlso assignedOrder.ToLower() = docNumber.ToLower()) Then
                 If (MsgBox("This bin is already assigned to this order!. Continue?", MsgBoxStyle.YesNo) = MsgBoxResult.No) Then
                     Continue Do
                 End If
                 ' Reusing a bin already held by the same order is allowed once confirmed; clearing
                 ' the value lets the reservation below run.
-                empty = Nothing
-            ElseIf (Not String.IsNullOrEmpty(empty)) Then
-                MsgBox("This bin has already been assigned to order " & empty & ". Please select another bin.")
+                assignedOrder = Nothing
+            ElseIf (Not String.IsNullOrEmpty(assignedOrder)) Then
+                MsgBox("This bin has already been assigned to order " & assignedOrder & ". Please select another bin.")
                 Continue Do
             End If
 
 
-            If (String.IsNullOrEmpty(empty)) Then
+            If (String.IsNullOrEmpty(assignedOrder)) Then
                 If (showDlg.ckPrint.Checked) Then
                     ' The label quantity must be a whole number; "3" prints three labels.
                     If (Not IsNumeric(showDlg.txtLabelQty.Text) OrElse Not Int32.TryParse(showDlg.txtLabelQty.Text, Nothing)) Then

@@ -187,43 +187,43 @@ namespace CustomControls
             IntPtr pbitmap = new IntPtr();
             // The header goes into native memory because CreateDIBSection takes it as a pointer;
             // GPTR returns zero-filled memory.
-            IntPtr bbb = LocalAlloc(GPTR, (int)bmpheader.biSize);
-            Marshal.StructureToPtr(bmpheader, bbb, false);
+            IntPtr pInfoHeader = LocalAlloc(GPTR, (int)bmpheader.biSize);
+            Marshal.StructureToPtr(bmpheader, pInfoHeader, false);
 
             // pbitmap receives a pointer to the section's pixel memory, which is read after the
             // blit.
-            IntPtr section = CreateDIBSection(hDC, bbb, 0, ref pbitmap, IntPtr.Zero, 0);
+            IntPtr section = CreateDIBSection(hDC, pInfoHeader, 0, ref pbitmap, IntPtr.Zero, 0);
             // The header is read back after CreateDIBSection, and this copy is the one written
             // into the file.
-            BITMAPINFOHEADER MyNewBMP = (BITMAPINFOHEADER)Marshal.PtrToStructure(bbb, typeof(BITMAPINFOHEADER));
+            BITMAPINFOHEADER MyNewBMP = (BITMAPINFOHEADER)Marshal.PtrToStructure(pInfoHeader, typeof(BITMAPINFOHEADER));
 
             // The old object selected into the memory DC is kept so it can be selected back before
             // the section is deleted.
-            IntPtr myobject = SelectObject(hMemoryDC, section);
+            IntPtr hOldObject = SelectObject(hMemoryDC, section);
             // Copies from rect.X and rect.Y in the window DC to the origin of the section.
             BitBlt(hMemoryDC, 0, 0, ScreenWidth, ScreenHeight, hDC, rect.X, rect.Y, SRCCOPY);
 
-            byte[] dd = new byte[BufferSize];
-            Marshal.Copy(pbitmap, dd, 0, BufferSize);
+            byte[] pixels = new byte[BufferSize];
+            Marshal.Copy(pbitmap, pixels, 0, BufferSize);
 
-            BITMAPFILEHEADER myneweapp0 = new BITMAPFILEHEADER();
+            BITMAPFILEHEADER fileHeader = new BITMAPFILEHEADER();
             // The file size is the pixel bytes plus the 54 header bytes; 15000 pixel bytes give
             // 15054.
-            myneweapp0.bfSize = (uint)(BufferSize + 54);
-            myneweapp0.bfType = 19778;
-            myneweapp0.bfOffBits = 54;
-            myneweapp0.bfReserved1 = 0;
-            myneweapp0.bfReserved2 = 0;
+            fileHeader.bfSize = (uint)(BufferSize + 54);
+            fileHeader.bfType = 19778;
+            fileHeader.bfOffBits = 54;
+            fileHeader.bfReserved1 = 0;
+            fileHeader.bfReserved2 = 0;
             // 14 is the size of the packed file header; 14 plus the 40-byte info header gives the
             // 54-byte pixel offset used below.
-            int jj = 14;
+            int fileHeaderSize = 14;
 
-            byte[] filehdr = new byte[jj];
+            byte[] filehdr = new byte[fileHeaderSize];
 
             // The two reserved fields at offsets 6 to 9 stay zero from the array allocation.
-            BitConverter.GetBytes(myneweapp0.bfType).CopyTo(filehdr, 0);
-            BitConverter.GetBytes(myneweapp0.bfSize).CopyTo(filehdr, 2);
-            BitConverter.GetBytes(myneweapp0.bfOffBits).CopyTo(filehdr, 10);
+            BitConverter.GetBytes(fileHeader.bfType).CopyTo(filehdr, 0);
+            BitConverter.GetBytes(fileHeader.bfSize).CopyTo(filehdr, 2);
+            BitConverter.GetBytes(fileHeader.bfOffBits).CopyTo(filehdr, 10);
 
             byte[] btmp = new byte[BufferSize + 54];
             filehdr.CopyTo(btmp, 0);
@@ -236,12 +236,12 @@ namespace CustomControls
             Marshal.StructureToPtr(MyNewBMP, ha, false);
             Marshal.Copy(ha, filehdr, 0, Marshal.SizeOf(bmpheader));
             LocalFree(ha);
-            filehdr.CopyTo(btmp, jj);
-            dd.CopyTo(btmp, 54);
+            filehdr.CopyTo(btmp, fileHeaderSize);
+            pixels.CopyTo(btmp, 54);
 
             // Selecting the old object back releases the section from the DC, so the section
             // returned by SelectObject can be deleted.
-            DeleteObject(SelectObject(hMemoryDC, myobject));
+            DeleteObject(SelectObject(hMemoryDC, hOldObject));
             DeleteDC(hMemoryDC);
             ReleaseDC(hDC);
             return btmp;
@@ -283,31 +283,31 @@ namespace CustomControls
             bmpheader.biYPelsPerMeter = 2834;
 
             IntPtr pbitmap = new IntPtr();
-            IntPtr bbb = LocalAlloc(GPTR, (int)bmpheader.biSize);
-            Marshal.StructureToPtr(bmpheader, bbb, false);
+            IntPtr pInfoHeader = LocalAlloc(GPTR, (int)bmpheader.biSize);
+            Marshal.StructureToPtr(bmpheader, pInfoHeader, false);
 
-            IntPtr section = CreateDIBSection(hDC, bbb, 0, ref pbitmap, IntPtr.Zero, 0);
-            BITMAPINFOHEADER MyNewBMP = (BITMAPINFOHEADER)Marshal.PtrToStructure(bbb, typeof(BITMAPINFOHEADER));
+            IntPtr section = CreateDIBSection(hDC, pInfoHeader, 0, ref pbitmap, IntPtr.Zero, 0);
+            BITMAPINFOHEADER MyNewBMP = (BITMAPINFOHEADER)Marshal.PtrToStructure(pInfoHeader, typeof(BITMAPINFOHEADER));
 
-            IntPtr myobject = SelectObject(hMemoryDC, section);
+            IntPtr hOldObject = SelectObject(hMemoryDC, section);
             BitBlt(hMemoryDC, 0, 0, ScreenWidth, ScreenHeight, hDC, rect.X, rect.Y, SRCCOPY);
 
-            byte[] dd = new byte[BufferSize];
-            Marshal.Copy(pbitmap, dd, 0, BufferSize);
+            byte[] pixels = new byte[BufferSize];
+            Marshal.Copy(pbitmap, pixels, 0, BufferSize);
 
-            BITMAPFILEHEADER myneweapp0 = new BITMAPFILEHEADER();
-            myneweapp0.bfSize = (uint)(BufferSize + 54);
-            myneweapp0.bfType = 19778;
-            myneweapp0.bfOffBits = 54;
-            myneweapp0.bfReserved1 = 0;
-            myneweapp0.bfReserved2 = 0;
-            int jj = 14;
+            BITMAPFILEHEADER fileHeader = new BITMAPFILEHEADER();
+            fileHeader.bfSize = (uint)(BufferSize + 54);
+            fileHeader.bfType = 19778;
+            fileHeader.bfOffBits = 54;
+            fileHeader.bfReserved1 = 0;
+            fileHeader.bfReserved2 = 0;
+            int fileHeaderSize = 14;
 
-            byte[] filehdr = new byte[jj];
+            byte[] filehdr = new byte[fileHeaderSize];
 
-            BitConverter.GetBytes(myneweapp0.bfType).CopyTo(filehdr, 0);
-            BitConverter.GetBytes(myneweapp0.bfSize).CopyTo(filehdr, 2);
-            BitConverter.GetBytes(myneweapp0.bfOffBits).CopyTo(filehdr, 10);
+            BitConverter.GetBytes(fileHeader.bfType).CopyTo(filehdr, 0);
+            BitConverter.GetBytes(fileHeader.bfSize).CopyTo(filehdr, 2);
+            BitConverter.GetBytes(fileHeader.bfOffBits).CopyTo(filehdr, 10);
 
             byte[] btmp = new byte[BufferSize + 54];
             filehdr.CopyTo(btmp, 0);
@@ -318,10 +318,10 @@ namespace CustomControls
             Marshal.StructureToPtr(MyNewBMP, ha, false);
             Marshal.Copy(ha, filehdr, 0, Marshal.SizeOf(bmpheader));
             LocalFree(ha);
-            filehdr.CopyTo(btmp, jj);
-            dd.CopyTo(btmp, 54);
+            filehdr.CopyTo(btmp, fileHeaderSize);
+            pixels.CopyTo(btmp, 54);
 
-            DeleteObject(SelectObject(hMemoryDC, myobject));
+            DeleteObject(SelectObject(hMemoryDC, hOldObject));
             DeleteDC(hMemoryDC);
             ReleaseDC(hDC);
             return btmp;

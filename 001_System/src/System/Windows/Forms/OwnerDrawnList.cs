@@ -263,7 +263,7 @@ namespace System.Windows.Forms
             listItems = new System.Collections.ArrayList();
             vScroll = new VScrollBar();
             vScroll.Hide();
-            vScroll.ValueChanged += new EventHandler(vScrollcroll_ValueChanged);
+            vScroll.ValueChanged += new EventHandler(vScroll_ValueChanged);
             vScroll.Value = 0;
             this.Controls.Add(vScroll);
 
@@ -637,7 +637,7 @@ namespace System.Windows.Forms
 
         }
 
-        private void vScrollcroll_ValueChanged(System.Object sender, System.EventArgs e)
+        private void vScroll_ValueChanged(System.Object sender, System.EventArgs e)
         {
             // Refresh paints at once, so a scroll shows without waiting for the message queue.
             this.Refresh();

@@ -44,7 +44,7 @@ namespace System.Windows.Forms {
 			listItems = new ArrayList();
 			vScroll = new VScrollBar();
 			vScroll.Hide();
-			vScroll.ValueChanged+=new EventHandler(vScrollcroll_ValueChanged);
+			vScroll.ValueChanged+=new EventHandler(vScroll_ValueChanged);
 			vScroll.Value=0;
 			Controls.Add(vScroll);
 
@@ -425,7 +425,7 @@ namespace System.Windows.Forms {
 			vScroll.Value = vScroll.Value;
 		}
 
-        private void vScrollcroll_ValueChanged(object sender, EventArgs e)
+        private void vScroll_ValueChanged(object sender, EventArgs e)
         {
             // Refresh repaints at once, so the rows follow the scrollbar as it moves.
             Refresh();
