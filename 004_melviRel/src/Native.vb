@@ -859,9 +859,9 @@ Public Class PictureBoxEx
         Dim hOld As IntPtr = SelectObject(hDest, hDib)
         ' WM_PAINT
         OpenNETCF.Win32.Win32Window.SendMessage(GetHwnd(), 15, 0, 0)
-        ' 13369376 equals SRCCOPY (&HCC0020). Copying the window into the 1-bit DIB reduces every
+        ' SRCCOPY copies the window as it is. Copying the window into the 1-bit DIB reduces every
         ' pixel to one of the two palette entries.
-        Dim res As Integer = BitBlt(hDest, 0, 0, Me.bmp.Width, Me.bmp.Height, hDesk, 0, 0, UInt32.Parse("13369376"))
+        Dim res As Integer = BitBlt(hDest, 0, 0, Me.bmp.Width, Me.bmp.Height, hDesk, 0, 0, CUInt(SRCCOPY))
 
         Dim bits(Me.bitsSize - 1) As Byte
         System.Runtime.InteropServices.Marshal.Copy(pBits, bits, 0, bits.Length)

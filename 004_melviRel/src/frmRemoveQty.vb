@@ -124,7 +124,7 @@ Public Class frmRemoveQty
 
                 ' Focus set here can be replaced by the default-type block below, which selects a
                 ' tab and moves focus again.
-                If TabControl1.SelectedIndex = 0 Then
+                If TabControl1.SelectedIndex = TAB_ITEM Then
                     cmbClient.Focus()
                 Else
                     cmbClientLots.Focus()
@@ -142,7 +142,7 @@ Public Class frmRemoveQty
                 cmbClientLots.Visible = False
                 cmbLocationLots.Visible = False
 
-                If TabControl1.SelectedIndex = 0 Then
+                If TabControl1.SelectedIndex = TAB_ITEM Then
                     cmbPartNumber.Focus()
                 Else
                     cmbPartNumberLots.Focus()
@@ -164,7 +164,7 @@ Public Class frmRemoveQty
             cmbLocationLots.Visible = False
 
 
-            If TabControl1.SelectedIndex = 0 Then
+            If TabControl1.SelectedIndex = TAB_ITEM Then
                 cmbPartNumber.Focus()
             Else
                 cmbPartNumberLots.Focus()
@@ -846,7 +846,7 @@ Public Class frmRemoveQty
 
         ' Index 0 is Items. Any other page, Assets or Lots, copies the Items picks into the Lots
         ' combos.
-        If TabControl1.SelectedIndex = 0 Then
+        If TabControl1.SelectedIndex = TAB_ITEM Then
             cmbClient.SelectedValue = cmbClientLots.SelectedValue
             cmbLocation.SelectedValue = cmbLocationLots.SelectedValue
         Else

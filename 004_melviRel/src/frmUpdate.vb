@@ -139,7 +139,7 @@ Public Class frmUpdate
             Return
         End Try
 
-        ReDim dataBuffer(65536)
+        ReDim dataBuffer(DataBlockSize)
         maxVal = Fix(m_resp.ContentLength)
         pbFileProgress.Invoke(New EventHandler(AddressOf SetFileProgressMax))
 
