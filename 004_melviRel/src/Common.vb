@@ -500,7 +500,7 @@ Public Class Common
                     Application.DoEvents()
                     Dim strFilePath As String = oUpdate.GetUrl(strDeviceCode, strDeviceUID, strItemName)
 
-                    frm.DownloadFile(strFilePath, iFileCount, CInt(iTotalFiles), strDestFilePath)
+                    frm.DownloadFile(strFilePath, iFileCount, iTotalFiles, strDestFilePath)
                     While frm.bInProgress = True
                         Application.DoEvents()
                         System.Threading.Thread.Sleep(200)
@@ -594,7 +594,7 @@ Public Class Common
                         Application.DoEvents()
                         Dim strFilePath As String = oUpdate.GetUrl(strDeviceCode, strDeviceID, strFileName)
 
-                        frm.DownloadFile(strFilePath, i, CInt(iCount), strDestination)
+                        frm.DownloadFile(strFilePath, i, iCount, strDestination)
 
                         While frm.bInProgress = True
                             System.Threading.Thread.Sleep(200)

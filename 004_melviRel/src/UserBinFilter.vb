@@ -240,8 +240,7 @@ Public Class UserBinFilter
     End Function
 
     Private Shared Function FormatBin(ByVal bin As String) As String
-        Dim temp As String = bin.TrimEnd()
-        Return temp
+        Return bin.TrimEnd()
     End Function
 
     ''' <summary>

@@ -98,8 +98,7 @@ Partial Public Class frmWavePick2
     ''' </summary>
     Public ReadOnly Property drCurrentWavePick_PickCartName As String
         Get
-            Dim pickCartName As String = Convert.ToString(drCurrentWavePick("PickCart_WHName"))
-            Return pickCartName
+            Return Convert.ToString(drCurrentWavePick("PickCart_WHName"))
         End Get
     End Property
 

@@ -17,14 +17,12 @@ Partial Public Class frmWavePick2
         Get
             ' PickCart_WarehouseLocationID must not be DBNull, because Convert.ToInt32 throws
             ' InvalidCastException on it.
-            Dim result As Integer = Convert.ToInt32(drCurrentWavePick("PickCart_WarehouseLocationID"))
-            Return result
+            Return Convert.ToInt32(drCurrentWavePick("PickCart_WarehouseLocationID"))
         End Get
     End Property
     Public ReadOnly Property drCurrentWavePick_TaskName() As String
         Get
-            Dim result As String = Convert.ToString(drCurrentWavePick("TaskName"))
-            Return result
+            Return Convert.ToString(drCurrentWavePick("TaskName"))
         End Get
     End Property
 

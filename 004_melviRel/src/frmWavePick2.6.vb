@@ -346,8 +346,7 @@ Partial Public Class frmWavePick2
             toteFilter = String.Format("AND ToteBinName = '{0}'", CStr(drTotal("ToteBinName")).Replace("'", "''"))
         End If
         Dim filter As String = String.Format("WarehouseLocationID = {0} AND PartID = {1} {2}", drTotal("WarehouseLocationID"), drTotal("PartID"), toteFilter)
-        Dim result As DataRow() = dsWavePick.Tables(1).Select(filter)
-        Return result
+        Return dsWavePick.Tables(1).Select(filter)
     End Function
 
     ''' <summary>

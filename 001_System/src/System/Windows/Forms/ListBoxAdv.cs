@@ -596,8 +596,7 @@ namespace System.Windows.Forms
         private Color BackgroundImageColor(Image image)
         {
             Bitmap tempBitmap = new Bitmap(image);
-            Color bimapColor = tempBitmap.GetPixel(0, 0);
-            return bimapColor;
+            return tempBitmap.GetPixel(0, 0);
         }
         private int GetItemHeight()
         {
@@ -670,8 +669,7 @@ namespace System.Windows.Forms
             {
                 get
                 {
-                    ListItemAdv item = (ListItemAdv)List[index];
-                    return item;
+                    return (ListItemAdv)List[index];
                 }
                 set
                 {

@@ -256,8 +256,7 @@ namespace System.Windows.Forms
         {
             System.Drawing.Bitmap bitmap = new System.Drawing.Bitmap(image);
 
-            System.Drawing.Color pixel = bitmap.GetPixel(0, 0);
-            return pixel;
+            return bitmap.GetPixel(0, 0);
         }
 
         /// <summary>
@@ -368,8 +367,7 @@ namespace System.Windows.Forms
             {
                 get
                 {
-                    ListItemMobile _item = ((ListItemMobile)(this.List[index]));
-                    return _item;
+                    return (ListItemMobile)this.List[index];
                 }
 
                 // The setter stores the item as it is and skips parent, size and mode setup and
