@@ -823,7 +823,7 @@ Public Class SystemUtil
                                         ColWidth = keptColSizes(memberName.ToLower) 'allow current grid width to override setting
                                     ElseIf splits.Length > colWidthIndex Then
                                         ' A width that is not a number falls back to defaultWidth
-                                        ' or the header length.
+                                        ' or the measured header width.
                                         Try
                                             ColWidth = Integer.Parse(splits(colWidthIndex))
                                         Catch ex As Exception

@@ -265,7 +265,7 @@ Partial Public Class frmReplenishmentsAdv
             Else
                 If Me.Session.Parts.ContainsKey(PartToString.ToUpper) Then
                     Dim AvailQuant As String = Nothing
-                    ' When the session has any carts, the quantity on this cart is shown.
+                    ' When the session has carts and a cart was given, the quantity on this cart is shown.
                     ' Otherwise the outstanding session quantity is shown, which is picked minus
                     ' replenished. Example: 8 picked and 3 replenished shows 5.
                     If Me.Session.Carts.Count > 0 AndAlso Not String.IsNullOrEmpty(CartFromString) Then

@@ -108,8 +108,7 @@ namespace System.Windows.Forms
         }
 
         /// <summary>
-        /// Greedy word wrap on single spaces. A word wider than the limit gets a line to itself,
-        /// and if the first word is already too wide, an empty first line comes before it.
+        /// Greedy word wrap on single spaces. A word wider than the limit gets a line to itself.
         /// </summary>
         public string[] WrapText(string Text, System.Drawing.Font Font, Graphics Graphics, int MaxWidth)
         {
