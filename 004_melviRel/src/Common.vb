@@ -485,7 +485,6 @@ Public Class Common
 
                 If System.IO.Directory.Exists(strSourceFilePath) = False Then
                     bUpdate = False
-                    bUpdateRequired = False
                 End If
 
                 If bUpdate = True Then
@@ -721,9 +720,13 @@ Public Class Common
                     Case "%DESKTOP%"
                         strDest = strDest.Replace(mcx(0).Value, GetSpecialFolderPath(OpenNETCF.Environment2.SpecialFolder.Desktop))
                     Case "%SYSTEMDRIVE%"
-                        'intentionally left blank.
+                        ' The device has no drive letters: the path starts at the root.
+                        strDest = strDest.Replace(mcx(0).Value, "")
                     Case "%STORAGE%"
                         strDest = strDest.Replace(mcx(0).Value, GetStorageDirectory.TrimEnd("\"c))
+                    Case Else
+                        ' An unknown token is left in the path, which then names no folder.
+                        bContinue = False
                 End Select
             Else
                 bContinue = False

@@ -138,9 +138,9 @@ Public Class frmBlindCount
             Me.Close()
         Else
             Dim cntConfirm As New frmCntConfirm()
-            If ((Settings("CYCLE_COUNT_NO_SIGN").ToLower() = "true") OrElse cntConfirm.ShowDialog() = Windows.Forms.DialogResult.OK) Then
+            If (cntConfirm.ShowDialog() = Windows.Forms.DialogResult.OK) Then
                 ' The count is closed on the server only when the confirm form holds signature
-                ' bytes.
+                ' bytes. With CYCLE_COUNT_NO_SIGN the form skips signing and holds its blank bytes.
                 If cntConfirm.bytes IsNot Nothing AndAlso cntConfirm.bytes.Length > 0 Then
                     oCycle.CloseCycleCount(CycleCountID, cntConfirm.bytes)
                 End If

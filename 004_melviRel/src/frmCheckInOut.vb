@@ -1376,25 +1376,27 @@ TrackOutSelIndex:
                 Next
             End If
 
-            ' The client dialog's value is stored in ClientLocationID and kept for the rest of the
-            ' form's life, so this prompt appears at most once per session.
+            ' A location chosen below is stored in ClientLocationID and kept for the rest of the
+            ' form's life, so once one is chosen these prompts are not shown again.
+            Dim iClientID As Integer = 0
             If ClientLocationID <= 0 Then
                 'Select Client
                 Dim frm As New frmDynamicInput("Client Select", "Select Client", True, frmDynamicInput.InputMode.DepotClientSelect, String.Empty, Nothing)
                 frm.ShowDialog()
-                ClientLocationID = Convert.ToInt32(frm.DynamicInputValue)
+                If frm.DialogResult = Windows.Forms.DialogResult.OK Then iClientID = Convert.ToInt32(frm.DynamicInputValue)
                 frm.Dispose()
             End If
 
             ' The location prompt runs only when a client was chosen and no location was found
             ' yet. If the dialog is cancelled, the bin is still created with the ID found so far.
-            If ClientLocationID > 0 And iWarehouseLocationID <= 0 Then
+            If iClientID > 0 And iWarehouseLocationID <= 0 Then
 
                 Dim frm2 As New frmDynamicInput("Location Select", "Select Location", True, frmDynamicInput.InputMode.DepotLocationSelect, String.Empty, Nothing)
-                frm2.ClientID = ClientLocationID
+                frm2.ClientID = iClientID
                 frm2.ShowDialog()
                 If frm2.DialogResult = Windows.Forms.DialogResult.OK Then
                     iWarehouseLocationID = Convert.ToInt32(frm2.DynamicInputValue)
+                    ClientLocationID = iWarehouseLocationID
                 End If
                 frm2.Dispose()
             End If

@@ -153,15 +153,15 @@ Public Class frmPreList : Implements frmBaseInterface
             Dim PartName As String = Convert.ToString(row("PartName"))
 
             Dim scPart As WELMETEC_Parts.parts = WS.Parts
-            ' PartID is resolved from the part name only while it is zero or negative. Once set,
-            ' it is kept when another row is selected.
-            If Me.PartID = 0 OrElse Me.PartID < 0 Then
+            ' PartID is resolved from the part name while it is zero or negative, and on every
+            ' selection when the list holds a whole document, whose rows may be of other parts.
+            If Me.PartID = 0 OrElse Me.PartID < 0 OrElse Me.DocumentDetailID <= 0 Then
                 Me.PartID = CInt(scPart.PartID(PartName))
             End If
             If bIsReceiving Then
                 If (modCommonVariables.Settings("BIN_LOOKUP_ASSETS_DETAIL").ToLower = "true" AndAlso scPart.PartRequires(Convert.ToInt32(Me.PartID)) = WELMETEC_Parts.PartType.Asset) OrElse _
                    (modCommonVariables.Settings("BIN_LOOKUP_LOTS_DETAIL").ToLower = "true" AndAlso scPart.PartRequires(Convert.ToInt32(Me.PartID)) = WELMETEC_Parts.PartType.Lot) Then
-                    If scPart.PartRequires(Convert.ToInt32(Me.PartID)) = WELMETEC_Parts.PartType.Asset Then
+                    If scPart.PartRequires(Convert.ToInt32(Me.PartID)) = WELMETEC_Parts.PartType.Lot Then
 
                         If modCommonVariables.Settings("INVENTORY_REQUIRE_LOCATION").ToLower = "true" AndAlso Me.ClientLocationID > 0 Then
                             ds = scPart.LotWarehouseLocationsByLocation(PartName, Me.ClientLocationID)
@@ -169,7 +169,7 @@ Public Class frmPreList : Implements frmBaseInterface
                             ds = scPart.LotWarehouseLocations(PartName)
                         End If
                     End If
-                    If scPart.PartRequires(Convert.ToInt32(Me.PartID)) = WELMETEC_Parts.PartType.Lot Then
+                    If scPart.PartRequires(Convert.ToInt32(Me.PartID)) = WELMETEC_Parts.PartType.Asset Then
 
                         If modCommonVariables.Settings("INVENTORY_REQUIRE_LOCATION").ToLower = "true" AndAlso Me.ClientLocationID > 0 Then
                             ds = scPart.AssetWarehouseLocationsByLocation(PartName, Me.ClientLocationID)
@@ -328,7 +328,7 @@ Public Class frmPreList : Implements frmBaseInterface
         Dim dt As DataTable = CType(Me.BinsDataGrid.DataSource, DataTable)
 
         ' When bReturnValue is False, no text is written, but focus is still handed back below.
-        If bReturnValue AndAlso dt.Rows.Count > 0 AndAlso dt.Columns.Count > 0 Then
+        If bReturnValue AndAlso dt IsNot Nothing AndAlso dt.Rows.Count > 0 AndAlso dt.Columns.Count > 0 Then
             If Me.BinsDataGrid.CurrentCell.RowNumber < dt.Rows.Count AndAlso Me.BinsDataGrid.CurrentCell.ColumnNumber < dt.Columns.Count Then
                 ' The returned text is the value in the first column of the selected bin row.
                 If Not Me.BinsDataGrid(Me.BinsDataGrid.CurrentCell.RowNumber, 0) Is Nothing Then

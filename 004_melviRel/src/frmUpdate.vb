@@ -168,27 +168,28 @@ Public Class frmUpdate
         If Not bDownloadCancelled Then
 
             Dim cnt As Integer
-            ' try to end the read...
+            ' try to end the read... Cancel closes the streams, so the write and the next read
+            ' may fail as well.
             Try
                 cnt = m_resp.GetResponseStream().EndRead(res)
+                ' write what was read
+                m_fs.Write(dataBuffer, 0, cnt)
+                ' if there's more data, read it
+                pbVal = pbVal + cnt
+                pbFileProgress.Invoke(New EventHandler(AddressOf UpdateFileProgressValue))
+
+                If cnt > 0 Then
+                    m_resp.GetResponseStream().BeginRead(dataBuffer, 0, DataBlockSize, AddressOf OnDataRead, Me)
+                Else
+                    ' if no more data, invoke a callback to close everything
+                    Me.Invoke(New EventHandler(AddressOf AllDone))
+
+                End If
             Catch ex As Exception
                 Log.Info("frmUpdate OnDataRead", ex)
                 bInProgress = False
                 Return
             End Try
-            ' write what was read
-            m_fs.Write(dataBuffer, 0, cnt)
-            ' if there's more data, read it
-            pbVal = pbVal + cnt
-            pbFileProgress.Invoke(New EventHandler(AddressOf UpdateFileProgressValue))
-
-            If cnt > 0 Then
-                m_resp.GetResponseStream().BeginRead(dataBuffer, 0, DataBlockSize, AddressOf OnDataRead, Me)
-            Else
-                ' if no more data, invoke a callback to close everything
-                Me.Invoke(New EventHandler(AddressOf AllDone))
-
-            End If
         End If
     End Sub
 

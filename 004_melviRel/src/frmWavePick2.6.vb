@@ -230,14 +230,15 @@ Partial Public Class frmWavePick2
                 End If
 
                 Dim oLotPickPrompt As WELMETEC_Shipping.LotPickPrompt = oShipping.PickLotPrompt(dlid, locid, locBin, txtWavePick_Qty.Text)
-                ' Bin, lot and part errors end as ErrorNoRefresh. The caller then keeps the
-                ' current wave data, and focus goes to the field at fault.
+                ' Bin, lot and part errors end as ErrorNoRefresh with the error as the message. The
+                ' caller then keeps the current wave data, and focus goes to the field at fault.
                 If oLotPickPrompt.BinError IsNot Nothing Then
                     SystemUtil.PlaySound(modCommonVariables.BAD_SOUND)
                     SetWavePickMessage_Error(oLotPickPrompt.BinError)
                     MsgBox(oLotPickPrompt.BinError)
                     txtWavePick_Bin.Focus()
                     txtWavePick_Bin.SelectAll()
+                    pickResult.Message = oLotPickPrompt.BinError
                     pickResult.lotResult = LotResultType.ErrorNoRefresh
                     Exit Function
                 End If
@@ -247,6 +248,7 @@ Partial Public Class frmWavePick2
                     MsgBox(oLotPickPrompt.LotError)
                     txtWavePick_Qty.Focus()
                     txtWavePick_Qty.SelectAll()
+                    pickResult.Message = oLotPickPrompt.LotError
                     pickResult.lotResult = LotResultType.ErrorNoRefresh
                     Exit Function
                 End If
@@ -255,6 +257,7 @@ Partial Public Class frmWavePick2
                     SetWavePickMessage_Error(oLotPickPrompt.PartError)
                     MsgBox(oLotPickPrompt.PartError)
                     txtWavePick_Part.Focus()
+                    pickResult.Message = oLotPickPrompt.PartError
                     pickResult.lotResult = LotResultType.ErrorNoRefresh
                     Exit Function
                 End If

@@ -239,6 +239,16 @@ namespace Controls.Tests
             Assert.False(first.Checked);
         }
 
+        [Fact]
+        public void AMobileListSizedThroughSizeKeepsItsHeightWithoutTheScrollbar()
+        {
+            var list = new MobileList { Size = new Size(240, 200), ItemHeight = 48 };
+            list.Items.Add("Bin: A1");
+            list.ShowScrollbar = false;
+            list.RefreshItems();
+            Assert.Equal(200, list.Height);
+        }
+
         static ScanBox NewPartBox(Form form)
         {
             var box = new ScanBox();

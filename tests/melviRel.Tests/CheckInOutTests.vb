@@ -167,14 +167,16 @@ Public Class CheckInOutTests
     Public Sub CheckInOut_ClientAndOtherUserBinsAreNamedAfterThem()
         Dim f As frmCheckInOut = Open()
         Assert.Equal(New String() {"Client Select", "Location Select"},
-                     CheckOut(f, "PROC-IN", "Client", "Borealis Labs", "BAT-16", "4", choices:={"Client Select", 2, "Location Select", 2}).ToArray())
+                     CheckOut(f, "PROC-IN", "Client", "Borealis Labs", "BAT-16", "4", choices:={"Client Select", 2, "Location Select", 3}).ToArray())
         Assert.Equal(4D, Qty("CLIENT-Borealis Labs", "BAT-16"))
-        Assert.True(WS.Warehouse().WarehouseLocationInLocationExists("CLIENT-Borealis Labs", 2))
-        ' The client's bin is found again for the check-in, and clerk1's bin is made without asking again.
+        Assert.True(WS.Warehouse().WarehouseLocationInLocationExists("CLIENT-Borealis Labs", 3))
+        ' The client's bin is found again for the check-in, and clerk1's bin is made without asking again, in the
+        ' location chosen (not the client's number).
         Assert.Empty(CheckIn(f, "Client", "Borealis Labs", "PROC-IN", "BAT-16", "1"))
         Assert.Equal(3D, Qty("CLIENT-Borealis Labs", "BAT-16"))
         Assert.Empty(CheckOut(f, "PROC-IN", "Other User", "clerk1", "BAT-16", "2"))
         Assert.Equal(2D, Qty("USER-clerk1", "BAT-16"))
+        Assert.True(WS.Warehouse().WarehouseLocationInLocationExists("USER-clerk1", 3))
     End Sub
 
     <Fact>

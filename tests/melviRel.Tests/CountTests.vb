@@ -122,6 +122,14 @@ Public Class CountTests
         Assert.Equal(syr, OnHand(2, 2))
         Assert.Equal(2D, NotFound(2, 2))
         Assert.Equal("Closed", Rows("CycleCounts").Last().Element("Status").Value)
+
+        ' With signing turned off the next bin's count is closed without the confirmation.
+        Settings = New DeviceSettings(dsACTIVE_USER.Tables("Settings").Rows(0)(0) & ";CYCLE_COUNT_NO_SIGN=true", Nothing)
+        Assert.Empty(Answer(Sub() Scan(blind, "txtBin", "A-01-01")))
+        Find(blind, "txtPN").Text = "GLV-100"
+        Scan(blind, "txtQty", OnHand(1, 1).ToString())
+        Assert.Empty(Answer(Sub() Click(blind, "cmdDone_Click")))
+        Assert.Equal("Closed", Rows("CycleCounts").Last().Element("Status").Value)
     End Sub
 
     <Fact>

@@ -136,3 +136,26 @@ Public Class StorageTests
         End Try
     End Sub
 End Class
+
+Public Class ScreenCaptureTests
+
+    ' The captures of the splash screen (24 bits) and of an error report (16 bits) as bitmap files.
+    <Fact>
+    Public Sub EachRowOfACaptureIsPaddedToFourBytes()
+        Dim file As String = Path.GetTempFileName()
+        Dim odd As New System.Drawing.Rectangle(0, 0, 3, 2)
+        Try
+            Assert.True(CustomControls.Drawing.ScreenCapture(IntPtr.Zero, file, odd))
+            Dim bytes As Byte() = IO.File.ReadAllBytes(file)
+            Assert.Equal(54 + 2 * 12, bytes.Length)          ' rows of 9 bytes padded to 12
+            Assert.Equal(bytes.Length, BitConverter.ToInt32(bytes, 2))
+            Using bmp As New System.Drawing.Bitmap(file)
+                Assert.Equal(New System.Drawing.Size(3, 2), bmp.Size)
+            End Using
+            Assert.True(CustomControls.Drawing.ScreenCapture(IntPtr.Zero, file, odd, CustomControls.BitSizes.Bit16))
+            Assert.Equal(54 + 2 * 8, IO.File.ReadAllBytes(file).Length)   ' rows of 6 bytes padded to 8
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+End Class

@@ -183,6 +183,37 @@ Public Class DeviceUpdateTests
     End Sub
 
     <Fact>
+    Public Sub SplashUpdate_AFileForAFolderTheDeviceLacksIsSkippedAndTheNewListStillSaved()
+        Dim v As String = Path.Combine(Versions, "9.0.0.0")
+        Directory.CreateDirectory(v)
+        Try
+            File.Copy(Path.Combine(Versions, "2.0.1.0/melviRel_WCE4.ARMV4.CAB"), Path.Combine(v, "melviRel_WCE4.ARMV4.CAB"))
+            File.WriteAllText(Path.Combine(v, "eTrackVersion.xml"), VersionFile("9.00", "2.00", "9.00").Replace("</files>",
+                "<file><filename>Extra.txt</filename><destination>%STORAGE%\NoSuchFolder\Extra.txt</destination><release>9.00</release></file></files>"))
+            CardFiles(VersionFile("2.00", "2.00", "2.00"))
+            Dim said As List(Of String) = Nothing
+            Assert.Equal("Upgrade Complete", SplashUpdate(said))
+            Dim x As New XmlDocument()
+            x.Load(Path.Combine(Card, "eTrackVersion.xml"))
+            Assert.Equal("9.00", x.DocumentElement.GetAttribute("releaseNumber"))
+        Finally
+            Directory.Delete(v, True)
+            CardFiles(Nothing)
+        End Try
+    End Sub
+
+    ''' <summary>The tokens of a file's destination: the device's root drive is dropped, an unknown one is left.</summary>
+    <Fact>
+    Public Sub Update_DestinationTokensEndWithoutHanging()
+        Dim fixup As MethodInfo = GetType(Common).GetMethod("FixupPath", BindingFlags.NonPublic Or BindingFlags.Static)
+        Dim drive = Threading.Tasks.Task.Run(Function() CStr(fixup.Invoke(Nothing, {"%SYSTEMDRIVE%\Windows\Extra.dll"})))
+        Dim unknown = Threading.Tasks.Task.Run(Function() CStr(fixup.Invoke(Nothing, {"%OTHER%\Extra.dll"})))
+        Assert.True(Threading.Tasks.Task.WaitAll({drive, unknown}, 10000))
+        Assert.Equal("\Windows\Extra.dll", drive.Result)
+        Assert.Equal("%OTHER%\Extra.dll", unknown.Result)
+    End Sub
+
+    <Fact>
     Public Sub SplashUpdate_SameRelease_FindsNoUpdates()
         CardFiles(VersionFile("2.01", "2.00", "2.00"))
         Dim said As List(Of String) = Nothing

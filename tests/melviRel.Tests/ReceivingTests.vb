@@ -6,7 +6,7 @@ Imports melviRel
 ''' <summary>
 ''' Receiving (frmPOReceive2, frmPOReceive, the Receiving sub menu) and Receive Pre Assets against the server
 ''' stand-in, from the menu as the user opens them; purchase orders of the seed: PO-1001 (item, lot, asset lines),
-''' PO-1002 and PO-1006 (pre-received assets), PO-1003 (master of PO-1003-A and -B), PO-1004 and PO-1005 for the rules.
+''' PO-1002, PO-1006 and PO-1007 (pre-received assets), PO-1003 (master of PO-1003-A and -B), PO-1004 and PO-1005 for the rules.
 ''' Each test uses its own order lines, and quantities in shared bins are compared with what was there before.
 ''' </summary>
 <Collection("WarehouseServer")>
@@ -436,5 +436,28 @@ Public Class ReceivingTests
         Assert.Equal("SAVED...", Message(pre))
         Assert.Equal(Row("Bins", "WHName", "B-02-01-P1").Element("WarehouseLocationID").Value, Row("Assets", "SerialNumber", "PMP1003").Element("WarehouseLocationID").Value)
         Assert.Empty(Drive(Sub() pre.Close()))
+
+        ' A pre-list of the whole order lists for the row chosen the bins of that row's part.
+        pre = New frmReceivePreReceivedAssets()
+        pre.Show()
+        Enter(pre, "txtPO", "PO-1007", "txtPO_KeyPress_1")
+        Click(pre, "picLookup_Click")
+        list = Application.OpenForms.OfType(Of frmPreList)().Single()
+        list.PreListDataGrid.CurrentCell = New DataGridCell(1, 0)
+        Dim bins As String() = CType(list.BinsDataGrid.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("WHName"))).ToArray()
+        Assert.Equal("SC1001", CType(list.PreListDataGrid.DataSource, DataTable).Rows(1)("SerialNumber"))
+        Assert.Equal(New String() {"W-02-01"}, bins)
+        Click(list, "OkButton_Click")
+        Drive(Sub() pre.Close(), Press("Yes"))
+
+        ' With nothing pre-received the list is empty, and OK only hands back the focus.
+        pre = New frmReceivePreReceivedAssets()
+        pre.Show()
+        Assert.Equal("", String.Join("|", Drive(Sub() Enter(pre, "txtPO", "PO-1001", "txtPO_KeyPress_1"))))
+        Click(pre, "picLookup_Click")
+        list = Application.OpenForms.OfType(Of frmPreList)().Single()
+        Click(list, "OkButton_Click")
+        Assert.True(list.IsDisposed)
+        Drive(Sub() pre.Close(), Press("Yes"))
     End Sub
 End Class

@@ -154,6 +154,11 @@ Public Class WavePickTests
             Assert.Equal(bolt2 - 6, Stock("52", "11"))
             Scan(f, "txtWavePick_Part", "GEL-500")
             Assert.Equal("Scan any lot number (qty req 4): GEL-500", Guide(f))
+            ' A lot that another picker has just taken out of the bin is refused by the server, and not shown as picked.
+            WS.Warehouse().MoveLot2("GEL-500", "W-01-02", "W-01-01", "G-2501", 10, Nothing)
+            Assert.Equal("Lot Qty | Lot G-2501 is not in bin W-01-02.", Scan(f, "txtWavePick_Qty", "G-2501", Entering("4")))
+            Assert.StartsWith("Error picking lot: Lot G-2501 is not in bin W-01-02.", Find(f, "lblWavePick_Error").Text)
+            WS.Warehouse().MoveLot2("GEL-500", "W-01-01", "W-01-02", "G-2501", 10, Nothing)
             Assert.Equal("Lot Qty | Wave WAVE-01 is complete.", Scan(f, "txtWavePick_Qty", "G-2501", Entering("4")))
             Assert.Equal(gel - 4, Stock("52", "12", "11"))
             Assert.Equal("This wave is completed. Would you like to pick another wave?", Find(f, "lblDonePicking_NextQuestion").Text)

@@ -91,10 +91,9 @@ namespace CustomControls
             // An empty result gives null rather than an exception from the Bitmap constructor.
             if (MyData1.Length > 0)
             {
-                // The stream is closed straight after the Bitmap is built from it.
+                // The stream stays open: the Bitmap reads from it for as long as it lives.
                 MemoryStream ms = new MemoryStream(MyData1);
                 Bitmap BIT = new Bitmap(ms);
-                ms.Close();
                 return BIT;
             }
             else
@@ -177,9 +176,9 @@ namespace CustomControls
             bmpheader.biHeight = ScreenHeight;
             bmpheader.biWidth = ScreenWidth;
             bmpheader.biPlanes = 1;
-            // The pixel byte count is height * width * bits / 8 with no extra bytes per row; for
-            // example 100 x 50 at 24 bits gives 15000 bytes.
-            int BufferSize = bmpheader.biHeight * bmpheader.biWidth * bmpheader.biBitCount / 8;
+            // The pixel byte count is height times the row size, each row padded to a multiple of
+            // four bytes; for example 100 x 50 at 24 bits gives 15000 bytes, and 101 x 50 gives 15200.
+            int BufferSize = bmpheader.biHeight * ((bmpheader.biWidth * bmpheader.biBitCount + 31) / 32 * 4);
             bmpheader.biSizeImage = (uint)BufferSize;
             bmpheader.biXPelsPerMeter = 2834;
             bmpheader.biYPelsPerMeter = 2834;
@@ -277,7 +276,7 @@ namespace CustomControls
             bmpheader.biWidth = ScreenWidth;
             bmpheader.biPlanes = 1;
             // For example 100 x 50 at 16 bits gives 10000 bytes.
-            int BufferSize = bmpheader.biHeight * bmpheader.biWidth * bmpheader.biBitCount / 8;
+            int BufferSize = bmpheader.biHeight * ((bmpheader.biWidth * bmpheader.biBitCount + 31) / 32 * 4);
             bmpheader.biSizeImage = (uint)BufferSize;
             bmpheader.biXPelsPerMeter = 2834;
             bmpheader.biYPelsPerMeter = 2834;

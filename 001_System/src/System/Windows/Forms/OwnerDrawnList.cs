@@ -113,6 +113,7 @@ namespace System.Windows.Forms
         private System.Drawing.Image backgroundImage;
 
         private int origHeight;
+        private bool bTrimming;
         /// <summary>
         /// Holds the selection before the last change. It is used to repaint the old row, and by
         /// OnMouseUp to decide whether the selection changed.
@@ -361,7 +362,11 @@ namespace System.Windows.Forms
             else
             {
                 if (this.bResize)
+                {
+                    bTrimming = true;
                     base.Height = (base.Height / itemHeight) * itemHeight;
+                    bTrimming = false;
+                }
                 int ItemCount = Height / ItemHeight;
                 vScroll.Bounds = new Rectangle(this.Width - SCROLL_WIDTH, 0, SCROLL_WIDTH, this.Height);
                 if (this.BaseItems.Count > ItemCount)
@@ -395,6 +400,10 @@ namespace System.Windows.Forms
             // A bitmap cannot be created with a zero dimension, so layout waits until the control
             // has an area.
             if ((this.Width == 0) || (this.Height == 0)) return;
+            // A size set from outside (Height, Size or Bounds) is the one RefreshItems restores;
+            // its own trim to whole rows is not.
+            if (e != null && !bTrimming)
+                origHeight = this.Height;
             if (showScrollbar == false)
             {
                 vScroll.Visible = false;
