@@ -641,7 +641,7 @@ BOOL DeleteObject(void *obj) {
     return 1;
 }
 BOOL DeleteDC(void *hdc) { return DeleteObject(hdc); }
-int ReleaseDC(void *hdc) { return DeleteObject(hdc); }
+int ReleaseDC(void *hwnd, void *hdc) { return DeleteObject(hdc); }
 BOOL BitBlt(void *dst, int x, int y, int w, int h, void *src, int sx, int sy, unsigned rop) { return dst != NULL; }
 BOOL GetWindowRect(void *hwnd, int *rect) { if (rect) memset(rect, 0, 16); return 1; }
 void *GetCapture(void) { return NULL; }

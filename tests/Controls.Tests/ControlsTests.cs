@@ -1,6 +1,8 @@
 using System;
+using System.ComponentModel;
 using System.Data;
 using System.Drawing;
+using System.Linq;
 using System.Windows.Forms;
 using CustomControls;
 using Xunit;
@@ -48,12 +50,14 @@ namespace Controls.Tests
         {
             using (var bmp = new Bitmap(Width, Height))
             using (var g = Graphics.FromImage(bmp))
-                OnPaint(new PaintEventArgs(g, ClientRectangle));   // shown before it is tapped
+                PaintTo(g);   // shown before it is tapped
 
             var e = new MouseEventArgs(MouseButtons.Left, 1, x, y, 0);
             OnMouseDown(e);
             OnMouseUp(e);
         }
+        public void Key(Keys key) { OnKeyDown(new KeyEventArgs(key)); }
+        public void PaintTo(Graphics g) { OnPaint(new PaintEventArgs(g, ClientRectangle)); }
     }
 
     class ScanBox : SmartComboBox
@@ -164,6 +168,76 @@ namespace Controls.Tests
             lb.SelectedIndex = MenuTexts.Length - 1;
             lb.Key(Keys.Down);
             Assert.Equal(MenuTexts.Length - 1, lb.SelectedIndex);
+
+            // Without the scrollbar, too, where Down moves up to the last item.
+            var plain = new MenuList { ShowScrollbar = false, Size = new Size(216, 240) };
+            plain.Items.Add(new ListItem { Text = "Tools" });
+            plain.Items.Add(new ListItem { Text = "My Tasks" });
+            plain.SelectedIndex = 0;
+            plain.Key(Keys.Down);
+            plain.Key(Keys.Down);
+            Assert.Equal(1, plain.SelectedIndex);
+            var list = new MobileList { ShowScrollbar = false, Size = new Size(240, 200), ItemHeight = 48 };
+            list.Items.Add("Bin: A1");
+            list.Items.Add("Bin: B2");
+            list.Tap(50, 10);
+            list.Key(Keys.Down);
+            list.Key(Keys.Down);
+            Assert.Equal(1, list.SelectedIndex);
+        }
+
+        [Fact]
+        public void ASetTopIndexIsTheFirstRowShownAndTapped()
+        {
+            var lb = NewMenu();
+            lb.Size = new Size(216, 120);
+            lb.TopIndex = 2;
+            using (var bmp = new Bitmap(lb.Width, lb.Height))
+            using (var g = Graphics.FromImage(bmp)) lb.PaintTo(g);
+            lb.Tap(50, 10);
+            Assert.Equal(2, lb.SelectedIndex);
+
+            var list = new MobileList { Size = new Size(240, 96), ItemHeight = 48 };
+            for (int i = 0; i < 5; i++) list.Items.Add("Bin: " + i);
+            list.TopIndex = 3;
+            list.Tap(50, 10);
+            Assert.True(list.Items[3].Checked);
+        }
+
+        // A bound list follows the rows of its source: one inserted, one deleted, and the source
+        // emptied and filled again.
+        [Theory]
+        [InlineData(false)]
+        [InlineData(true)]
+        public void ABoundListFollowsRowsInsertedDeletedAndEmptied(bool menu)
+        {
+            using (var form = new Form())
+            {
+                var rows = new BindingList<string> { "A1", "C3", "D4" };
+                MenuList lb = null;
+                MobileList list = null;
+                Control c = menu ? (Control)(lb = new MenuList()) : list = new MobileList { ItemHeight = 40 };
+                c.Size = new Size(200, 80);
+                form.Controls.Add(c);
+                using (var bmp = new Bitmap(200, 80))
+                using (var g = Graphics.FromImage(bmp))
+                    if (menu) lb.PaintTo(g); else list.PaintTo(g);   // shown before it is bound
+                if (menu) lb.DataSource = rows; else list.DataSource = rows;
+                Func<string[]> texts = () => menu ? lb.Items.Cast<ListItemAdv>().Select(i => i.PrimaryText.Text).ToArray()
+                                                  : list.Items.Cast<ListItemMobile>().Select(i => i.Text).ToArray();
+
+                rows.Insert(1, "B2");
+                Assert.Equal(new[] { "A1", "B2", "C3", "D4" }, texts());
+                rows.RemoveAt(2);
+                Assert.Equal(new[] { "A1", "B2", "D4" }, texts());
+
+                while (rows.Count > 0) rows.RemoveAt(0);
+                Assert.Empty(texts());
+                rows.Add("E5");
+                rows.Add("F6");
+                form.BindingContext[rows].Position = 1;
+                Assert.Equal(1, menu ? lb.SelectedIndex : list.SelectedIndex);
+            }
         }
 
         [Fact]

@@ -68,7 +68,7 @@ namespace CustomControls
         [DllImport("coredll", EntryPoint = "DeleteDC")]
         private static extern int DeleteDC(IntPtr hdc);
         [DllImport("coredll.dll", EntryPoint = "ReleaseDC")]
-        private static extern void ReleaseDC(IntPtr hDC);
+        private static extern void ReleaseDC(IntPtr hWnd, IntPtr hDC);
         [DllImport("coredll", EntryPoint = "DeleteObject")]
         public static extern IntPtr DeleteObject(IntPtr hObject);
 #endregion
@@ -242,7 +242,7 @@ namespace CustomControls
             // returned by SelectObject can be deleted.
             DeleteObject(SelectObject(hMemoryDC, hOldObject));
             DeleteDC(hMemoryDC);
-            ReleaseDC(hDC);
+            ReleaseDC(hReal, hDC);
             return btmp;
         }
         /// <summary>
@@ -322,7 +322,7 @@ namespace CustomControls
 
             DeleteObject(SelectObject(hMemoryDC, hOldObject));
             DeleteDC(hMemoryDC);
-            ReleaseDC(hDC);
+            ReleaseDC(hReal, hDC);
             return btmp;
         }
         #endregion

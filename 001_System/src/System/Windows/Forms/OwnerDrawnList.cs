@@ -170,6 +170,8 @@ namespace System.Windows.Forms
             set
             {
                 topIndex = value;
+                // OnPaint takes the top row from the scrollbar, so the scrollbar is moved with it.
+                vScroll.Value = value;
                 this.Invalidate();
             }
         }
@@ -357,7 +359,10 @@ namespace System.Windows.Forms
                 if (gxOff != null)
                     gxOff.Dispose();
                 gxOff = Graphics.FromImage(m_bmpOffscreen);
-
+                // Every row is on the one page, and Maximum is the last item index in this mode
+                // too, for the Down key and EnsureVisible.
+                vScroll.LargeChange = this.BaseItems.Count;
+                vScroll.Maximum = this.BaseItems.Count - 1;
             }
             else
             {
@@ -925,18 +930,19 @@ namespace System.Windows.Forms
                     // BaseItems itself. ItemChanged, however, stores the returned item in place.
                     BuildItemForRow(rows[i]);
                 }
-
-                // A Position of -1 means there is no current row, and the selection is left alone.
-                int p = m_currencyManager.Position;
-                if (p != -1)
-                {
-                    this.SetSelectedIndex(p);
-                }
-
             }
             finally
             {
                 this.EndUpdate();
+            }
+
+            // Selected once EndUpdate has laid the scrollbar out for the new rows, within which
+            // EnsureVisible scrolls. A Position of -1 means there is no current row, and the
+            // selection is left alone.
+            int p = m_currencyManager.Position;
+            if (p != -1)
+            {
+                this.SetSelectedIndex(p);
             }
         }
 
@@ -969,20 +975,28 @@ namespace System.Windows.Forms
                 case System.ComponentModel.ListChangedType.ItemAdded:
                     //New row
                     object newItem = m_currencyManager.List[e.NewIndex];
-                    // A DataRowView still marked IsNew is not built here.
+                    // A DataRowView still marked IsNew is not built here, nor a row that the
+                    // reload on the manager's ItemChanged, which comes first, has built already.
                     System.Data.DataRowView drv = newItem as System.Data.DataRowView;
-                    if ((drv == null || !drv.IsNew))
+                    if ((drv == null || !drv.IsNew) && this.BaseItems.Count < m_currencyManager.List.Count)
                     {
                         BeginUpdate();
-                        BuildItemForRow(newItem);
+                        // BuildItemForRow appends the item, which is moved to the row's index.
+                        object added = BuildItemForRow(newItem);
+                        this.BaseItems.Remove(added);
+                        this.BaseItems.Insert(e.NewIndex, added);
                         this.EndUpdate();
                     }
                     break;
                 case System.ComponentModel.ListChangedType.ItemDeleted:
-                    // Guarded because the item list can be shorter than the source.
-                    if (e.NewIndex < this.BaseItems.Count)
+                    // Guarded because the item list can be shorter than the source, and because
+                    // the reload on the manager's ItemChanged, which comes first, may have dropped
+                    // the row already.
+                    if (e.NewIndex < this.BaseItems.Count && this.BaseItems.Count > m_currencyManager.List.Count)
                     {
+                        BeginUpdate();
                         this.BaseItems.RemoveAt(e.NewIndex);
+                        EndUpdate();
                     }
                     break;
                 case System.ComponentModel.ListChangedType.ItemMoved:
@@ -1013,7 +1027,9 @@ namespace System.Windows.Forms
                 if ((this.BaseItems.Count > index))
                 {
                     this.ChangeSelection(index);
-                    EnsureVisible(index);
+                    // Position -1 (no current row) clears the selection without scrolling.
+                    if (index != -1)
+                        EnsureVisible(index);
                     this.OnSelectedIndexChanged(EventArgs.Empty);
                 }
                 m_changingIndex = false;

@@ -76,9 +76,8 @@ namespace System.Windows.Forms {
 
         public int TopIndex {
 			get { return topIndex; }
-            // OnPaint sets topIndex again from the scrollbar or to zero, so a value set here lasts
-            // only until the next paint.
-            set { topIndex = value; base.Invalidate(); }
+            // OnPaint takes the top row from the scrollbar, so the scrollbar is moved with it.
+            set { topIndex = value; vScroll.Value = value; base.Invalidate(); }
 		}
 
         protected virtual IList BaseItems {
@@ -178,6 +177,8 @@ namespace System.Windows.Forms {
 				m_bmpOffscreen=new Bitmap(Width, Height);
 				if(this.gxOff!=null) {this.gxOff.Dispose();}
 				this.gxOff=Graphics.FromImage(this.m_bmpOffscreen);
+				// The Down key's upper limit, as below.
+				this.vScroll.Maximum=this.BaseItems.Count;
 			} else {
 				// Rounds the height down to a whole number of rows, using ItemHeight; for example
 				// 100 with 12-pixel rows becomes 96.
@@ -734,13 +735,16 @@ namespace System.Windows.Forms {
                         // item at the end of the ListBox.
                         DataRowView view = row as DataRowView;
                         // A row added to a DataView that is still being edited is not shown until
-                        // it has been edited.
-                        if ((view == null) || (!view.IsNew))
+                        // it has been edited. Nor is a row built again that the reload on the
+                        // manager's ItemChanged, which comes first, has built already.
+                        if (((view == null) || (!view.IsNew)) && this.BaseItems.Count < m_currencyManager.List.Count)
                         {
                             this.BeginUpdate();
-                            // The returned row is not stored here, so BuildItemForRow has to add
-                            // the row to BaseItems itself.
-                            this.BuildItemForRow(row);
+                            // BuildItemForRow adds the row to BaseItems at the end, and it is
+                            // moved to its index in the source.
+                            object added = this.BuildItemForRow(row);
+                            this.BaseItems.Remove(added);
+                            this.BaseItems.Insert(e.NewIndex, added);
                             this.EndUpdate();
                         }
                     }
@@ -748,10 +752,13 @@ namespace System.Windows.Forms {
 
                 case ListChangedType.ItemDeleted:
                     // Only removes a row that the control actually has, since new DataView rows
-                    // may have been skipped when added.
-                    if (e.NewIndex < this.BaseItems.Count)
+                    // may have been skipped when added, or the reload on the manager's
+                    // ItemChanged, which comes first, may have dropped it already.
+                    if (e.NewIndex < this.BaseItems.Count && this.BaseItems.Count > m_currencyManager.List.Count)
                     {
+                        this.BeginUpdate();
                         this.BaseItems.RemoveAt(e.NewIndex);
+                        this.EndUpdate();
                     }
                     break;
 
@@ -785,7 +792,9 @@ namespace System.Windows.Forms {
                 if (this.BaseItems.Count > index)
                 {
                     ChangeSelection(index);
-                    this.EnsureVisible(index);
+                    // Position -1 (no current row) clears the selection without scrolling.
+                    if (index != -1)
+                        this.EnsureVisible(index);
                     OnSelectedIndexChanged(EventArgs.Empty);
                 }
                 m_changingIndex = false;
